@@ -1,5 +1,3 @@
-Imports MideRex.UDLInterface
-
 Public Interface ILorroTix
 
     Enum ValueTypes
@@ -48,6 +46,9 @@ Public Interface ILorroTix
     ReadOnly Property DatabaseVersionMSB As Integer
     ReadOnly Property DatabaseVersionLSB As Integer
     ReadOnly Property LatestVersion As Integer
+    ReadOnly Property ClientAccountNumber As String
+    ReadOnly Property VerifyClientCode As Boolean
+    ReadOnly Property MaximumPacketDataLength As Integer
 
     Property UploadCompleted As Boolean
 

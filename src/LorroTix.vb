@@ -7,11 +7,13 @@ Public Class LorroTix
     ''' <summary>
     ''' Numeric codes for each dialler model. ProductTypeText matches these codes by literal number,
     ''' not by member, so renumbering or adding a member also means updating its case there. The
-    ''' numbering has gaps, such as 4, 5, 7, 58 to 63 and 79 to 85, so a code cannot be assumed
+    ''' numbering has gaps, such as 4, 5, 7 and 85, so a code cannot be assumed
     ''' valid just because it lies between two members.
     ''' </summary>
     Enum ProductModels
         Unknown = 0
+        NoProduct = Unknown
+        x_NotSet = Unknown
         SecurityGuard2 = 1
         MediAlarm2 = 2
         ProLXDialler8Zone = 3
@@ -65,14 +67,24 @@ Public Class LorroTix
         PrirenoMedicalAlarmBlueToothAdemcoV4 = 56
         ZensavioMedicalAlarmBlueToothBritishDTMFV4 = 57
 
+        ZensavioMedicalAlarmCellExpandV4 = 58
+        MelnoLixMedicalAlarmCellExpandV4 = 59
+        ZensavioMedicalAlarmCellExpandContactIDV4 = 60
+        MelnoLixMedicalAlarmCellExpandContactIDV4 = 61
+        ZensavioMedicalAlarmCellExpandBritishDTMFV4 = 62
+        MelnoLixMedicalAlarmCellExpandBritishDTMFV4 = 63
+
         ZensavioMediMinderAdemco = 64
         ZensavioMediMinderContactID = 65
         ZensavioMediMinderBritishDTMF = 66
+        ZensavioMediMinderAustralia = ZensavioMediMinderAdemco
         ZensavioMedicalAlarm2WayAdemcoV4 = 67
+        ZensavioMedicalAlarm2WayV4 = ZensavioMedicalAlarm2WayAdemcoV4
         ZensavioMedicalAlarm2WayContactIDV4 = 68
         MelnoLixMedicalAlarm2WayContactIDV4 = 69
         MelnoLixMedicalAlarm2WayBritishDTMFV4 = 70
         PrirenoMedicalAlarm2WayAdemcoV4 = 71
+        MelnoLixMedicalAlarm2WayV4 = PrirenoMedicalAlarm2WayAdemcoV4
         ZensavioMedicalAlarm2WayBritishDTMFV4 = 72
 
 
@@ -83,6 +95,13 @@ Public Class LorroTix
         PrirenoMedicalAlarmCellularPSTNAdemcoV4 = 77
         ZensavioMedicalAlarmCellularPSTNBritishDTMFV4 = 78
 
+        ZensavioMedicalAlarmBlueToothExpandV4 = 79
+        MelnoLixMedicalAlarmBlueToothExpandV4 = 80
+        ZensavioMedicalAlarmBlueToothExpandContactIDV4 = 81
+        MelnoLixMedicalAlarmBlueToothExpandContactIDV4 = 82
+        ZensavioMedicalAlarmBlueToothExpandBritishDTMFV4 = 83
+        MelnoLixMedicalAlarmBlueToothExpandBritishDTMFV4 = 84
+
         ZensavioMedicalAlarmV4_2Way_CellularPSTN_Ademco = 86
         ZensavioMedicalAlarmV4_2Way_CellularPSTN_ContactID = 87
         MelnoLixMedicalAlarmV4_2Way_CellularPSTN_ContactID = 88
@@ -92,12 +111,24 @@ Public Class LorroTix
 
         ZensavioMediMinderGuardian2_Ademco = 92
         ZensavioMediMinderGuardian2_ContactID = 93
+        ZensavioMediMinder2 = ZensavioMediMinderGuardian2_Ademco
+        MediMinder3 = ZensavioMediMinderGuardian2_Ademco
+        MediMinder3G = ZensavioMediMinderGuardian2_ContactID
 
         ZensavioMediGuardian_Ademco = 94
         ZensavioMediGuardian_ContactID = 95
+        MediGuardian = ZensavioMediGuardian_Ademco
+        MediGuardianFlash = ZensavioMediGuardian_ContactID
 
         ZensavioMediNetwork_Medi = 97
         ZensavioMediNetwork_Security = 98
+
+        ZensavioMedicalAlarm2WayExpandV4 = 99
+        MelnoLixMedicalAlarm2WayExpandV4 = 100
+        ZensavioMedicalAlarm2WayExpandContactIDV4 = 101
+        MelnoLixMedicalAlarm2WayExpandContactIDV4 = 102
+        ZensavioMedicalAlarm2WayExpandBritishDTMFV4 = 103
+        MelnoLixMedicalAlarm2WayExpandBritishDTMFV4 = 104
 
         ZensavioMediMinder_4G_Medi = 106
         ZensavioMediMinder_4G_Security = 107
@@ -389,6 +420,10 @@ Public Class LorroTix
             Case ProductModels.MediAlarm3ContactID, ProductModels.MediAlarm3Ademco, ProductModels.MediAlarm3BritishDTMF
 
                 Return New clsMediCall
+
+            Case ProductModels.MelnoLixSecurityAlarm, ProductModels.MelnoLixMedicalAlarm, ProductModels.MelnoLixBritishDTMF
+
+                Return New clsMelnoLixMediV1
 
             Case ProductModels.ZensavioMedicalAlarmAdemcoV4, ProductModels.ZensavioMedicalAlarmContactIDV4,
                     ProductModels.MelnoLixMedicalAlarmContactIDV4,

@@ -54,7 +54,7 @@ Friend Class clsMediCall
 #End Region
 
 #Region "Public Properties"
-    Friend ReadOnly Property VerifyClientCode As Boolean
+    Friend ReadOnly Property VerifyClientCode As Boolean Implements ILorroTix.VerifyClientCode
         Get
             Return True
         End Get
@@ -63,13 +63,13 @@ Friend Class clsMediCall
     ''' <summary>
     ''' Read from the customer's tblMediCall row on every access.
     ''' </summary>
-    Friend ReadOnly Property ClientAccountNumber As String
+    Friend ReadOnly Property ClientAccountNumber As String Implements ILorroTix.ClientAccountNumber
         Get
             Return LorroTix.getClientAccountNumber(cCustomer.CustomerID, ProductTable, "AccountNumber")
         End Get
     End Property
 
-    Friend ReadOnly Property MaximumPacketDataLength As Integer
+    Friend ReadOnly Property MaximumPacketDataLength As Integer Implements ILorroTix.MaximumPacketDataLength
         Get
             ' Units from version 23 (2.3) take 124 data bytes per packet, earlier ones 27.
             If cCustomer.Version >= 23 Then

@@ -848,7 +848,7 @@ Public Class clsMediMinder
         Bit7 = 128
     End Enum
 
-    Friend ReadOnly Property VerifyClientCode() As Boolean
+    Friend ReadOnly Property VerifyClientCode() As Boolean Implements ILorroTix.VerifyClientCode
         Get
             Return True
         End Get
@@ -858,13 +858,13 @@ Public Class clsMediMinder
     ''' Read from tblMediMinder on every access, not from the unit image, using cCustomer's
     ''' CustomerID.
     ''' </summary>
-    Friend ReadOnly Property ClientAccountNumber() As String
+    Friend ReadOnly Property ClientAccountNumber() As String Implements ILorroTix.ClientAccountNumber
         Get
             Return LorroTix.getClientAccountNumber(cCustomer.CustomerID, "tblMediMinder", "ClientAccountNumber")
         End Get
     End Property
 
-    Friend ReadOnly Property MaximumPacketDataLength() As Integer
+    Friend ReadOnly Property MaximumPacketDataLength() As Integer Implements ILorroTix.MaximumPacketDataLength
         Get
             Return MAX_PACKET_DATA_LENGTH
         End Get
@@ -876,7 +876,7 @@ Public Class clsMediMinder
     ''' and version 21, both end at 848 (849 bytes). Anything older ends at 781 (782 bytes), which
     ''' has no room for the cellular network user at 784 or the password at 832.
     ''' </summary>
-    Default Private ReadOnly Property PanelDataEndAddress(ByVal ProductModel As LorroTix.ProductModels, ByVal ProductVersion As Integer) As Integer
+    Friend Default ReadOnly Property PanelDataEndAddress(ByVal ProductModel As LorroTix.ProductModels, ByVal ProductVersion As Integer) As Integer
         Get
             If ProductVersion >= 22 Then
                 Return MemoryMapV22.FinalAddress

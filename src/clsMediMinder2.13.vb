@@ -1,4 +1,3 @@
-Imports MideRex.clsZenritroDevice
 Imports System.Windows.Forms
 
 Partial Public Class clsMediMinder2

@@ -17,7 +17,7 @@ Partial Public Class clsMediMinder2 : Implements ILorroTix
     Dim BoolByte As Byte
     ' A VB array bound is the upper index, so this array holds Item(...) + 1 bytes. The highest
     ' offset written below is 922. A smaller image throws, and the error path returns Nothing.
-    Dim ZenritroMsg As Byte() = New Byte(Me.Item(CustomerProductDetails.ProductModel, CustomerProductDetails.Version)) {}
+    Dim ZenritroMsg As Byte() = New Byte(Me(CustomerProductDetails.ProductModel, CustomerProductDetails.Version)) {}
 
 
     Try

@@ -29,7 +29,7 @@ Partial Public Class clsMediMinder2
         ' ReDim gives an upper bound, not a length, so the buffer holds indices 0 to the looked-up
         ' size. The highest index written below is 941, so any size under that raises
         ' IndexOutOfRangeException and the catch returns Nothing.
-        ReDim DataBuffer(Me.Versions(CustomerProductDetails.ProductModel, CustomerProductDetails.Version)) 'minus one plus one as byte zero is not used
+        ReDim DataBuffer(Me(CustomerProductDetails.ProductModel, CustomerProductDetails.Version)) 'minus one plus one as byte zero is not used
 
         Try
             'Extract from the Database and place in EEPROM Buffer inputs

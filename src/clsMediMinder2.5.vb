@@ -1,8 +1,6 @@
 Partial Public Class clsMediMinder2
     Implements ILorroTix
 
-    Private Const MAX_PACKET_DATA_LENGTH As Integer = &H7C
-
     ''' <summary>
     ''' Builds the version 15 byte image from the customer's main settings row and radio row. It
     ''' returns Nothing if either query fails or any field cannot be converted.
@@ -18,7 +16,7 @@ Partial Public Class clsMediMinder2
 
         ' VB declares the upper bound, so the buffer holds LAST_BUFFER_INDEX + 1 bytes, all zero.
         ' Any offset not written below goes to the unit as zero.
-        Dim Message(Me.LAST_BUFFER_INDEX(CustomerProductDetails.ProductModel, CustomerProductDetails.Version)) As Byte
+        Dim Message(Me(CustomerProductDetails.ProductModel, CustomerProductDetails.Version)) As Byte
 
         Try
             ' PREPARE CUSTOMER BUFFER

@@ -68,7 +68,7 @@ Partial Public Class clsMediMinder2
     ''' <summary>
     ''' Always True, so client code verification is never turned off for this unit.
     ''' </summary>
-    Friend ReadOnly Property VerifyClientCode() As Boolean
+    Friend ReadOnly Property VerifyClientCode() As Boolean Implements ILorroTix.VerifyClientCode
         Get
             VerifyClientCode = True
         End Get
@@ -76,12 +76,12 @@ Partial Public Class clsMediMinder2
     ''' <summary>
     ''' Looked up in tblMediMinder2 for the current global customer on every read. It is not cached.
     ''' </summary>
-    Friend ReadOnly Property ClientAccountNumber() As String
+    Friend ReadOnly Property ClientAccountNumber() As String Implements ILorroTix.ClientAccountNumber
         Get
             ClientAccountNumber = LorroTix.getClientAccountNumber(Globals.cCustomer.CustomerID, "tblMediMinder2", "ClientAccountNumber")
         End Get
     End Property
-    Friend ReadOnly Property MaximumPacketDataLength() As Integer
+    Friend ReadOnly Property MaximumPacketDataLength() As Integer Implements ILorroTix.MaximumPacketDataLength
         Get
             MaximumPacketDataLength = MAX_PACKET_DATA_LENGTH
         End Get
@@ -92,7 +92,7 @@ Partial Public Class clsMediMinder2
     ''' only on the version: 16 and later end at 959, 14 and 15 at 941, and older units at 922. The
     ''' model argument is not used.
     ''' </summary>
-    Private Default ReadOnly Property PanelDataEndAddress(ProductModel As LorroTix.ProductModels, ProductVersion As Integer) As Integer
+    Friend Default ReadOnly Property PanelDataEndAddress(ProductModel As LorroTix.ProductModels, ProductVersion As Integer) As Integer
         Get
             If ProductVersion >= LATEST_VERSION Then
                 PanelDataEndAddress = 959

@@ -542,13 +542,13 @@ Public Class clsMediMinder4G
         End Set
     End Property
 
-    Friend ReadOnly Property VerifyClientCode As Boolean
+    Friend ReadOnly Property VerifyClientCode As Boolean Implements ILorroTix.VerifyClientCode
         Get
             Return True
         End Get
     End Property
 
-    Friend ReadOnly Property ClientAccountNumber As String
+    Friend ReadOnly Property ClientAccountNumber As String Implements ILorroTix.ClientAccountNumber
         Get
             ' This is read from the ClientAccountNumber column of tblMediMinder4G for the current
             ' customer.
@@ -556,7 +556,7 @@ Public Class clsMediMinder4G
         End Get
     End Property
 
-    Friend ReadOnly Property MaximumPacketDataLength As Integer
+    Friend ReadOnly Property MaximumPacketDataLength As Integer Implements ILorroTix.MaximumPacketDataLength
         Get
             Return MAX_PACKET_DATA_LENGTH
         End Get

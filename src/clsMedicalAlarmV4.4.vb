@@ -8,9 +8,9 @@ Partial Public Class clsMedicalAlarmV4
     ''' </summary>
     Private Function EncodeProgramDataV10(ByVal CustomerProductDetails As clsCustomer) As Byte()
         Dim CustomerIDString As String = CustomerProductDetails.CustomerID.ToString
-        ' VB declares the upper bound here, not the length, so the image holds Me.Item(model) + 1
+        ' VB declares the upper bound here, not the length, so the image holds Me(model) + 1
         ' bytes. Every byte not written below stays zero.
-        Dim ProgramData(Me.Item(CustomerProductDetails.ProductModel)) As Byte
+        Dim ProgramData(Me(CustomerProductDetails.ProductModel)) As Byte
         Dim SQL As String
         Dim sData As DataTable = New DataTable
         Dim dr As DataRow

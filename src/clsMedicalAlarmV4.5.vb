@@ -28,7 +28,7 @@ Partial Public Class clsMedicalAlarmV4
 
         ' ReDim takes an upper bound, so the buffer holds ProductSize + 1 bytes. Any position this
         ' method does not write stays zero.
-        ReDim bytBuffer(Me.ProductSize(CustomerProductDetails.ProductModel)) ' Get total memory size for this product 
+        ReDim bytBuffer(Me(CustomerProductDetails.ProductModel)) ' Get total memory size for this product 
 
         'Load phone data
         Try

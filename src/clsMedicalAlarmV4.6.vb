@@ -7,9 +7,6 @@ Imports System.Windows.Forms
 Partial Public Class clsMedicalAlarmV4
     Implements ILorroTix
 
-    ' limits for events on the medical alarm version 4
-    Private Const EVENT_HISTORY_RECORDS_V21 As Integer = 256
-
     ''' <summary>
     ''' Builds the cellular configuration image for one customer from eight settings tables, each
     ''' read by CustomerID and taking only the first row. Bytes that no section writes stay zero,

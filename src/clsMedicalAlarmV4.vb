@@ -74,13 +74,13 @@ Partial Public Class clsMedicalAlarmV4
     ''' <summary>
     ''' Always True for this product.
     ''' </summary>
-    Friend ReadOnly Property VerifyClientCode() As Boolean
+    Friend ReadOnly Property VerifyClientCode() As Boolean Implements ILorroTix.VerifyClientCode
         Get
             VerifyClientCode = True
         End Get
     End Property
 
-    Friend ReadOnly Property ClientAccountNumber() As String
+    Friend ReadOnly Property ClientAccountNumber() As String Implements ILorroTix.ClientAccountNumber
         Get
             ' Read from the ClientAccountNumber column of tblMedicalAlarmV4Phone for the global
             ' customer.
@@ -88,7 +88,7 @@ Partial Public Class clsMedicalAlarmV4
         End Get
     End Property
 
-    Friend ReadOnly Property MaximumPacketDataLength() As Integer
+    Friend ReadOnly Property MaximumPacketDataLength() As Integer Implements ILorroTix.MaximumPacketDataLength
         Get
             MaximumPacketDataLength = MAX_PACKET_DATA_LENGTH
         End Get
@@ -101,7 +101,7 @@ Partial Public Class clsMedicalAlarmV4
     ''' 763, else 731. getAddressBlocks repeats 966, 934 and 810 as literals for cellular 14 and up,
     ''' so a change here must be made there as well.
     ''' </summary>
-    Private ReadOnly Property PanelDataEndAddress(ByVal ProductModel As LorroTix.ProductModels) As Integer
+    Friend Default ReadOnly Property PanelDataEndAddress(ByVal ProductModel As LorroTix.ProductModels) As Integer
         Get
             If IsCellular(ProductModel) Then
                 If Globals.cCustomer.Version >= 19 Then

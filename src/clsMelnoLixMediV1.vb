@@ -65,21 +65,21 @@ Class clsMelnoLixMediV1
     'Set when an upload from the product has been completed
     Private blnUploadCompleted As Boolean
 
-    Friend ReadOnly Property VerifyClientCode() As Boolean
+    Friend ReadOnly Property VerifyClientCode() As Boolean Implements ILorroTix.VerifyClientCode
         Get
             ' This model always asks for the client code to be verified.
             Return True
         End Get
     End Property
 
-    Friend ReadOnly Property ClientAccountNumber() As String
+    Friend ReadOnly Property ClientAccountNumber() As String Implements ILorroTix.ClientAccountNumber
         Get
             ' Reads the stored account number for the global cCustomer from tblMelnoLixMedi.
             Return LorroTix.getClientAccountNumber(cCustomer.CustomerID, ProductTable, "PrefClientAccountNumber")
         End Get
     End Property
 
-    Friend ReadOnly Property MaximumPacketDataLength() As Integer
+    Friend ReadOnly Property MaximumPacketDataLength() As Integer Implements ILorroTix.MaximumPacketDataLength
         Get
             ' The data part of a packet holds at most 124 bytes.
             Return MAX_PACKET_DATA_LENGTH

@@ -1,6 +1,6 @@
 Option Strict On
 Option Explicit On
-Imports LorroTix
+Imports MideRex.LorroTix
 
 ''' <summary>
 ''' Edits the one tblMediMinder row for the current customer. Nothing is written unless a box has
@@ -87,7 +87,7 @@ Public Class pageMediMinderClientPhoneServer
                     End With
 
                 Catch ex As Exception
-                    MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "General Error")
+                    MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "General Error")
                 End Try
 
             Else
@@ -131,7 +131,7 @@ Public Class pageMediMinderClientPhoneServer
         SQLStmtCol.Add(SQLStmt)
 
         'Execute the SQL Statement
-        If Not (clsDatabase.ExecuteSQLUpdateStatement(SQLStmtCol)) Then MsgBox("Update Failed.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Update")
+        If Not (clsDatabase.ExecuteSQLUpdateStatement(SQLStmtCol)) Then MsgBox("Update Failed.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Update")
     End Sub
 
     Private Sub CheckChanges()

@@ -167,7 +167,7 @@ Public Class pageMedicalAlarmV4RadioDevices
 
                 Row = Nothing
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "General Error")
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "General Error")
             End Try
         Else
             MessageBox.Show("Error Loading Data", "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
