@@ -44,6 +44,8 @@ Public Class CommonApplicationData
                 fileSecurityInfo.ModifyAccessRule(AccessControlModification.Add, accessRule1, retVal)
                 fileInfo.SetAccessControl(fileSecurityInfo)
             End If
+        Catch ex As PlatformNotSupportedException
+            ' No access control lists on this system: the file keeps the rights it was made with.
         Catch ex As Exception
             MessageBox.Show("You need to run patch for user privileges." + vbCrLf + ex.Message, "Error")
         End Try

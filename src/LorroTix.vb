@@ -435,7 +435,10 @@ Public Class LorroTix
                     ProductModels.MelnoLixMedicalAlarm2WayBritishDTMFV4, ProductModels.PrirenoMedicalAlarm2WayAdemcoV4, ProductModels.ZensavioMedicalAlarm2WayBritishDTMFV4, ProductModels.ZensavioMedicalAlarmCellularPSTNAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularPSTNContactIDV4,
                     ProductModels.MelnoLixMedicalAlarmCellularPSTNContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularPSTNBritishDTMFV4, ProductModels.PrirenoMedicalAlarmCellularPSTNAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularPSTNBritishDTMFV4, ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_Ademco,
                     ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_ContactID, ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_ContactID, ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF,
-                    ProductModels.PrirenoMedicalAlarmV4_2Way_CellularPSTN_Ademco, ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF
+                    ProductModels.PrirenoMedicalAlarmV4_2Way_CellularPSTN_Ademco, ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF,
+                    ProductModels.ZensavioMedicalAlarmCellExpandV4 To ProductModels.MelnoLixMedicalAlarmCellExpandBritishDTMFV4,
+                    ProductModels.ZensavioMedicalAlarmBlueToothExpandV4 To ProductModels.MelnoLixMedicalAlarmBlueToothExpandBritishDTMFV4,
+                    ProductModels.ZensavioMedicalAlarm2WayExpandV4 To ProductModels.MelnoLixMedicalAlarm2WayExpandBritishDTMFV4
 
                 Return New clsMedicalAlarmV4
             ' The MediGuardian models share the MediMinder handler. Only the Guardian MKII pair

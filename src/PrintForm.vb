@@ -8,13 +8,13 @@ Imports System.Drawing.Printing
 Public Class PrintForm
     Private WithEvents PrintDocument1 As PrintDocument
     Private storedPageSettings As PageSettings
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal Width As Integer, ByVal Height As Integer, ByVal hdcSrc As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Boolean
-    Private Const SRCCOPY = &HCC0020
     Private formImage As Bitmap
 
     Public Sub getFormImage(ByVal FormToPrint As Form, ByVal fullWindow As Boolean)
         With FormToPrint
-            ' Repaint first so the copied pixels are current.
+            ' Lets the menu that was clicked leave the screen, then repaints so the copied pixels
+            ' are current.
+            Application.DoEvents()
             .Refresh()
 
             Dim FormG As Graphics = .CreateGraphics()
@@ -27,29 +27,14 @@ Public Class PrintForm
 
             Dim ImageG As Graphics = Graphics.FromImage(formImage)
 
-            ' Both device contexts must be released before their Graphics objects are disposed.
-            ' While a context is held, that Graphics cannot be used for drawing.
-            Dim FormG_DC As IntPtr = FormG.GetHdc()
-            Dim ImageG_DC As IntPtr = ImageG.GetHdc()
-
+            ' The form's pixels are copied from the screen.
             If (fullWindow) Then
-                Dim borderWidth As Integer = .Width - .ClientRectangle.Width
-                Dim borderHeight As Integer = .Height - .ClientRectangle.Height
-
-                ' Negative source offsets reach the border from the client origin. The code
-                ' assumes equal side borders and a bottom border as wide as one side border, with
-                ' the caption taking the rest. Example: width 816 and client width 800 give an x
-                ' offset of -8. Height 639 and client height 600 give a y offset of -(39 - 8) =
-                ' -31.
-                BitBlt(ImageG_DC, 0, 0, .ClientRectangle.Width + borderWidth, .ClientRectangle.Height + borderHeight, FormG_DC, -(borderWidth \ 2), -(borderHeight - borderWidth \ 2), SRCCOPY)
+                ImageG.CopyFromScreen(.Location, Point.Empty, .Size)
             Else
-                BitBlt(ImageG_DC, 0, 0, .ClientRectangle.Width, .ClientRectangle.Height, FormG_DC, .ClientRectangle.X, .ClientRectangle.Y, SRCCOPY)
+                ImageG.CopyFromScreen(.PointToScreen(.ClientRectangle.Location), Point.Empty, .ClientRectangle.Size)
             End If
 
-            FormG.ReleaseHdc(FormG_DC)
             FormG.Dispose()
-
-            ImageG.ReleaseHdc(ImageG_DC)
             ImageG.Dispose()
         End With
     End Sub

@@ -189,8 +189,7 @@ Public Class clsCustomer
         strSQL = "LorroTixID = " & intProductID.ToString
         strSQL &= ", CurrentProductIdDetails = " & intProductID.ToString
         strSQL &= ", ProductVersion = " & intVersion.ToString
-        ' The row written is the one for cCustomer.CustomerID, not this instance's intCustomerID.
-        strSQL &= " WHERE CustomerID = " & cCustomer.CustomerID.ToString
+        strSQL &= " WHERE CustomerID = " & intCustomerID.ToString
         clsDatabase.UpdateDatabaseFields("tblCustomer", strSQL)
     End Sub
 End Class

@@ -169,8 +169,8 @@ Class clsDatabaseCreator
     Friend Function UpdateDatabase(OldDatabaseName As String) As Boolean
         ' Backup and create new database, copy to temp.mdb
         UpdateDatabaseForm = New frmUpdateDatabase
-        ' The copy runs on the UI thread without pumping messages, so the form is kept on top and
-        ' repainted by hand.
+        ' The copy runs on the UI thread, so the form is kept on top and repainted by hand (its
+        ' UpdateStatus handles the pending messages).
         UpdateDatabaseForm.TopMost = True
         UpdateDatabaseForm.Show()
         UpdateDatabaseForm.Update()

@@ -156,7 +156,7 @@ Friend Class clsMediCall
         Select Case CommsFunction.DataType
             Case LorroTix.ProductDataTypes.ProgramOptionsData
                 If CustomerProductDetails.Version >= LATEST_VERSION Then
-                    NewAddressBlocks.Add(New AddressRange(0, 130))
+                    NewAddressBlocks.Add(New AddressRange(0, 131))
                     NewAddressBlocks.Add(New AddressRange(228, 349))
                 ElseIf CustomerProductDetails.Version >= 25 Then
                     NewAddressBlocks.Add(New AddressRange(0, 111))
@@ -838,10 +838,10 @@ Friend Class clsMediCall
                                                                         ProductOption.Device1Identity + intCount - 1) & "', "
                     strSQL &=
                         SQLEncoder.getNewSQLByte("Device" & intCount.ToString & "Type", 80 + intCount - 1,
-                                                 ProductOption.Device1Type, ProgrammingDataRow)
+                                                 ProductOption.Device1Type + intCount - 1, ProgrammingDataRow)
                     strSQL &=
                         SQLEncoder.getNewSQLByte("Device" & intCount.ToString & "Option", 96 + intCount - 1,
-                                                 ProductOption.Device1Option, ProgrammingDataRow)
+                                                 ProductOption.Device1Option + intCount - 1, ProgrammingDataRow)
                 Next intCount
                 ' Nibble flag 1 reads the high half and 0 the low half, matching the encoder: &H21
                 ' gives Input1 = 2 and Input2 = 1.
@@ -1020,10 +1020,10 @@ Friend Class clsMediCall
                                                                         ProductOption.Device1Identity + intCount - 1) & "', "
                     strSQL &=
                         SQLEncoder.getNewSQLByte("Device" & intCount.ToString & "Type", 100 + intCount - 1,
-                                                 ProductOption.Device1Type, ProgrammingDataRow)
+                                                 ProductOption.Device1Type + intCount - 1, ProgrammingDataRow)
                     strSQL &=
                         SQLEncoder.getNewSQLByte("Device" & intCount.ToString & "Option", 116 + intCount - 1,
-                                                 ProductOption.Device1Option, ProgrammingDataRow)
+                                                 ProductOption.Device1Option + intCount - 1, ProgrammingDataRow)
                 Next intCount
                 strSQL &= SQLEncoder.getNewSQLNibble("Input1", 228, 1, ProductOption.Input1, ProgrammingDataRow)
                 strSQL &= SQLEncoder.getNewSQLNibble("Input2", 228, 0, ProductOption.Input2, ProgrammingDataRow)

@@ -848,6 +848,16 @@ Public Class clsMediMinder
         Bit7 = 128
     End Enum
 
+    ''' <summary>
+    ''' Keys of the daylight saving ordinal list (getOptionsList DaylightSavingBeginOrdinal) that
+    ''' the daylight saving pages test: First is key 0, the fixed date whose day list is the days
+    ''' of the month; CustomDay is key 6, which keeps the day list already shown.
+    ''' </summary>
+    Public Enum DaylightSavingTimes
+        First = 0
+        CustomDay = 6
+    End Enum
+
     Friend ReadOnly Property VerifyClientCode() As Boolean Implements ILorroTix.VerifyClientCode
         Get
             Return True

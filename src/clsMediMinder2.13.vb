@@ -249,6 +249,13 @@ Partial Public Class clsMediMinder2
         Doorbell2
         Doorbell3
     End Enum
+    ''' <summary>
+    ''' Keys of the ReportRS232Tx option list (getOptionsList) that the report page tests.
+    ''' </summary>
+    Enum ReportRS232Tx
+        Zenritro = 1
+        Poll = 3
+    End Enum
 #End Region
 
 End Class

@@ -20,6 +20,9 @@ Partial Public Class clsMediMinder2
             SQLList.Add("INSERT INTO tblMediMinder2 (CustomerID) " &
                     "VALUES (" & strCustomerID & ")")
         End If
+        ' The security unit's button list has no Help (5), the column default; as in clsMediMinder,
+        ' it starts on Panic.
+        If IsSecurity(CustomerProductDetails.ProductModel) Then SQLList.Add("UPDATE tblMediMinder2 SET PreferencesUnitButtonsFunction = " & SecurityPendantOptions.Panic & " WHERE CustomerID = " & strCustomerID)
 
         ' Instert default data record into 'tblMediMinder2Radio'
         If Not DefaultOptionsOnly Then SQLList.Add("INSERT INTO tblMediMinder2Radio (CustomerID) VALUES (" & strCustomerID & ")")

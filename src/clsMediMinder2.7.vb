@@ -173,13 +173,13 @@ Partial Public Class clsMediMinder2
 
                 'Byte 922
                 SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_FR", &H39A, 0, 16, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_EFR", &H39A, 0, 17, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_HR", &H39A, 0, 18, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateAMR_FR", &H39A, 0, 19, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateAMR_HR", &H39A, 0, 20, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_AMR_WB", &H39A, 0, 21, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_NB", &H39A, 0, 22, row)
-                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_WB", &H39A, 0, 23, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_EFR", &H39A, 1, 17, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_HR", &H39A, 2, 18, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateAMR_FR", &H39A, 3, 19, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateAMR_HR", &H39A, 4, 20, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateGSM_AMR_WB", &H39A, 5, 21, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_NB", &H39A, 6, 22, row)
+                SQL = SQL & SQLDecode.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_WB", &H39A, 7, 23, row)
 
 
                 '=================================================================================

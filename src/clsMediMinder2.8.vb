@@ -125,13 +125,13 @@ Partial Public Class clsMediMinder2
                 sSQL &= DBSQL.getNewSQLByte("CellularNetworkAMR", 939, 15, dr)
                 ' Each Boolean call passes a byte offset and a bit number within that byte.
                 sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_FR", 940, 0, 16, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_EFR", 940, 0, 17, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_HR", 940, 0, 18, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateAMR_FR", 940, 0, 19, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateAMR_HR", 940, 0, 20, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_AMR_WB", 940, 0, 21, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_NB", 940, 0, 22, dr)
-                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_WB", 940, 0, 23, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_EFR", 940, 1, 17, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_HR", 940, 2, 18, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateAMR_FR", 940, 3, 19, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateAMR_HR", 940, 4, 20, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateGSM_AMR_WB", 940, 5, 21, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_NB", 940, 6, 22, dr)
+                sSQL &= DBSQL.getNewSQLBoolean("CellularNetworkRateUMTS_AMR_WB", 940, 7, 23, dr)
 
                 ' -- Table Version: 13 --
                 sSQL &= DBSQL.getNewSQLByte("Cellular3GBand", 941, 24, dr)

@@ -1103,6 +1103,9 @@ Public Class clsMediMinder4G
         Else
             SQLList.Add("INSERT INTO tblMediMinder4G (CustomerID) VALUES (" & Customer & ")")
         End If
+        ' The security unit's button list has no Help (5), the column default; as in clsMediMinder,
+        ' it starts on Panic.
+        If IsSecurity(CustomerProductDetails.ProductModel) Then SQLList.Add("UPDATE tblMediMinder4G SET PreferencesUnitButtonsFunction = " & SecurityPendantOptions.Panic & " WHERE CustomerID = " & Customer)
         If DefaultOptionsOnly = False Then      ' Get Default does not reset Radio Devices
             SQLList.Add("INSERT INTO tblMediMinder4GRadio (CustomerID) VALUES (" & Customer & ")")
         End If

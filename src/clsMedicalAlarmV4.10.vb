@@ -232,11 +232,11 @@ Partial Public Class clsMedicalAlarmV4
                 SQL = "UPDATE " & tableString & " SET "
                 For loop1 = 0 To 3
                     SQL &= decSQL.getNewSQLByte("TimersSystemCall" & (loop1 + 1).ToString & "Day",
-                                                &H1EC + loop1 * 3, &HDA + loop1 * 3, drCurrentRow)
+                                                &H1EC + loop1 * 3, getSystemCallOption(loop1 + 1, "Day"), drCurrentRow)
                     SQL &= decSQL.getNewSQLByte("TimersSystemCall" & (loop1 + 1).ToString & "Hour",
-                                                &H1ED + loop1 * 3, &HDB + loop1 * 3, drCurrentRow)
+                                                &H1ED + loop1 * 3, getSystemCallOption(loop1 + 1, "Hour"), drCurrentRow)
                     SQL &= decSQL.getNewSQLByte("TimersSystemCall" & (loop1 + 1).ToString & "Minute",
-                                                &H1EE + loop1 * 3, &HDC + loop1 * 3, drCurrentRow)
+                                                &H1EE + loop1 * 3, getSystemCallOption(loop1 + 1, "Minute"), drCurrentRow)
 
                     SQL &= decSQL.getNewSQLByte("TimersTestCall" & (loop1 + 1).ToString & "Day",
                                                 &H1F8 + loop1 * 3, &HE9 + loop1 * 3, drCurrentRow)

@@ -153,12 +153,12 @@ Partial Public Class clsMedicalAlarmV4
                 strSQL = "UPDATE " & TableName & " SET "
                 ' Four slots of three bytes each (day, hour, minute). System calls use 524 to 535,
                 ' test calls 536 to 547, pill reminders 548 to 559. For example, i = 2 gives
-                ' system call offsets 530 to 532 with items 224 to 226. The test-call items start
-                ' at 233, not 230, so the three blocks do not share one base.
+                ' system call offsets 530 to 532 with items 226 to 228. The test-call items start
+                ' at 233, so the three blocks do not share one base.
                 For i = 0 To 3
-                    strSQL &= encoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Day", 524 + (i * 3), 218 + (i * 3), dr)
-                    strSQL &= encoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Hour", 525 + (i * 3), 219 + (i * 3), dr)
-                    strSQL &= encoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Minute", 526 + (i * 3), 220 + (i * 3), dr)
+                    strSQL &= encoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Day", 524 + (i * 3), getSystemCallOption(i + 1, "Day"), dr)
+                    strSQL &= encoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Hour", 525 + (i * 3), getSystemCallOption(i + 1, "Hour"), dr)
+                    strSQL &= encoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Minute", 526 + (i * 3), getSystemCallOption(i + 1, "Minute"), dr)
 
                     strSQL &= encoder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Day", 536 + (i * 3), 233 + (i * 3), dr)
                     strSQL &= encoder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Hour", 537 + (i * 3), 234 + (i * 3), dr)

@@ -219,11 +219,11 @@ Partial Public Class clsMedicalAlarmV4
                 ' + 9 = 563 with item 256, directly before TimersSystemRepeat at 564 with item
                 ' 257.
                 For i = 0 To 3
-                    ' System call items are 218 to 229, test call items 233 to 244 and pill
-                    ' reminder items 245 to 256.
-                    SQLString &= SQLBuilder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Day", 528 + (i * 3), 218 + (i * 3), TableRow)
-                    SQLString &= SQLBuilder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Hour", 529 + (i * 3), 219 + (i * 3), TableRow)
-                    SQLString &= SQLBuilder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Minute", 530 + (i * 3), 220 + (i * 3), TableRow)
+                    ' System call items are 218 to 232 (Week items between), test call items 233
+                    ' to 244 and pill reminder items 245 to 256.
+                    SQLString &= SQLBuilder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Day", 528 + (i * 3), getSystemCallOption(i + 1, "Day"), TableRow)
+                    SQLString &= SQLBuilder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Hour", 529 + (i * 3), getSystemCallOption(i + 1, "Hour"), TableRow)
+                    SQLString &= SQLBuilder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Minute", 530 + (i * 3), getSystemCallOption(i + 1, "Minute"), TableRow)
 
                     SQLString &= SQLBuilder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Day", 540 + (i * 3), 233 + (i * 3), TableRow)
                     SQLString &= SQLBuilder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Hour", 541 + (i * 3), 234 + (i * 3), TableRow)

@@ -250,11 +250,11 @@ Partial Public Class clsMedicalAlarmV4
                     ' Each timer entry is three bytes: day, hour and minute. There are four system
                     ' call entries at 652 to 663, four test call entries at 664 to 675, and four
                     ' pill reminder entries at 676 to 687. For example, iCounter = 2 reads the
-                    ' system call day at 658 with index 224. Indexes 230 to 232 are not used
-                    ' between the system call and test call groups.
-                    sSQLStatementString &= Sql.getNewSQLByte("TimersSystemCall" & (iCounter + 1).ToString & "Day", 652 + (iCounter * 3), 218 + (iCounter * 3), trResult)
-                    sSQLStatementString &= Sql.getNewSQLByte("TimersSystemCall" & (iCounter + 1).ToString & "Hour", 653 + (iCounter * 3), 219 + (iCounter * 3), trResult)
-                    sSQLStatementString &= Sql.getNewSQLByte("TimersSystemCall" & (iCounter + 1).ToString & "Minute", 654 + (iCounter * 3), 220 + (iCounter * 3), trResult)
+                    ' system call day at 658 with index 226. The Week indexes between the system
+                    ' calls are not used here.
+                    sSQLStatementString &= Sql.getNewSQLByte("TimersSystemCall" & (iCounter + 1).ToString & "Day", 652 + (iCounter * 3), getSystemCallOption(iCounter + 1, "Day"), trResult)
+                    sSQLStatementString &= Sql.getNewSQLByte("TimersSystemCall" & (iCounter + 1).ToString & "Hour", 653 + (iCounter * 3), getSystemCallOption(iCounter + 1, "Hour"), trResult)
+                    sSQLStatementString &= Sql.getNewSQLByte("TimersSystemCall" & (iCounter + 1).ToString & "Minute", 654 + (iCounter * 3), getSystemCallOption(iCounter + 1, "Minute"), trResult)
                     sSQLStatementString &= Sql.getNewSQLByte("TimersTestCall" & (iCounter + 1).ToString & "Day", 664 + (iCounter * 3), 233 + (iCounter * 3), trResult)
                     sSQLStatementString &= Sql.getNewSQLByte("TimersTestCall" & (iCounter + 1).ToString & "Hour", 665 + (iCounter * 3), 234 + (iCounter * 3), trResult)
                     sSQLStatementString &= Sql.getNewSQLByte("TimersTestCall" & (iCounter + 1).ToString & "Minute", 666 + (iCounter * 3), 235 + (iCounter * 3), trResult)

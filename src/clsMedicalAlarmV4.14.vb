@@ -216,9 +216,9 @@ Partial Public Class clsMedicalAlarmV4
 
                 'System calls, test calls and pill reminder calls.
                 For rowIndex = 0 To 3
-                    sSQL &= encoder.getNewSQLByte("TimersSystemCall" & (rowIndex + 1).ToString & "Day", 652 + (rowIndex * 3), 218 + (rowIndex * 3), oDataRow)
-                    sSQL &= encoder.getNewSQLByte("TimersSystemCall" & (rowIndex + 1).ToString & "Hour", 653 + (rowIndex * 3), 219 + (rowIndex * 3), oDataRow)
-                    sSQL &= encoder.getNewSQLByte("TimersSystemCall" & (rowIndex + 1).ToString & "Minute", 654 + (rowIndex * 3), 220 + (rowIndex * 3), oDataRow)
+                    sSQL &= encoder.getNewSQLByte("TimersSystemCall" & (rowIndex + 1).ToString & "Day", 652 + (rowIndex * 3), getSystemCallOption(rowIndex + 1, "Day"), oDataRow)
+                    sSQL &= encoder.getNewSQLByte("TimersSystemCall" & (rowIndex + 1).ToString & "Hour", 653 + (rowIndex * 3), getSystemCallOption(rowIndex + 1, "Hour"), oDataRow)
+                    sSQL &= encoder.getNewSQLByte("TimersSystemCall" & (rowIndex + 1).ToString & "Minute", 654 + (rowIndex * 3), getSystemCallOption(rowIndex + 1, "Minute"), oDataRow)
                     sSQL &= encoder.getNewSQLByte("TimersTestCall" & (rowIndex + 1).ToString & "Day", 664 + (rowIndex * 3), 233 + (rowIndex * 3), oDataRow)
                     sSQL &= encoder.getNewSQLByte("TimersTestCall" & (rowIndex + 1).ToString & "Hour", 665 + (rowIndex * 3), 234 + (rowIndex * 3), oDataRow)
                     sSQL &= encoder.getNewSQLByte("TimersTestCall" & (rowIndex + 1).ToString & "Minute", 666 + (rowIndex * 3), 235 + (rowIndex * 3), oDataRow)

@@ -340,14 +340,14 @@ Partial Public Class clsMedicalAlarmV4
             'TimersSystemCall1Hour     byte(1)                   685    219
             'TimersSystemCall1Minute   byte(1)                   686    220
             'TimersSystemCall2Day      byte(1)                   687    221
-            'TimersSystemCall2Hour     byte(1)                   688    222
-            'TimersSystemCall2Minute   byte(1)                   689    223
-            'TimersSystemCall3Day      byte(1)                   690    224
-            'TimersSystemCall3Hour     byte(1)                   691    225
-            'TimersSystemCall3Minute   byte(1)                   692    226
-            'TimersSystemCall4Day      byte(1)                   693    227
-            'TimersSystemCall4Hour     byte(1)                   694    228
-            'TimersSystemCall4Minute   byte(1)                   695    229
+            'TimersSystemCall2Hour     byte(1)                   688    223
+            'TimersSystemCall2Minute   byte(1)                   689    224
+            'TimersSystemCall3Day      byte(1)                   690    226
+            'TimersSystemCall3Hour     byte(1)                   691    227
+            'TimersSystemCall3Minute   byte(1)                   692    228
+            'TimersSystemCall4Day      byte(1)                   693    230
+            'TimersSystemCall4Hour     byte(1)                   694    231
+            'TimersSystemCall4Minute   byte(1)                   695    232
             'TimersTestCall1Day       byte(1)                   696    233
             'TimersTestCall1Hour      byte(1)                   697    234
             'TimersTestCall1Minute    byte(1)                   698    235
@@ -385,13 +385,13 @@ Partial Public Class clsMedicalAlarmV4
 
                 With SQLRow
                     ' Each timer is three bytes (day, hour, minute), with four timers of each
-                    ' kind, so slot i adds 3i to both offset and index. For i = 2, system call 3
-                    ' reads 690 to 692 into indexes 224 to 226. Test calls start at 696 with index
-                    ' 233, and pill reminders start at 708 with index 245.
+                    ' kind, so slot i adds 3i to the offset. For i = 2, system call 3 reads 690 to
+                    ' 692 into indexes 226 to 228. Test calls start at 696 with index 233, and pill
+                    ' reminders start at 708 with index 245.
                     For i = 0 To 3
-                        SQLQuery += oSQLEncoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Day", 684 + (i * 3), 218 + (i * 3), SQLRow)
-                        SQLQuery += oSQLEncoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Hour", 685 + (i * 3), 219 + (i * 3), SQLRow)
-                        SQLQuery += oSQLEncoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Minute", 686 + (i * 3), 220 + (i * 3), SQLRow)
+                        SQLQuery += oSQLEncoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Day", 684 + (i * 3), getSystemCallOption(i + 1, "Day"), SQLRow)
+                        SQLQuery += oSQLEncoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Hour", 685 + (i * 3), getSystemCallOption(i + 1, "Hour"), SQLRow)
+                        SQLQuery += oSQLEncoder.getNewSQLByte("TimersSystemCall" & (i + 1).ToString & "Minute", 686 + (i * 3), getSystemCallOption(i + 1, "Minute"), SQLRow)
                         SQLQuery += oSQLEncoder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Day", 696 + (i * 3), 233 + (i * 3), SQLRow)
                         SQLQuery += oSQLEncoder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Hour", 697 + (i * 3), 234 + (i * 3), SQLRow)
                         SQLQuery += oSQLEncoder.getNewSQLByte("TimersTestCall" & (i + 1).ToString & "Minute", 698 + (i * 3), 235 + (i * 3), SQLRow)

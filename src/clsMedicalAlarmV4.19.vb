@@ -569,6 +569,14 @@ Partial Public Class clsMedicalAlarmV4
     End Enum
 
     ''' <summary>
+    ''' ProductOption index of the Day, Hour or Minute of system call 1 to 4, found by name because
+    ''' the Week members sit between the calls, so the indexes do not step by 3.
+    ''' </summary>
+    Private Shared Function getSystemCallOption(ByVal CallNumber As Integer, ByVal Part As String) As Integer
+        Return CInt([Enum].Parse(GetType(ProductOption), "TimersSystemCall" & CallNumber.ToString & Part))
+    End Function
+
+    ''' <summary>
     ''' Values are explicit and have a gap at 5 to 8, and DelayPanic (12) is declared after Panic
     ''' (13). Use the values, not the declaration position.
     ''' </summary>

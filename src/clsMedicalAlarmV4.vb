@@ -457,8 +457,7 @@ Partial Public Class clsMedicalAlarmV4
     End Function
 
     ''' <summary>
-    ''' None of the Expand ContactID models are listed, so they return False here even though their
-    ''' names carry ContactID.
+    ''' The Expand ContactID models are listed too, as their names say.
     ''' </summary>
     Public Shared Function IsContactID(ByVal ProductModel As LorroTix.ProductModels) As Boolean
         Select Case ProductModel
@@ -467,7 +466,10 @@ Partial Public Class clsMedicalAlarmV4
                  LorroTix.ProductModels.ZensavioMedicalAlarmBlueToothContactIDV4, LorroTix.ProductModels.MelnoLixMedicalAlarmBlueToothContactIDV4, _
                  LorroTix.ProductModels.ZensavioMedicalAlarm2WayContactIDV4, LorroTix.ProductModels.MelnoLixMedicalAlarm2WayContactIDV4, _
                  LorroTix.ProductModels.ZensavioMedicalAlarmCellularPSTNContactIDV4, LorroTix.ProductModels.MelnoLixMedicalAlarmCellularPSTNContactIDV4, _
-                 LorroTix.ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_ContactID, LorroTix.ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_ContactID
+                 LorroTix.ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_ContactID, LorroTix.ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_ContactID, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarmCellExpandContactIDV4, LorroTix.ProductModels.MelnoLixMedicalAlarmCellExpandContactIDV4, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarmBlueToothExpandContactIDV4, LorroTix.ProductModels.MelnoLixMedicalAlarmBlueToothExpandContactIDV4, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarm2WayExpandContactIDV4, LorroTix.ProductModels.MelnoLixMedicalAlarm2WayExpandContactIDV4
 
                 Return True
 
@@ -478,7 +480,8 @@ Partial Public Class clsMedicalAlarmV4
     End Function
 
     ''' <summary>
-    ''' Only ten models, none of them Expand. Every other model returns False.
+    ''' The Ademco models, and the Expand models with no format in their names (as the plain 2Way
+    ''' names stand for 2Way Ademco models). Every other model returns False.
     ''' </summary>
     Public Shared Function IsAdemco(ByVal ProductModel As LorroTix.ProductModels) As Boolean
         Select Case ProductModel
@@ -486,7 +489,10 @@ Partial Public Class clsMedicalAlarmV4
                  LorroTix.ProductModels.ZensavioMedicalAlarmCellularAdemcoV4, LorroTix.ProductModels.PrirenoMedicalAlarmCellularAdemcoV4, _
                  LorroTix.ProductModels.ZensavioMedicalAlarm2WayAdemcoV4, LorroTix.ProductModels.PrirenoMedicalAlarm2WayAdemcoV4, _
                  LorroTix.ProductModels.ZensavioMedicalAlarmCellularPSTNAdemcoV4, LorroTix.ProductModels.PrirenoMedicalAlarmCellularPSTNAdemcoV4, _
-                 LorroTix.ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_Ademco, LorroTix.ProductModels.PrirenoMedicalAlarmV4_2Way_CellularPSTN_Ademco
+                 LorroTix.ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_Ademco, LorroTix.ProductModels.PrirenoMedicalAlarmV4_2Way_CellularPSTN_Ademco, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarmCellExpandV4, LorroTix.ProductModels.MelnoLixMedicalAlarmCellExpandV4, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarmBlueToothExpandV4, LorroTix.ProductModels.MelnoLixMedicalAlarmBlueToothExpandV4, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarm2WayExpandV4, LorroTix.ProductModels.MelnoLixMedicalAlarm2WayExpandV4
 
                 Return True
 
@@ -497,7 +503,7 @@ Partial Public Class clsMedicalAlarmV4
     End Function
 
     ''' <summary>
-    ''' Ten models and no Expand ones, so e.g. CellExpandBritishDTMFV4 returns False here.
+    ''' The British DTMF models, the Expand ones included.
     ''' </summary>
     Public Shared Function IsBritishDTMF(ByVal ProductModel As LorroTix.ProductModels) As Boolean
         Select Case ProductModel
@@ -505,7 +511,10 @@ Partial Public Class clsMedicalAlarmV4
                  LorroTix.ProductModels.MelnoLixMedicalAlarmCellularBritishDTMFV4, LorroTix.ProductModels.ZensavioMedicalAlarmCellularBritishDTMFV4, _
                  LorroTix.ProductModels.MelnoLixMedicalAlarm2WayBritishDTMFV4, LorroTix.ProductModels.ZensavioMedicalAlarm2WayBritishDTMFV4, _
                  LorroTix.ProductModels.MelnoLixMedicalAlarmCellularPSTNBritishDTMFV4, LorroTix.ProductModels.ZensavioMedicalAlarmCellularPSTNBritishDTMFV4, _
-                 LorroTix.ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF, LorroTix.ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF
+                 LorroTix.ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF, LorroTix.ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarmCellExpandBritishDTMFV4, LorroTix.ProductModels.MelnoLixMedicalAlarmCellExpandBritishDTMFV4, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarmBlueToothExpandBritishDTMFV4, LorroTix.ProductModels.MelnoLixMedicalAlarmBlueToothExpandBritishDTMFV4, _
+                 LorroTix.ProductModels.ZensavioMedicalAlarm2WayExpandBritishDTMFV4, LorroTix.ProductModels.MelnoLixMedicalAlarm2WayExpandBritishDTMFV4
 
                 Return True
 

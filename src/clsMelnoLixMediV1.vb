@@ -749,8 +749,8 @@ Class clsMelnoLixMediV1
         '   If the client account number is used:
         '       Default PrefClientAccountNumber should be 000000000000
 
-        If CustomerProductDetails.ProductModel = LorroTix.ProductModels.MediAlarm3BritishDTMF Then
-            ' MediAlarm3BritishDTMF starts with a twelve-zero client account number. Every other
+        If CustomerProductDetails.ProductModel = LorroTix.ProductModels.MelnoLixBritishDTMF Then
+            ' MelnoLixBritishDTMF starts with a twelve-zero client account number. Every other
             ' model inserts CustomerID only.
             SQLList.Add("INSERT INTO tblMelnoLixMedi (CustomerID, PrefClientAccountNumber) VALUES (" & strCustomerID & ", '000000000000')")
         Else
@@ -922,7 +922,7 @@ Class clsMelnoLixMediV1
         Call Me.DeleteProductDetails(cCustomer)
         ' The delete comes first so the table keeps one row per CustomerID, which the encoders and
         ' decoders read as Rows(0). The new row carries only CustomerID, plus the twelve-zero
-        ' account number for MediAlarm3BritishDTMF, so every other column takes whatever the table
+        ' account number for MelnoLixBritishDTMF, so every other column takes whatever the table
         ' supplies.
         Call Me.AddProductDetails(cCustomer)
         ' The pages are reloaded after the new row exists, so they show the restored values.

@@ -84,8 +84,8 @@ Public Class clsMelodyPlayer
         'Set the bytes that specify the lengths of the wav stream
         Array.ConstrainedCopy(BitConverter.GetBytes(CompleteWaveData.Length - 8), 0, CompleteWaveData, 4, 4)
 
-        'Play the melody
-        My.Computer.Audio.Play(CompleteWaveData, AudioPlayMode.Background)
+        'Play the melody. The stream stays open: Background play reads it after this returns.
+        My.Computer.Audio.Play(New MemoryStream(CompleteWaveData), AudioPlayMode.Background)
     End Sub
 
     ''' <summary>

@@ -239,7 +239,7 @@ Public Class clsPacket
                 Dim intIndex As Integer
                 intIndex = PacketPosition.PolledStructuredDataStart
                 'commandbyte+ lengthbyte must be subtracted from Packet length
-                Do While bytData.Length > 0 AndAlso intIndex < PacketDataLength() + 3 - bytData.Length
+                Do While bytData.Length > 0 AndAlso intIndex <= PacketDataLength() + 3 - bytData.Length
                     Array.Copy(bytPacket, intIndex, bytData, 0, bytData.Length)
                     ' Cloned because bytData is reused as the copy buffer for every element.
                     lstStructuredData.Add(CType(bytData.Clone(), Byte()))

@@ -269,7 +269,7 @@ Partial Class frmMain
         '
         'StatusBarComPort
         '
-        Me.StatusBarComPort.AutoSize = False
+        Me.StatusBarComPort.AutoSize = True
         Me.StatusBarComPort.BorderSides = CType((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right), System.Windows.Forms.ToolStripStatusLabelBorderSides)
         Me.StatusBarComPort.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.StatusBarComPort.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None

@@ -203,10 +203,11 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' This relies on the transfer page already existing, as it does while connected.
+    ''' The transfer page exists while connected; without it there is no link to hang up.
     ''' </summary>
     Friend Sub HangUp_Click() Handles cAlarmPanel.RequestHangup
 
+        If UDLControl Is Nothing Then Exit Sub
         If cAlarmPanel IsNot Nothing Then
             cAlarmPanel.CloseProductForms()
         End If
@@ -395,6 +396,7 @@ Public Class frmMain
 #Region "Menu Options"
 
     Private Sub mnuClientDatabase_Click(sender As Object, e As EventArgs) Handles mnuClientDatabase.Click
+        cAlarmPanel.UpdateDatabaseFromPages()
         CloseProductDetails()
     End Sub
 

@@ -24,6 +24,8 @@ Module mdlMain
             'Show the splash screen
             StartUpForm = New frmStartup
             StartUpForm.Show()
+            ' Lets the splash paint before the database check; no message loop runs before Application.Run.
+            Application.DoEvents()
 
             Try
                 Call CommonApplicationData.UpdateApplicationAccessToAllUsers()

@@ -73,7 +73,6 @@ Partial Class PageClients
         'cboClient
         '
         Me.cboClient.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboClient.ItemHeight = 13
         Me.cboClient.Location = New System.Drawing.Point(132, 120)
         Me.cboClient.MaxLength = 100
         Me.cboClient.Name = "cboClient"
@@ -96,7 +95,6 @@ Partial Class PageClients
         '
         Me.cboProductType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboProductType.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
-        Me.cboProductType.ItemHeight = 13
         Me.cboProductType.Location = New System.Drawing.Point(132, 160)
         Me.cboProductType.MaxDropDownItems = 12
         Me.cboProductType.Name = "cboProductType"

@@ -41,6 +41,7 @@ Public Class PageClients
         If cboClient.Items.Count > 0 Then
             ProductTypeLoad()
             cboClient.SelectedIndex = 0
+            ShowFormData()
         Else
             ClearFormData()
         End If
@@ -170,13 +171,14 @@ Public Class PageClients
         txtState.Text = ""
         txtPostCode.Text = ""
         txtCountry.Text = ""
-        txtState.Text = ""
+        txtAlarmPhone2.Text = ""
         txtContactName.Text = ""
         txtContactPhone.Text = ""
         txtFax.Text = ""
         txtEmail.Text = ""
         txtAlarmPhone.Text = ""
         txtNotes.Text = ""
+        picProduct.Image = Nothing
 
         lblNavLocation.Text = "No Records"
 
@@ -230,6 +232,7 @@ Public Class PageClients
                 Globals.cCustomer.Version = CInt(r.Item("ProductVersion"))
 
                 If newProductID = LorroTix.ProductModels.NoProduct Then
+                    blnChangingClientData = False
                     Exit Sub
                 End If
 
@@ -256,6 +259,7 @@ Public Class PageClients
                         r.Item("CurrentProductIdDetails") = newProductID
                     Else
                         Cursor.Current = Me.Cursor
+                        blnChangingClientData = False
                         Exit Sub
                     End If
 

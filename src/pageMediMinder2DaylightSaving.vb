@@ -94,26 +94,26 @@ Public Class pageMediMinder2DaylightSaving
     End Sub
 
     Private Sub CheckChanges()
-        ' The array is indexed by MM2TableIndex. Labels are only ever turned red here and never
+        ' The array is indexed by ProductOption. Labels are only ever turned red here and never
         ' reset.
         Dim changedOptions() As Boolean = CheckData.OptionsChanged
 
-        If changedOptions(Database.MM2TableIndex.DaylightSavingBeginOrdinal) Then
+        If changedOptions(clsMediMinder2.ProductOption.DaylightSavingBeginOrdinal) Then
             lblDLSBeginOrdinal.ForeColor = Color.Red
         End If
-        If changedOptions(Database.MM2TableIndex.DaylightSavingEndOrdinal) Then
+        If changedOptions(clsMediMinder2.ProductOption.DaylightSavingEndOrdinal) Then
             lblDLSEndOrdinal.ForeColor = Color.Red
         End If
-        If changedOptions(Database.MM2TableIndex.DaylightSavingBeginDay) Then
+        If changedOptions(clsMediMinder2.ProductOption.DaylightSavingBeginDay) Then
             lblDLSBeginDay.ForeColor = Color.Red
         End If
-        If changedOptions(Database.MM2TableIndex.DaylightSavingEndDay) Then
+        If changedOptions(clsMediMinder2.ProductOption.DaylightSavingEndDay) Then
             lblDLSEndDay.ForeColor = Color.Red
         End If
-        If changedOptions(Database.MM2TableIndex.DaylightSavingBeginMonth) Then
+        If changedOptions(clsMediMinder2.ProductOption.DaylightSavingBeginMonth) Then
             lblDLSBeginMonth.ForeColor = Color.Red
         End If
-        If changedOptions(Database.MM2TableIndex.DaylightSavingEndMonth) Then
+        If changedOptions(clsMediMinder2.ProductOption.DaylightSavingEndMonth) Then
             lblDLSEndMonth.ForeColor = Color.Red
         End If
     End Sub
@@ -141,9 +141,9 @@ Public Class pageMediMinder2DaylightSaving
     End Sub
 
     Private Sub cboDLSBeginMonth_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDLSBeginMonth.SelectionChangeCommitted
-        ' The day list follows the month only when the ordinal is Last. Other ordinals use a fixed
+        ' The day list follows the month only when the ordinal is the fixed date. Other ordinals use a fixed
         ' list, so a month change needs no rebuild.
-        If CInt(cboDLSBeginOrdinal.SelectedValue) = MediMinder2.DLSOrdinal.Last Then
+        If CInt(cboDLSBeginOrdinal.SelectedValue) = clsMediMinder.DaylightSavingTimes.First Then
             Dim intDOW As Integer = CInt(cboDLSBeginDay.SelectedValue)
             Dim intMonth As Integer = CInt(CType(sender, ComboBox).SelectedValue)
             setComboDataSource(cboDLSBeginDay, clsMediMinder.getDaysOfMonth(intMonth))
@@ -155,7 +155,7 @@ Public Class pageMediMinder2DaylightSaving
     End Sub
 
     Private Sub cboDLSEndMonth_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDLSEndMonth.SelectionChangeCommitted
-        If CInt(cboDLSEndOrdinal.SelectedValue) = MediMinder2.DLSOrdinal.Last Then
+        If CInt(cboDLSEndOrdinal.SelectedValue) = clsMediMinder.DaylightSavingTimes.First Then
             Dim intDOW As Integer = CInt(cboDLSEndDay.SelectedValue)
             Dim intMonth As Integer = CInt(CType(sender, ComboBox).SelectedValue)
             setComboDataSource(cboDLSEndDay, clsMediMinder.getDaysOfMonth(intMonth))
@@ -174,10 +174,10 @@ Public Class pageMediMinder2DaylightSaving
         Dim intDOW As Integer = CInt(cboDLSBeginDay.SelectedValue)
         Dim intNewValue As Integer = CInt(CType(sender, ComboBox).SelectedValue)
 
-        ' The day list is left alone when the ordinal is Variable and already has a list. On first
+        ' The day list is left alone when the ordinal is CustomDay and already has a list. On first
         ' load DataSource is Nothing, so a list is always built.
-        If intNewValue <> Database.OptionState.Variable OrElse cboDLSBeginDay.DataSource Is Nothing Then
-            If intNewValue = MediMinder2.DLSOrdinal.Last Then
+        If intNewValue <> clsMediMinder.DaylightSavingTimes.CustomDay OrElse cboDLSBeginDay.DataSource Is Nothing Then
+            If intNewValue = clsMediMinder.DaylightSavingTimes.First Then
                 intDOW = 1
                 Dim intMonth As Integer = CInt(cboDLSBeginMonth.SelectedValue)
                 setComboDataSource(cboDLSBeginDay, clsMediMinder.getDaysOfMonth(intMonth))
@@ -186,9 +186,9 @@ Public Class pageMediMinder2DaylightSaving
             End If
             cboDLSBeginDay.SelectedValue = intDOW
             ' A key missing from the new list leaves SelectedValue as Nothing. The fallback is
-            ' then 1 for Last and 0 otherwise.
+            ' then 1 for the fixed date and 0 otherwise.
             If cboDLSBeginDay.SelectedValue Is Nothing Then
-                If intNewValue = MediMinder2.DLSOrdinal.Last Then
+                If intNewValue = clsMediMinder.DaylightSavingTimes.First Then
                     cboDLSBeginDay.SelectedValue = 1
                 Else
                     cboDLSBeginDay.SelectedValue = 0
@@ -201,7 +201,7 @@ Public Class pageMediMinder2DaylightSaving
         Dim intDOW As Integer = CInt(cboDLSEndDay.SelectedValue)
         Dim intNewValue As Integer = CInt(CType(sender, ComboBox).SelectedValue)
 
-        If intNewValue = MediMinder2.DLSOrdinal.Last Then
+        If intNewValue = clsMediMinder.DaylightSavingTimes.First Then
             intDOW = 1
             Dim intMonth As Integer = CInt(cboDLSEndMonth.SelectedValue)
             setComboDataSource(cboDLSEndDay, clsMediMinder.getDaysOfMonth(intMonth))
@@ -210,7 +210,7 @@ Public Class pageMediMinder2DaylightSaving
         End If
         cboDLSEndDay.SelectedValue = intDOW
         If cboDLSEndDay.SelectedValue Is Nothing Then
-            If intNewValue = MediMinder2.DLSOrdinal.Last Then
+            If intNewValue = clsMediMinder.DaylightSavingTimes.First Then
                 cboDLSEndDay.SelectedValue = 1
             Else
                 cboDLSEndDay.SelectedValue = 0

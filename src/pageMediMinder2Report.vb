@@ -148,7 +148,7 @@ Public Class pageMediMinder2Report
             sqlSelect = "SELECT ReportMode, ReportManualTest, ReportRestore, ReportOpenClose, ReportMainsFailDelay, ReportMainsFailRepeat, ReportLowBatteryMainUnit, " &
                 "ReportLowBatteryDetectors, ReportRS232Tx, ReportRS232TxZenritroIncludeTimeStamp, ReportRS232TxZenritroIncludeAddressByte, ReportRS232TxZenritroAsciiFormat, ReportRS232TxPoll, ReportSMSTx, " &
                 "ReportSMSTxZenritroIncludeAccountByte, ReportSMSTxZenritroIncludeTimeStamp, ReportSMSTxZenritroIncludeZenritroProtocolString, ReportSMSTxZenritroIncludeText, " &
-                "ReportSMSTxPoll, ReportSMSResponse, ReportCSVIPAuthentication " &
+                "ReportSMSTxPoll, ReportSMSResponse, ReportCSVIPAuthentication, ReportCameraSnapShotURL " &
                 "FROM tblMediMinder2 WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
             ' On failure the controls keep whatever values they held before.
@@ -184,6 +184,7 @@ Public Class pageMediMinder2Report
                         ' fields follow the stored option.
                         cboReportSMSResponse.SelectedValue = CType(.Item("ReportSMSResponse"), Integer)
                         cboReportCSVIPAuthentication.SelectedValue = CType(.Item("ReportCSVIPAuthentication"), Integer)
+                        txtReportCameraSnapShotURL.Text = .Item("ReportCameraSnapShotURL").ToString
                     End With
 
                 Catch ex As Exception
@@ -238,6 +239,7 @@ Public Class pageMediMinder2Report
         sqlUpdate.Append("ReportSMSTxPoll = " & Val(txtReportSMSTxPoll.Text).ToString & ", ")
         If cboReportSMSResponse.SelectedValue IsNot Nothing Then sqlUpdate.Append("ReportSMSResponse = " & cboReportSMSResponse.SelectedValue.ToString & ", ")
         If cboReportCSVIPAuthentication.SelectedValue IsNot Nothing Then sqlUpdate.Append("ReportCSVIPAuthentication = " & cboReportCSVIPAuthentication.SelectedValue.ToString & ", ")
+        sqlUpdate.Append("ReportCameraSnapShotURL = '" & txtReportCameraSnapShotURL.Text.Replace("'", "''") & "', ")
 
         ' ReportMainsFailDelay is appended unconditionally, so the builder always ends in ", " and
         ' removing two characters stays in range.
@@ -258,43 +260,43 @@ Public Class pageMediMinder2Report
 
     Private Sub CheckChanges()         'Highlight form items if options have been changed.
 
-        ' Indexed by the OptChanges values. Labels are only ever set to red here, never reset, so
+        ' Indexed by the ProductOption values. Labels are only ever set to red here, never reset, so
         ' red stays for the life of the page.
         Dim blnText() As Boolean = CheckData.OptionsChanged
 
-        If blnText(OptChanges.OptReportMode) Then lblReportMode.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportManualTest) Then lblReportManualTest.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportRestore) Then lblReportRestore.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportMainsFailDelay) Then lblReportMainsFailDelay.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportMainsFailRepeat) Then lblReportMainsFailRepeat.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportLowBatteryMainUnit) Then lblReportLowBatteryMainUnit.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportLowBatteryDetector) Then lblReportLowBatteryDetector.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportMode) Then lblReportMode.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportManualTest) Then lblReportManualTest.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportRestore) Then lblReportRestore.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportMainsFailDelay) Then lblReportMainsFailDelay.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportMainsFailRepeat) Then lblReportMainsFailRepeat.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportLowBatteryMainUnit) Then lblReportLowBatteryMainUnit.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportLowBatteryDetectors) Then lblReportLowBatteryDetector.ForeColor = Color.Red
 
-        If blnText(OptChanges.OptReportRS232Tx) Then lblReportRS232Tx.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportRS232Tx) Then lblReportRS232Tx.ForeColor = Color.Red
         ' The Zenritro heading turns red if the header flag changed.
-        If blnText(OptChanges.OptReportRS232TxZenritroHeader) Then lblReportRS232TxZenritro.ForeColor = Color.Red      'Zenritro Heading
+        If blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroHeader) Then lblReportRS232TxZenritro.ForeColor = Color.Red      'Zenritro Heading
         ' It also turns red if any of the three RS232 Zenritro check boxes changed.
-        If blnText(OptChanges.OptReportRS232TxZenritroIncludeAddressByte) OrElse blnText(OptChanges.OptReportRS232TxZenritroIncludeTimeStamp) OrElse blnText(OptChanges.OptReportRS232TxZenritroAsciiFormat) Then lblReportRS232TxZenritro.ForeColor = Color.Red      'Zenritro Heading
-        If blnText(OptChanges.OptReportRS232TxZenritroIncludeAddressByte) Then chkReportRS232TxZenritroIncludeAddressByte.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportRS232TxZenritroIncludeTimeStamp) Then chkReportRS232TxZenritroIncludeTimeStamp.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportRS232TxZenritroAsciiFormat) Then chkReportRS232TxZenritroAsciiFormat.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroIncludeAddressByte) OrElse blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroIncludeTimeStamp) OrElse blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroAsciiFormat) Then lblReportRS232TxZenritro.ForeColor = Color.Red      'Zenritro Heading
+        If blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroIncludeAddressByte) Then chkReportRS232TxZenritroIncludeAddressByte.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroIncludeTimeStamp) Then chkReportRS232TxZenritroIncludeTimeStamp.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportRS232TxZenritroAsciiFormat) Then chkReportRS232TxZenritroAsciiFormat.ForeColor = Color.Red
 
-        If blnText(OptChanges.OptReportRS232TxPoll) Then lblReportRS232TxPoll.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportSMSTx) Then lblReportSMSTx.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportRS232TxPoll) Then lblReportRS232TxPoll.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTx) Then lblReportSMSTx.ForeColor = Color.Red
 
 
-        If blnText(OptChanges.OptReportSMSTxZenritroHeader) Then lblReportSMSTxZenritro.ForeColor = Color.Red      'Zenritro Heading
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroHeader) Then lblReportSMSTxZenritro.ForeColor = Color.Red      'Zenritro Heading
         ' The SMS Zenritro heading follows the account byte, time stamp and text options in the same
         ' way.
-        If blnText(OptChanges.OptReportSMSTxZenritroIncludeAccountByte) OrElse blnText(OptChanges.OptReportSMSTxZenritroIncludeTimeStamp) OrElse blnText(OptChanges.OptReportSMSTxZenritroIncludeText) Then lblReportSMSTxZenritro.ForeColor = Color.Red      'Zenritro Heading
-        If blnText(OptChanges.OptReportSMSTxZenritroIncludeAccountByte) Then chkReportSMSTxZenritroIncludeAccountByte.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportSMSTxZenritroIncludeTimeStamp) Then chkReportSMSTxZenritroIncludeTimeStamp.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportSMSTxZenritroIncludeZenritroProtocolString) Then chkReportSMSTxZenritroIncludeZenritroProtocolString.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportSMSTxZenritroIncludeText) Then chkReportSMSTxZenritroIncludeText.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeAccountByte) OrElse blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeTimeStamp) OrElse blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeText) Then lblReportSMSTxZenritro.ForeColor = Color.Red      'Zenritro Heading
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeAccountByte) Then chkReportSMSTxZenritroIncludeAccountByte.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeTimeStamp) Then chkReportSMSTxZenritroIncludeTimeStamp.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeZenritroProtocolString) Then chkReportSMSTxZenritroIncludeZenritroProtocolString.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxZenritroIncludeText) Then chkReportSMSTxZenritroIncludeText.ForeColor = Color.Red
 
-        If blnText(OptChanges.OptReportSMSTxPoll) Then lblReportSMSTxPoll.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportSMSResponse) Then lblReportSMSResponse.ForeColor = Color.Red
-        If blnText(OptChanges.OptReportCSVIPAuthentication) Then lblReportCSVIPAuthentication.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSTxPoll) Then lblReportSMSTxPoll.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportSMSResponse) Then lblReportSMSResponse.ForeColor = Color.Red
+        If blnText(clsMediMinder2.ProductOption.ReportCSVIPAuthentication) Then lblReportCSVIPAuthentication.ForeColor = Color.Red
 
     End Sub
 
@@ -361,7 +363,7 @@ Public Class pageMediMinder2Report
             cboReportMode.Validated, cboReportManualTest.Validated, cboReportRestore.Validated, cboReportOpenClose.Validated, cboReportLowBatteryMainUnit.Validated, cboReportLowBatteryDetector.Validated, cboReportRS232Tx.Validated,
             cboReportSMSTx.Validated, cboReportSMSResponse.Validated, txtReportRS232TxPoll.Validated, txtReportSMSTxPoll.Validated, txtReportMainsFailDelay.Validated, txtReportMainsFailRepeat.Validated,
             chkReportRS232TxZenritroIncludeAddressByte.Validated, chkReportRS232TxZenritroIncludeTimeStamp.Validated, chkReportRS232TxZenritroAsciiFormat.Validated, chkReportSMSTxZenritroIncludeAccountByte.Validated,
-            chkReportSMSTxZenritroIncludeTimeStamp.Validated, chkReportSMSTxZenritroIncludeZenritroProtocolString.Validated, chkReportSMSTxZenritroIncludeText.Validated, cboReportCSVIPAuthentication.Validated
+            chkReportSMSTxZenritroIncludeTimeStamp.Validated, chkReportSMSTxZenritroIncludeZenritroProtocolString.Validated, chkReportSMSTxZenritroIncludeText.Validated, cboReportCSVIPAuthentication.Validated, txtReportCameraSnapShotURL.Validated
 
         ' Validated fires when focus leaves a listed control even without an edit, so this flag
         ' means visited, and any visit causes a full update on Save.

@@ -132,7 +132,9 @@ Public Class pageMediMinder2Time
     Private Sub DisplaySeletedDateTime(ByVal dateSelectedDate As Date)
 
         'Both controls give the date - they should be in synchronisation
-        MonthCalendar1.SetDate(dateSelectedDate)
+        ' Mono's SetDate raises DateChanged even for the date already shown, whose handler calls
+        ' back here; only a new date is set.
+        If MonthCalendar1.SelectionStart.Date <> dateSelectedDate.Date Then MonthCalendar1.SetDate(dateSelectedDate)
         ' Outside RefreshFormData, setting these values fires the change handlers, which rebuild
         ' the date from both controls.
         DateTimePicker1.Value = dateSelectedDate

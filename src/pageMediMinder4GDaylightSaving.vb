@@ -113,22 +113,22 @@ Public Class pageMediMinder4GDaylightSaving
         oPageChanges = CheckData.OptionsChanged
 
         ' Labels are only turned red here; nothing on this page sets them back.
-        If oPageChanges(CheckData.Options.DaylightSavingBeginOrdinal) Then
+        If oPageChanges(clsMediMinder4G.ProductOption.DaylightSavingBeginOrdinal) Then
             lblDLSBeginOrdinal.ForeColor = Color.Red
         End If
-        If oPageChanges(CheckData.Options.DaylightSavingEndOrdinal) Then
+        If oPageChanges(clsMediMinder4G.ProductOption.DaylightSavingEndOrdinal) Then
             lblDLSEndOrdinal.ForeColor = Color.Red
         End If
-        If oPageChanges(CheckData.Options.DaylightSavingBeginDay) Then
+        If oPageChanges(clsMediMinder4G.ProductOption.DaylightSavingBeginDay) Then
             lblDLSBeginDay.ForeColor = Color.Red
         End If
-        If oPageChanges(CheckData.Options.DaylightSavingEndDay) Then
+        If oPageChanges(clsMediMinder4G.ProductOption.DaylightSavingEndDay) Then
             lblDLSEndDay.ForeColor = Color.Red
         End If
-        If oPageChanges(CheckData.Options.DaylightSavingBeginMonth) Then
+        If oPageChanges(clsMediMinder4G.ProductOption.DaylightSavingBeginMonth) Then
             lblDLSBeginMonth.ForeColor = Color.Red
         End If
-        If oPageChanges(CheckData.Options.DaylightSavingEndMonth) Then
+        If oPageChanges(clsMediMinder4G.ProductOption.DaylightSavingEndMonth) Then
             lblDLSEndMonth.ForeColor = Color.Red
         End If
     End Sub

@@ -77,7 +77,7 @@ Public Class pageMediMinder4GEventHistory
             lblLabel.TabIndex = 0
             lblLabel.Text = EventHistoryList(intEventItem - 1).EventZENRITRO
             lblLabel.TextAlign = ContentAlignment.MiddleLeft
-            lblEventText(intEventItem) = lblLabel
+            lblEventZENRITRO(intEventItem) = lblLabel
             Me.pnlDetails.Controls.Add(lblLabel)
         Next intEventItem
         pnlDetails.ResumeLayout()

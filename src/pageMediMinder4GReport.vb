@@ -236,44 +236,44 @@ Public Class pageMediMinder4GReport
 
     Private Sub CheckChanges()
 
-        ' The array is indexed by CheckData constants. A True entry marks that option for
+        ' The array is indexed by ProductOption. A True entry marks that option for
         ' highlighting in red.
         Dim blnChanged As Boolean() = CheckData.OptionsChanged
 
-        If blnChanged(CheckData.ReportMode) = True Then lblReportMode.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportManualTest) = True Then lblReportManualTest.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportRestore) = True Then lblReportRestore.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportMode) = True Then lblReportMode.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportManualTest) = True Then lblReportManualTest.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRestore) = True Then lblReportRestore.ForeColor = Color.Red
 
-        If blnChanged(CheckData.ReportMainsFailDelay) = True Then lblReportMainsFailDelay.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportMainsFailRepeat) = True Then lblReportMainsFailRepeat.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportLowBatteryMainUnit) = True Then lblReportLowBatteryMainUnit.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportLowBatteryDetectors) = True Then lblReportLowBatteryDetector.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportRS232Tx) = True Then lblReportRS232Tx.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportMainsFailDelay) = True Then lblReportMainsFailDelay.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportMainsFailRepeat) = True Then lblReportMainsFailRepeat.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportLowBatteryMainUnit) = True Then lblReportLowBatteryMainUnit.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportLowBatteryDetectors) = True Then lblReportLowBatteryDetector.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232Tx) = True Then lblReportRS232Tx.ForeColor = Color.Red
 
-        If blnChanged(CheckData.ReportRS232TxZenritroHeader) = True Then lblReportRS232TxZenritro.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroHeader) = True Then lblReportRS232TxZenritro.ForeColor = Color.Red
         ' The Zenritro label also turns red when any of its RS232 checkboxes has changed, not only the
         ' header.
-        If blnChanged(CheckData.ReportRS232TxZenritroIncludeAddressByte) = True Or blnChanged(CheckData.ReportRS232TxZenritroIncludeTimeStamp) = True Or blnChanged(CheckData.ReportRS232TxZenritroIncludeAsciiFormat) = True Then lblReportRS232TxZenritro.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportRS232TxZenritroIncludeAddressByte) = True Then chkReportRS232TxZenritroIncludeAddressByte.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportRS232TxZenritroIncludeTimeStamp) = True Then chkReportRS232TxZenritroIncludeTimeStamp.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportRS232TxZenritroIncludeAsciiFormat) = True Then chkReportRS232TxZenritroAsciiFormat.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroIncludeAddressByte) = True Or blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroIncludeTimeStamp) = True Or blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroAsciiFormat) = True Then lblReportRS232TxZenritro.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroIncludeAddressByte) = True Then chkReportRS232TxZenritroIncludeAddressByte.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroIncludeTimeStamp) = True Then chkReportRS232TxZenritroIncludeTimeStamp.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxZenritroAsciiFormat) = True Then chkReportRS232TxZenritroAsciiFormat.ForeColor = Color.Red
 
-        If blnChanged(CheckData.ReportRS232TxPoll) = True Then lblReportRS232TxPoll.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportSMSTx) = True Then lblReportSMSTx.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportRS232TxPoll) = True Then lblReportRS232TxPoll.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTx) = True Then lblReportSMSTx.ForeColor = Color.Red
 
-        If blnChanged(CheckData.ReportSMSTxZenritroHeader) = True Then lblReportSMSTxZenritro.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroHeader) = True Then lblReportSMSTxZenritro.ForeColor = Color.Red
         ' The SMS Zenritro label turns red when the account byte, time stamp or text option has
         ' changed.
-        If blnChanged(CheckData.ReportSMSTxZenritroIncludeAccountByte) = True Or blnChanged(CheckData.ReportSMSTxZenritroIncludeTimeStamp) = True Or blnChanged(CheckData.ReportSMSTxZenritroIncludeText) = True Then lblReportSMSTxZenritro.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportSMSTxZenritroIncludeAccountByte) = True Then chkReportSMSTxZenritroIncludeAccountByte.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportSMSTxZenritroIncludeTimeStamp) = True Then chkReportSMSTxZenritroIncludeTimeStamp.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportSMSTxZenritroIncludeZenritroProtocolString) = True Then chkReportSMSTxZenritroIncludeZenritroProtocolString.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportSMSTxZenritroIncludeText) = True Then chkReportSMSTxZenritroIncludeText.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeAccountByte) = True Or blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeTimeStamp) = True Or blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeText) = True Then lblReportSMSTxZenritro.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeAccountByte) = True Then chkReportSMSTxZenritroIncludeAccountByte.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeTimeStamp) = True Then chkReportSMSTxZenritroIncludeTimeStamp.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeZenritroProtocolString) = True Then chkReportSMSTxZenritroIncludeZenritroProtocolString.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxZenritroIncludeText) = True Then chkReportSMSTxZenritroIncludeText.ForeColor = Color.Red
 
 
-        If blnChanged(CheckData.ReportSMSTxPoll) = True Then lblReportSMSTxPoll.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportSMSResponse) = True Then lblReportSMSResponse.ForeColor = Color.Red
-        If blnChanged(CheckData.ReportCSVIPAuthentication) = True Then lblReportCSVIPAuthentication.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSTxPoll) = True Then lblReportSMSTxPoll.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportSMSResponse) = True Then lblReportSMSResponse.ForeColor = Color.Red
+        If blnChanged(clsMediMinder4G.ProductOption.ReportCSVIPAuthentication) = True Then lblReportCSVIPAuthentication.ForeColor = Color.Red
 
     End Sub
 

@@ -209,17 +209,17 @@ Public Class pageMediMinder4GSystem
 
         ' The array is indexed by the field enum. Labels are only ever set to red here; nothing on
         ' this page turns them back.
-        If strData(Fields.PageMediMinder4G.SystemLightDim) Then lblSystemLightDim.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemListenPin) Then lblSystemListenPin.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemMicrophoneSensitivity) Then lblSystemMicrophoneSensitivity.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemSpeakerVolume) Then lblSystemSpeakerVolume.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemLineBalance) Then lblSystemLineBalance.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemRS232BaudRate) Then lblSystemRS232BaudRate.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemReportPreTime) Then lblSystemReportPreTime.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemReportToneTime) Then lblSystemReportToneTime.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemReportQuiteTime) Then lblSystemReportQuiteTime.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemReportBetweenTime) Then lblSystemReportBetweenTime.ForeColor = Color.Red
-        If strData(Fields.PageMediMinder4G.SystemRadioRepeater) Then lblSystemRadioRepeater.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemLightDim) Then lblSystemLightDim.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemListenPin) Then lblSystemListenPin.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemMicrophoneSensitivity) Then lblSystemMicrophoneSensitivity.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemSpeakerVolume) Then lblSystemSpeakerVolume.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemLineBalance) Then lblSystemLineBalance.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemRS232BaudRate) Then lblSystemRS232BaudRate.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemReportPreTime) Then lblSystemReportPreTime.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemReportToneTime) Then lblSystemReportToneTime.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemReportQuiteTime) Then lblSystemReportQuiteTime.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemReportBetweenTime) Then lblSystemReportBetweenTime.ForeColor = Color.Red
+        If strData(clsMediMinder4G.ProductOption.SystemRadioRepeater) Then lblSystemRadioRepeater.ForeColor = Color.Red
     End Sub
 
     ''' <summary>

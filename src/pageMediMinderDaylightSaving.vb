@@ -149,31 +149,31 @@ Public Class pageMediMinderDaylightSaving
         Dim coloRed As Color = Color.Red
 
         Dim blnChanged() As Boolean
-        ' The array is indexed by OptionsEnum. Labels are only ever turned red here and never set
+        ' The array is indexed by ProductOption. Labels are only ever turned red here and never set
         ' back.
         blnChanged = CheckData.OptionsChanged
 
-        If blnChanged(clsMediMinder.OptionsEnum.DaylightSavingBeginOrdinal) Then
+        If blnChanged(clsMediMinder.ProductOption.DaylightSavingBeginOrdinal) Then
             lblDLSBeginOrdinal.ForeColor = coloRed
         End If
 
-        If blnChanged(clsMediMinder.OptionsEnum.DaylightSavingEndOrdinal) Then
+        If blnChanged(clsMediMinder.ProductOption.DaylightSavingEndOrdinal) Then
             lblDLSEndOrdinal.ForeColor = coloRed
         End If
 
-        If blnChanged(clsMediMinder.OptionsEnum.DaylightSavingBeginDay) Then
+        If blnChanged(clsMediMinder.ProductOption.DaylightSavingBeginDay) Then
             lblDLSBeginDay.ForeColor = coloRed
         End If
 
-        If blnChanged(clsMediMinder.OptionsEnum.DaylightSavingEndDay) Then
+        If blnChanged(clsMediMinder.ProductOption.DaylightSavingEndDay) Then
             lblDLSEndDay.ForeColor = coloRed
         End If
 
-        If blnChanged(clsMediMinder.OptionsEnum.DaylightSavingBeginMonth) Then
+        If blnChanged(clsMediMinder.ProductOption.DaylightSavingBeginMonth) Then
             lblDLSBeginMonth.ForeColor = coloRed
         End If
 
-        If blnChanged(clsMediMinder.OptionsEnum.DaylightSavingEndMonth) Then
+        If blnChanged(clsMediMinder.ProductOption.DaylightSavingEndMonth) Then
             lblDLSEndMonth.ForeColor = coloRed
         End If
     End Sub

@@ -85,7 +85,9 @@ Public Class pageMediMinderTime
     End Sub
 
     Private Sub DisplaySeletedDateTime(ByVal dateSelectedDate As Date)
-        MonthCalendar1.SetDate(dateSelectedDate)
+        ' Mono's SetDate raises DateChanged even for the date already shown, whose handler calls
+        ' back here; only a new date is set.
+        If MonthCalendar1.SelectionStart.Date <> dateSelectedDate.Date Then MonthCalendar1.SetDate(dateSelectedDate)
         DateTimePicker1.Value = dateSelectedDate
         txtSelectedDateTime.Text = dateSelectedDate.ToString("dddd, d MMMM yyy h:mm:ss tt")
     End Sub

@@ -225,19 +225,19 @@ Public Class pageMediMinderTimers
         ' to its normal colour.
         Dim blnAlteredItems() As Boolean = CheckData.OptionsChanged
         'Timers Page
-        If blnAlteredItems(OptionsEnum.TimersSystemCall1Day) Then lblTimersSystemCallTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersSystemCall1Hour) Then lblTimersSystemCallTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersSystemCall1Minute) Then lblTimersSystemCallTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersTestCall1Day) Then lblTimersTestCallTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersTestCall1Hour) Then lblTimersTestCallTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersTestCall1Minute) Then lblTimersTestCallTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersOverdue1Day) Then lblTimersOverdueTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersOverdue1Hour) Then lblTimersOverdueTime.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersOverdue1Minute) Then lblTimersOverdueTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersSystemCall1Day) Then lblTimersSystemCallTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersSystemCall1Hour) Then lblTimersSystemCallTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersSystemCall1Minute) Then lblTimersSystemCallTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersTestCall1Day) Then lblTimersTestCallTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersTestCall1Hour) Then lblTimersTestCallTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersTestCall1Minute) Then lblTimersTestCallTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersOverdue1Day) Then lblTimersOverdueTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersOverdue1Hour) Then lblTimersOverdueTime.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersOverdue1Minute) Then lblTimersOverdueTime.ForeColor = Color.Red
 
-        If blnAlteredItems(OptionsEnum.TimersSystemCallInterval) Then lblTimersSystemCallInterval.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersSystemCallRepeat) Then lblTimersSystemCallRepeat.ForeColor = Color.Red
-        If blnAlteredItems(OptionsEnum.TimersSystemCallAwayMode) Then lblTimersSystemCallAwayMode.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersSystemCallInterval) Then lblTimersSystemCallInterval.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersSystemCallRepeat) Then lblTimersSystemCallRepeat.ForeColor = Color.Red
+        If blnAlteredItems(clsMediMinder.ProductOption.TimersSystemCallAwayMode) Then lblTimersSystemCallAwayMode.ForeColor = Color.Red
     End Sub
 
     Private Sub EnterTextBoxToBeValidated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTimersSystemCallInterval.Enter, txtTimersSystemCallRepeat.Enter

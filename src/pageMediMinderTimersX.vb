@@ -137,9 +137,9 @@ Public Class pageMediMinderTimersX
         If changes(MideRex.clsMediMinder.ProductOption.TimersTestCall1Minute) Then lblTimersTestCallTime.ForeColor = Drawing.Color.Red
 
 
-        If changes(MideRex.clsMediMinder.ProductOption.TimersOverdueDay) Then lblTimersOverdueTime.ForeColor = Drawing.Color.Red
-        If changes(MideRex.clsMediMinder.ProductOption.TimersOverdueHour) Then lblTimersOverdueTime.ForeColor = Drawing.Color.Red
-        If changes(MideRex.clsMediMinder.ProductOption.TimersOverdueMinute) Then lblTimersOverdueTime.ForeColor = Drawing.Color.Red
+        If changes(MideRex.clsMediMinder.ProductOption.TimersOverdue1Day) Then lblTimersOverdueTime.ForeColor = Drawing.Color.Red
+        If changes(MideRex.clsMediMinder.ProductOption.TimersOverdue1Hour) Then lblTimersOverdueTime.ForeColor = Drawing.Color.Red
+        If changes(MideRex.clsMediMinder.ProductOption.TimersOverdue1Minute) Then lblTimersOverdueTime.ForeColor = Drawing.Color.Red
 
         If changes(MideRex.clsMediMinder.ProductOption.TimersSystemCallInterval) Then lblTimersSystemCallInterval.ForeColor = Drawing.Color.Red
         If changes(MideRex.clsMediMinder.ProductOption.TimersSystemCallRepeat) Then lblTimersSystemCallRepeat.ForeColor = Drawing.Color.Red

@@ -201,29 +201,29 @@ Public Class pageMedicalAlarmV4Phone
         ' Check for Changes
 
         Dim blnArr() As Boolean
-        ' Indexed by OptionV4 members. A True entry marks a value that changed since the last
-        ' read.
+        ' Indexed by clsMedicalAlarmV4.ProductOption members. A True entry marks a value that changed
+        ' since the last read.
         blnArr = CheckData.OptionsChanged
 
-        If blnArr(OptionV4.ClientAccountNumber) = True Then lblClientAccountNumber.ForeColor = Color.Red
-        If blnArr(OptionV4.PhoneNumber1) = True Then lblPhoneNumber1.ForeColor = Color.Red
-        If blnArr(OptionV4.PhoneNumber2) = True Then lblPhoneNumber2.ForeColor = Color.Red
-        If blnArr(OptionV4.PhoneNumber3) = True Then lblPhoneNumber3.ForeColor = Color.Red
-        If blnArr(OptionV4.PhoneNumber4) = True Then lblPhoneNumber4.ForeColor = Color.Red
-        If blnArr(OptionV4.PhoneNumber5) = True Then lblPhoneNumber5.ForeColor = Color.Red
-        If blnArr(OptionV4.PhoneNumber6) = True Then lblPhoneNumber6.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ClientAccountNumber) = True Then lblClientAccountNumber.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.PhoneNumber1) = True Then lblPhoneNumber1.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.PhoneNumber2) = True Then lblPhoneNumber2.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.PhoneNumber3) = True Then lblPhoneNumber3.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.PhoneNumber4) = True Then lblPhoneNumber4.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.PhoneNumber5) = True Then lblPhoneNumber5.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.PhoneNumber6) = True Then lblPhoneNumber6.ForeColor = Color.Red
 
-        If blnArr(OptionV4.ReportPrimaryPhoneStartHour) = True Then lblReportPrimaryPhoneStartHour.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportPrimaryPhoneStopHour) = True Then lblReportPrimaryPhoneStopHour.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportSecondaryPhoneStartHour) = True Then lblReportSecondaryPhoneStartHour.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportSecondaryPhoneStopHour) = True Then lblReportSecondaryPhoneStopHour.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportPrimaryPhoneStartHour) = True Then lblReportPrimaryPhoneStartHour.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportPrimaryPhoneStopHour) = True Then lblReportPrimaryPhoneStopHour.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportSecondaryPhoneStartHour) = True Then lblReportSecondaryPhoneStartHour.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportSecondaryPhoneStopHour) = True Then lblReportSecondaryPhoneStopHour.ForeColor = Color.Red
 
-        If blnArr(OptionV4.ReportManualTest) = True Then lblReportManualTest.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportAutoTest) = True Then lblReportAutoTest.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportMainsFailDelay) = True Then lblReportMainsFailDelay.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportMainsFailRepeat) = True Then lblReportMainsFailRepeat.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportLowBatteryMainUnit) = True Then lblReportLowBatteryMainUnit.ForeColor = Color.Red
-        If blnArr(OptionV4.ReportLowBatteryDetectors) = True Then lblReportLowBatteryDetector.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportManualTest) = True Then lblReportManualTest.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportAutoTest) = True Then lblReportAutoTest.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportMainsFailDelay) = True Then lblReportMainsFailDelay.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportMainsFailRepeat) = True Then lblReportMainsFailRepeat.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportLowBatteryMainUnit) = True Then lblReportLowBatteryMainUnit.ForeColor = Color.Red
+        If blnArr(clsMedicalAlarmV4.ProductOption.ReportLowBatteryDetectors) = True Then lblReportLowBatteryDetector.ForeColor = Color.Red
 
     End Sub
 

@@ -6,13 +6,13 @@
 ''' </summary>
 Public Class pageMedicalAlarmV4Timers
     '*************************************************
-    Const PageTable As String = "tblMedicalAlarmV4Timers"     'Change this to set which DB table is affected
+    Protected Const PageTable As String = "tblMedicalAlarmV4Timers"     'Change this to set which DB table is affected
     '**************************************************
-    Dim blnDataChanged As Boolean                     'Records if the data has changed
+    Protected blnDataChanged As Boolean                     'Records if the data has changed
     ''' <summary>
     ''' Set in Load. RefreshFormData does nothing while this is False.
     ''' </summary>
-    Dim blnFormLoaded As Boolean
+    Protected blnFormLoaded As Boolean
     ''' <summary>
     ''' Text of the interval or repeat box as it was on entry, handed to ValidateNumber.
     ''' </summary>
@@ -47,7 +47,7 @@ Public Class pageMedicalAlarmV4Timers
     ''' objects. Items.AddRange appends, so running this a second time would list every choice
     ''' twice.
     ''' </summary>
-    Private Sub FillComboBoxes()
+    Protected Overridable Sub FillComboBoxes()
         Dim optionsDayList(), optionsHourList(), optionsMinuteList() As Object
         optionsDayList = clsMedicalAlarmV4.getOptionSelections(clsMedicalAlarmV4.ProductOption.TimersSystemCall1Day, cCustomer.ProductModel)
 
@@ -101,7 +101,7 @@ Public Class pageMedicalAlarmV4Timers
         cboTimersPillReminder4Minute.Items.AddRange(optionsMinuteList)
     End Sub
 
-    Public Sub RefreshFormData()
+    Public Overridable Sub RefreshFormData()
         ' Calls made before the Load event do nothing, since the lists are not filled until then.
         If blnFormLoaded Then
             Dim objDT As New DataTable
@@ -178,7 +178,7 @@ Public Class pageMedicalAlarmV4Timers
     ''' current customer. Each combo must have a selected item. Otherwise SelectedItem is Nothing
     ''' and reading Value from it throws before any SQL runs.
     ''' </summary>
-    Private Sub UpdateDatabase()
+    Protected Overridable Sub UpdateDatabase()
         Dim strSQL As String
         Dim intInterval, intRepeat As Integer
 
@@ -246,7 +246,7 @@ Public Class pageMedicalAlarmV4Timers
     ''' from Load, so a later RefreshFormData does not update the colours. The array is indexed by
     ''' ProductOption values and must reach the largest one used below.
     ''' </summary>
-    Private Sub CheckChanges()
+    Protected Overridable Sub CheckChanges()
         Dim blnDefaults() As Boolean
         blnDefaults = CheckData.OptionsChanged
 

@@ -345,62 +345,62 @@ Public Class pageMelnoLixMediV1Main
 
         Dim blnOptionsChanged() As Boolean = CheckData.OptionsChanged
 
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_INPUT1) = True Then lblInput1.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_INPUT2) = True Then lblInput2.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_INPUT3) = True Then lblInput3.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_INPUT4) = True Then lblInput4.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_OUTPUT1) = True Then lblOutput1.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_OUTPUT2) = True Then lblOutput2.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_OUTPUT3) = True Then lblOutput3.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Input1) = True Then lblInput1.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Input2) = True Then lblInput2.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Input3) = True Then lblInput3.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Input4) = True Then lblInput4.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Output1) = True Then lblOutput1.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Output2) = True Then lblOutput2.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.Output3) = True Then lblOutput3.ForeColor = Color.Red
 
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PHONE1) = True Then lblPhoneNumber1.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PHONE2) = True Then lblPhoneNumber2.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PHONE3) = True Then lblPhoneNumber3.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PHONE4) = True Then lblPhoneNumber4.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PhoneNumber1) = True Then lblPhoneNumber1.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PhoneNumber2) = True Then lblPhoneNumber2.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PhoneNumber3) = True Then lblPhoneNumber3.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PhoneNumber4) = True Then lblPhoneNumber4.ForeColor = Color.Red
 
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCLIENTACCOUNTNUMBER) = True Then lblPrefClientAccountNumber.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFEXITTIME) = True Then lblPrefExitTime.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFPREALARMTIME) = True Then lblPrefPreAlarmTime.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFSUPERVISION) = True Then lblPrefSupervision.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFOVERDUETIMER) = True Then lblPrefOverDueTimer.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFINACTIVITYTIMER) = True Then lblPrefInactivityTimer.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFANSWERCALL) = True Then lblPrefAnswerCall.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFRINGSDETECTED) = True Then lblPrefRingsDetected.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCOUNTRY) = True Then lblPrefCountry.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFPHONEOPTION) = True Then lblPrefPhoneOption.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFUPDOWNLOAD) = True Then lblPrefUpDownload.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCANCELBUTTON) = True Then chkPrefCancelButton.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFLOCKOUT) = True Then chkPrefLockout.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFQUIET) = True Then chkPrefQuiet.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFPABXTONES) = True Then chkPrefPABXTones.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFINACTIVITYRESTORE) = True Then chkPrefInactivityRestore.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK1) = True Then chkPrefCallbackC1.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK2) = True Then chkPrefCallbackC2.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK3) = True Then chkPrefCallbackC3.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK4) = True Then chkPrefCallbackC4.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK5) = True Then chkPrefCallbackC5.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK6) = True Then chkPrefCallbackC6.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK7) = True Then chkPrefCallbackC7.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_PREFCALLBACK8) = True Then chkPrefCallbackC8.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefClientAccountNumber) = True Then lblPrefClientAccountNumber.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefExitTime) = True Then lblPrefExitTime.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefPreAlarmTime) = True Then lblPrefPreAlarmTime.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefSupervision) = True Then lblPrefSupervision.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefOverDueTimer) = True Then lblPrefOverDueTimer.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefInactivityTimer) = True Then lblPrefInactivityTimer.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefAnswerCall) = True Then lblPrefAnswerCall.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefRingsDetected) = True Then lblPrefRingsDetected.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCountry) = True Then lblPrefCountry.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefPhoneOption) = True Then lblPrefPhoneOption.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefUpDownload) = True Then lblPrefUpDownload.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCancelButton) = True Then chkPrefCancelButton.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefLockout) = True Then chkPrefLockout.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefQuiet) = True Then chkPrefQuiet.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefPABXTones) = True Then chkPrefPABXTones.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefInactivityRestore) = True Then chkPrefInactivityRestore.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC1) = True Then chkPrefCallbackC1.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC2) = True Then chkPrefCallbackC2.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC3) = True Then chkPrefCallbackC3.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC4) = True Then chkPrefCallbackC4.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC5) = True Then chkPrefCallbackC5.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC6) = True Then chkPrefCallbackC6.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC7) = True Then chkPrefCallbackC7.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.PrefCallbackC8) = True Then chkPrefCallbackC8.ForeColor = Color.Red
 
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTMAINHELP) = True Then lblReportMainHelp.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTNEXTTESTCALLTIME) = True Then lblReportNextTestCallTime.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTTESTCALLTIME) = True Then lblReportTestCallTime.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTMAINSFAIL) = True Then lblReportMainsFail.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTLOWBATTERY) = True Then lblReportLowBattery.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTCALLSEND) = True Then chkReportCallSend.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTRESTORE) = True Then chkReportRestores.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTOPENCLOSE) = True Then chkReportOpenClose.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_REPORTLOWBATTERYDAILY) = True Then chkReportLowBatteryDaily.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportMainHelp) = True Then lblReportMainHelp.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportNextTestCallTime) = True Then lblReportNextTestCallTime.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportTestCallTime) = True Then lblReportTestCallTime.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportMainsFail) = True Then lblReportMainsFail.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportLowBattery) = True Then lblReportLowBattery.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportCallSend) = True Then chkReportCallSend.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportRestores) = True Then chkReportRestores.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportOpenClose) = True Then chkReportOpenClose.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.ReportLowBatteryDaily) = True Then chkReportLowBatteryDaily.ForeColor = Color.Red
 
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMVOICEMESSAGESTARTTIME) = True Then lblSystemVoiceMessageStartTime.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMVOICEMESSAGEFREQUENCY) = True Then lblSystemVoiceMessageFrequency.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMLIGHTBRIGHTNESS) = True Then lblSystemLightBrightness.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMENABLELISTEN) = True Then chkSystemEnableListen.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMCICROPHONESENSITIVITY) = True Then lblSystemMicrophoneSensitivity.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMSPEAKERVOLUME) = True Then lblSystemSpeakerVolume.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMLINEBALANCEATTENUATION) = True Then lblSystemLineBalanceAttenuation.ForeColor = Color.Red
-        If blnOptionsChanged(CheckData.E_OPTIONS.OP_SYSTEMLINETONEOUTPUTLEVEL) = True Then lblSystemLineToneOutputLevel.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemVoiceMessageStartTime) = True Then lblSystemVoiceMessageStartTime.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemVoiceMessageFrequency) = True Then lblSystemVoiceMessageFrequency.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemLightBrightness) = True Then lblSystemLightBrightness.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemEnableListen) = True Then chkSystemEnableListen.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemMicrophoneSensitivity) = True Then lblSystemMicrophoneSensitivity.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemSpeakerVolume) = True Then lblSystemSpeakerVolume.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemLineBalanceAttenuation) = True Then lblSystemLineBalanceAttenuation.ForeColor = Color.Red
+        If blnOptionsChanged(clsMelnoLixMediV1.ProductOption.SystemLineToneOutputLevel) = True Then lblSystemLineToneOutputLevel.ForeColor = Color.Red
 
     End Sub
 

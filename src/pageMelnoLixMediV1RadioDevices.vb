@@ -108,7 +108,7 @@ Public Class pageMelnoLixMediV1RadioDevices
         Dim Dtr() As Object
 
         ' Load all data
-        If Globals.cCustomer.ProductModel = LorroTix.ProductModels.ZensavioMedicalAlarmContactIDV4 Then
+        If Globals.cCustomer.ProductModel = LorroTix.ProductModels.MelnoLixSecurityAlarm Then
 
             ' Medical Alarm
             Key = New Object(8) {}
@@ -332,41 +332,41 @@ Public Class pageMelnoLixMediV1RadioDevices
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         Dim blnChanged() As Boolean = CheckData.OptionsChanged
 
-        If blnChanged(PageTitleOptions.RadioKey1IDCode) Then lblRadioKey1IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey2IDCode) Then lblRadioKey2IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey3IDCode) Then lblRadioKey3IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey4IDCode) Then lblRadioKey4IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey5IDCode) Then lblRadioKey5IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey6IDCode) Then lblRadioKey6IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey7IDCode) Then lblRadioKey7IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey8IDCode) Then lblRadioKey8IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey1IDCode) Then lblRadioKey1IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey2IDCode) Then lblRadioKey2IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey3IDCode) Then lblRadioKey3IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey4IDCode) Then lblRadioKey4IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey5IDCode) Then lblRadioKey5IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey6IDCode) Then lblRadioKey6IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey7IDCode) Then lblRadioKey7IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey8IDCode) Then lblRadioKey8IDCode.ForeColor = Color.Red
 
-        If blnChanged(PageTitleOptions.RadioKey1Option) Then lblRadioKey1Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey2Option) Then lblRadioKey2Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey3Option) Then lblRadioKey3Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey4Option) Then lblRadioKey4Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey5Option) Then lblRadioKey5Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey6Option) Then lblRadioKey6Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey7Option) Then lblRadioKey7Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioKey8Option) Then lblRadioKey8Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey1Option) Then lblRadioKey1Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey2Option) Then lblRadioKey2Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey3Option) Then lblRadioKey3Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey4Option) Then lblRadioKey4Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey5Option) Then lblRadioKey5Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey6Option) Then lblRadioKey6Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey7Option) Then lblRadioKey7Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioKey8Option) Then lblRadioKey8Option.ForeColor = Color.Red
 
-        If blnChanged(PageTitleOptions.RadioDetector1IDCode) Then lblRadioDetector1IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector2IDCode) Then lblRadioDetector2IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector3IDCode) Then lblRadioDetector3IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector4IDCode) Then lblRadioDetector4IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector5IDCode) Then lblRadioDetector5IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector6IDCode) Then lblRadioDetector6IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector7IDCode) Then lblRadioDetector7IDCode.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector8IDCode) Then lblRadioDetector8IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector1IDCode) Then lblRadioDetector1IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector2IDCode) Then lblRadioDetector2IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector3IDCode) Then lblRadioDetector3IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector4IDCode) Then lblRadioDetector4IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector5IDCode) Then lblRadioDetector5IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector6IDCode) Then lblRadioDetector6IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector7IDCode) Then lblRadioDetector7IDCode.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector8IDCode) Then lblRadioDetector8IDCode.ForeColor = Color.Red
 
-        If blnChanged(PageTitleOptions.RadioDetector1Option) Then lblRadioDetector1Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector2Option) Then lblRadioDetector2Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector3Option) Then lblRadioDetector3Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector4Option) Then lblRadioDetector4Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector5Option) Then lblRadioDetector5Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector6Option) Then lblRadioDetector6Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector7Option) Then lblRadioDetector7Option.ForeColor = Color.Red
-        If blnChanged(PageTitleOptions.RadioDetector8Option) Then lblRadioDetector8Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector1Option) Then lblRadioDetector1Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector2Option) Then lblRadioDetector2Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector3Option) Then lblRadioDetector3Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector4Option) Then lblRadioDetector4Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector5Option) Then lblRadioDetector5Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector6Option) Then lblRadioDetector6Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector7Option) Then lblRadioDetector7Option.ForeColor = Color.Red
+        If blnChanged(clsMelnoLixMediV1.ProductOption.RadioDetector8Option) Then lblRadioDetector8Option.ForeColor = Color.Red
 
         ' --------------------------------------------------------------------------------------------
 

@@ -340,9 +340,9 @@ Public Class pageUDLoad
     Private Sub CommenceZenritroCommsFunction(ByVal intTransmitDelay As Integer)
         DebugFileCommenceFunction(cCustomer.UDLFunction)
 
-        ' The polled events function gets its step list from the product. Every other function
+        ' A product that built its own step list asks with CommsFunctionList. Every other function
         ' builds one from UDLFunction.
-        If UDLFunction = clsCustomer.ZenritroCommsFunctions.ReceiveEventsFromProductPolled Then
+        If UDLFunction = clsCustomer.ZenritroCommsFunctions.CommsFunctionList Then
             UDLCommsFunctionList = CType(oProduct.getValue(ILorroTix.ValueTypes.UDLCommsFunctionList, Nothing), List(Of UDLCommsFunction))
         Else
             CreateUDLCommsFunctionList(UDLFunction)
@@ -868,7 +868,7 @@ Public Class pageUDLoad
                     End If
                 End If
             Else
-                If cCustomer.ProductModel = clsCustomer.ProductModels.Unknown Then
+                If cCustomer.ProductModel = LorroTix.ProductModels.Unknown Then
                     MessageBox.Show(Me, "Product has not been enabled to work with this software.", "Incompatible Product", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
                     MessageBox.Show(Me, "The product does not correspond with the database.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -922,7 +922,7 @@ Public Class pageUDLoad
 
             intPanelType = ReceivedPacket.PanelType
             Select Case intPanelType
-                Case clsPacket.ProductIDs.Gemini, clsPacket.ProductIDs.Pimento, clsPacket.ProductIDs.Cumin
+                Case LorroTix.ProductModels.ZensavioMediMinderAdemco, LorroTix.ProductModels.ZensavioMediMinderContactID, LorroTix.ProductModels.ZensavioMediMinderBritishDTMF
                     If ReceivedPacket.PanelVersion = 22 Then ' V2.2
                         If ReceivedPacket.DataBaseVersionMSB < 3 Then
                             ' ver3.0 was the first database that worked with version 3 of zensavio
