@@ -72,6 +72,13 @@ Module clsDatabase
         Return ExecuteSQLStatements(New List(Of String)({SQLStatement}), Nothing)
     End Function
 
+    ''' <summary>
+    ''' Runs one statement with its ? placeholders bound, by position, to the values.
+    ''' </summary>
+    Friend Function ExecuteSQLUpdateStatement(SQLStatement As String, ParamArray ParameterValues() As Object) As Boolean
+        Return ExecuteSQLStatements(New List(Of String)({SQLStatement}), New List(Of Object())({ParameterValues}))
+    End Function
+
     Friend Function ExecuteSQLUpdateStatement(SQLStatements As List(Of String)) As Boolean
         Return ExecuteSQLStatements(SQLStatements, Nothing)
     End Function

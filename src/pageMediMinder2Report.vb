@@ -239,7 +239,7 @@ Public Class pageMediMinder2Report
         sqlUpdate.Append("ReportSMSTxPoll = " & Val(txtReportSMSTxPoll.Text).ToString & ", ")
         If cboReportSMSResponse.SelectedValue IsNot Nothing Then sqlUpdate.Append("ReportSMSResponse = " & cboReportSMSResponse.SelectedValue.ToString & ", ")
         If cboReportCSVIPAuthentication.SelectedValue IsNot Nothing Then sqlUpdate.Append("ReportCSVIPAuthentication = " & cboReportCSVIPAuthentication.SelectedValue.ToString & ", ")
-        sqlUpdate.Append("ReportCameraSnapShotURL = '" & txtReportCameraSnapShotURL.Text.Replace("'", "''") & "', ")
+        sqlUpdate.Append("ReportCameraSnapShotURL = ?, ")
 
         ' ReportMainsFailDelay is appended unconditionally, so the builder always ends in ", " and
         ' removing two characters stays in range.
@@ -247,7 +247,7 @@ Public Class pageMediMinder2Report
         sqlUpdate.Append(" WHERE CustomerID = " & cCustomer.CustomerID.ToString)
 
         ' Only a False return is reported; the page values are left as typed.
-        If clsDatabase.ExecuteSQLUpdateStatement(sqlUpdate.ToString) = False Then
+        If clsDatabase.ExecuteSQLUpdateStatement(sqlUpdate.ToString, txtReportCameraSnapShotURL.Text) = False Then
             MsgBox("Update Failed.", 0 + 16, "Update")      'Message type error.
         End If
     End Sub

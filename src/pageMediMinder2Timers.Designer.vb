@@ -229,7 +229,6 @@ Partial Class pageMediMinder2Timers
         'cboTimersSystemCallAwayMode
         '
         Me.cboTimersSystemCallAwayMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboTimersSystemCallAwayMode.ItemHeight = 13
         Me.cboTimersSystemCallAwayMode.Location = New System.Drawing.Point(128, 208)
         Me.cboTimersSystemCallAwayMode.MaxDropDownItems = 22
         Me.cboTimersSystemCallAwayMode.Name = "cboTimersSystemCallAwayMode"

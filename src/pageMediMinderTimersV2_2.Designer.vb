@@ -145,7 +145,6 @@ Partial Class pageMediMinderTimersV2_2
         'cboTimersSystemCallAwayMode
         '
         Me.cboTimersSystemCallAwayMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboTimersSystemCallAwayMode.ItemHeight = 13
         Me.cboTimersSystemCallAwayMode.Location = New System.Drawing.Point(110, 208)
         Me.cboTimersSystemCallAwayMode.MaxDropDownItems = 22
         Me.cboTimersSystemCallAwayMode.Name = "cboTimersSystemCallAwayMode"

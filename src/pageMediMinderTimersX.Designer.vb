@@ -97,7 +97,6 @@ Partial Class pageMediMinderTimersX
         'cboTimersSystemCallAwayMode
         '
         Me.cboTimersSystemCallAwayMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboTimersSystemCallAwayMode.ItemHeight = 13
         Me.cboTimersSystemCallAwayMode.Location = New System.Drawing.Point(124, 125)
         Me.cboTimersSystemCallAwayMode.MaxDropDownItems = 22
         Me.cboTimersSystemCallAwayMode.Name = "cboTimersSystemCallAwayMode"
