@@ -35,27 +35,6 @@ Public Class ClientsTests
         ctl.GetType().GetMethod(onEventName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, New Object() {e})
     End Sub
 
-    ''' <summary>
-    ''' Clicks the button with this text on the next modal dialog, once it is shown.
-    ''' </summary>
-    Private Sub AnswerNextDialog(buttonText As String)
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If frm.Modal Then
-                                         For Each btn As Button In frm.Controls.OfType(Of Button)()
-                                             If btn.Text.Replace("&", "") = buttonText Then
-                                                 tmr.Dispose()
-                                                 btn.PerformClick()
-                                                 Exit Sub
-                                             End If
-                                         Next
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
-
     Private Function ReadTable(strSQL As String) As DataTable
         Dim dtb As New DataTable
         clsDatabase.FillDataTable(dtb, strSQL)
@@ -171,12 +150,14 @@ Public Class ClientsTests
         Dim page = ShowPage()
         page.cboClient.SelectedValue = cust.CustomerID
 
-        AnswerNextDialog("No")
-        page.cmdDeleteClient_Click(Nothing, EventArgs.Empty)
+        Using New Dialogs("No")
+            page.cmdDeleteClient_Click(Nothing, EventArgs.Empty)
+        End Using
         Assert.Equal(2, page.cboClient.Items.Count)
 
-        AnswerNextDialog("Yes")
-        page.cmdDeleteClient_Click(Nothing, EventArgs.Empty)
+        Using New Dialogs("Yes")
+            page.cmdDeleteClient_Click(Nothing, EventArgs.Empty)
+        End Using
         Assert.Equal("1 of 1", page.lblNavLocation.Text)
         Assert.Equal(1, ReadTable("SELECT CustomerID FROM tblCustomer").Rows.Count)
         Assert.Equal(0, ReadTable("SELECT CustomerID FROM tblMediCall").Rows.Count)
@@ -190,8 +171,9 @@ Public Class ClientsTests
         Dim page = ShowPage()
         Enter(page, page.txtAlarmPhone2, "0400")
 
-        AnswerNextDialog("Yes")
-        page.cmdDeleteClient_Click(Nothing, EventArgs.Empty)
+        Using New Dialogs("Yes")
+            page.cmdDeleteClient_Click(Nothing, EventArgs.Empty)
+        End Using
         Assert.Equal("No Records", page.lblNavLocation.Text)
         Assert.Equal("", page.txtAlarmPhone2.Text)
         Assert.Null(page.picProduct.Image)
@@ -234,21 +216,17 @@ Public Class ClientsTests
         owner.Show()
 
         Dim listed As String() = Nothing
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each frm In Application.OpenForms.OfType(Of frmDuplicateAccountNumber)()
-                                     tmr.Dispose()
-                                     listed = frm.lstClients.Items.Cast(Of String)().ToArray()
-                                     frm.Cancel.PerformClick()
-                                     Exit Sub
-                                 Next
-                             End Sub
-        tmr.Start()
-        Assert.True(CheckData.CheckDuplicateClientAccountNumber(owner, "1234"))
+        Using New Dialogs(Sub(frm)
+                              listed = CType(frm, frmDuplicateAccountNumber).lstClients.Items.Cast(Of String)().ToArray()
+                              CType(frm, frmDuplicateAccountNumber).Cancel.PerformClick()
+                          End Sub)
+            Assert.True(CheckData.CheckDuplicateClientAccountNumber(owner, "1234"))
+        End Using
         Assert.Equal({ReadTable("SELECT Client FROM tblCustomer ORDER BY CustomerID").Rows(0)(0).ToString}, listed)
 
-        AnswerNextDialog("OK")
-        Assert.False(CheckData.CheckDuplicateClientAccountNumber(owner, "1234"))
+        Using New Dialogs("OK")
+            Assert.False(CheckData.CheckDuplicateClientAccountNumber(owner, "1234"))
+        End Using
         owner.Dispose()
     End Sub
 

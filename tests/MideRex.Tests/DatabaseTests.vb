@@ -7,10 +7,8 @@ Imports System.Reflection
 ''' database jobs and the password, driven through frmMain as the program joins them.
 ''' </summary>
 Public Class DatabaseTests
-    Implements IDisposable
 
     Private ReadOnly LiveFile As String = clsDatabase.getDatabaseFileName()
-    Private ReadOnly Timers As New List(Of Timer)
 
     Public Sub New()
         ' Each test starts with no backups, so that the first one it makes is SLUDLoad.mdb001.
@@ -38,46 +36,11 @@ Public Class DatabaseTests
     End Function
 
     ''' <summary>
-    ''' Runs answer on the next modal dialog once it is shown, and keeps its text.
-    ''' </summary>
-    Private Function AnswerNextDialog(answer As Action(Of Form)) As List(Of String)
-        Dim Seen As New List(Of String)
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 ' The last one opened is the one waiting for an answer.
-                                 Dim frm As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                 If frm IsNot Nothing Then
-                                     tmr.Dispose()
-                                     Seen.Add(frm.Text & ": " & String.Join(" ", AllControls(frm).Select(Function(c) c.Text)))
-                                     answer(frm)
-                                 End If
-                             End Sub
-        tmr.Start()
-        Timers.Add(tmr)
-        Return Seen
-    End Function
-
-    ''' <summary>
-    ''' A dialog that never came leaves no answer behind for the next test.
-    ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Timers.ForEach(Sub(t) t.Dispose())
-    End Sub
-
-    Private Function AllControls(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
-    Private Sub ClickButton(frm As Form, buttonText As String)
-        AllControls(frm).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
-    End Sub
-
-    ''' <summary>
     ''' Answers a file dialog with this file name, as typed into its name box.
     ''' </summary>
     Private Sub ChooseFile(frm As Form, fileName As String, buttonText As String)
-        AllControls(frm).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-        ClickButton(frm, buttonText)
+        Dialogs.AllControls(frm).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+        Dialogs.ClickButton(frm, buttonText)
     End Sub
 
     <Fact>
@@ -115,8 +78,9 @@ Public Class DatabaseTests
         TestSupport.AddClient(LorroTix.ProductModels.MelnoLixMedicalAlarm, 10)
         Dim Main As frmMain = StartMainForm()
 
-        AnswerNextDialog(Sub(frm) ClickButton(frm, "Yes"))
-        Main.mnuFileNewDatabase.PerformClick()
+        Using New Dialogs("Yes")
+            Main.mnuFileNewDatabase.PerformClick()
+        End Using
         Main.Close()
 
         Assert.Single(ReadTable("SELECT * FROM tblCustomer", LiveFile & "001").Rows)
@@ -135,25 +99,15 @@ Public Class DatabaseTests
         Dim Main As frmMain = StartMainForm()
 
         ' Yes to replacing the database, the file, then OK to "imported".
-        AnswerNextDialog(Sub(frm)
-                             AnswerNextDialog(Sub(dlg)
-                                                  AnswerNextDialog(Sub(msg) ClickButton(msg, "OK"))
-                                                  ChooseFile(dlg, OlderFile, "Open")
-                                              End Sub)
-                             ClickButton(frm, "Yes")
-                         End Sub)
-        Main.mnuFileImportDatabase.PerformClick()
+        Using New Dialogs(Sub(frm) Dialogs.ClickButton(frm, "Yes"), Sub(dlg) ChooseFile(dlg, OlderFile, "Open"), Sub(msg) Dialogs.ClickButton(msg, "OK"))
+            Main.mnuFileImportDatabase.PerformClick()
+        End Using
         Assert.Equal(34, CInt(clsDatabase.ReadDatabaseField("tblConfig", "DatabaseVersion")))
         Assert.Equal("10", clsDatabase.ReadDatabaseField("tblCustomer", "ProductVersion").ToString)
 
-        AnswerNextDialog(Sub(frm)
-                             AnswerNextDialog(Sub(dlg)
-                                                  AnswerNextDialog(Sub(msg) ClickButton(msg, "OK"))
-                                                  ChooseFile(dlg, CurrentFile, "Open")
-                                              End Sub)
-                             ClickButton(frm, "Yes")
-                         End Sub)
-        Main.mnuFileImportDatabase.PerformClick()
+        Using New Dialogs(Sub(frm) Dialogs.ClickButton(frm, "Yes"), Sub(dlg) ChooseFile(dlg, CurrentFile, "Open"), Sub(msg) Dialogs.ClickButton(msg, "OK"))
+            Main.mnuFileImportDatabase.PerformClick()
+        End Using
         Main.Close()
 
         Assert.Equal(File.ReadAllBytes(CurrentFile), File.ReadAllBytes(LiveFile))
@@ -166,23 +120,19 @@ Public Class DatabaseTests
         File.Delete(CopyFile)
         TestSupport.AddClient(LorroTix.ProductModels.MelnoLixMedicalAlarm, 10)
         Dim Main As frmMain = StartMainForm()
-        Dim Messages As New List(Of String)
         Dim Template As Byte() = File.ReadAllBytes(clsDatabase.getDefaultDatabaseFileName())
 
         For Each Name As String In {LiveFile, clsDatabase.getDefaultDatabaseFileName()}
-            AnswerNextDialog(Sub(dlg)
-                                 ' The file exists: OK to replacing it, then OK to the refusal.
-                                 Messages = AnswerNextDialog(Sub(confirm)
-                                                                 Messages = AnswerNextDialog(Sub(msg) ClickButton(msg, "OK"))
-                                                                 ClickButton(confirm, "OK")
-                                                             End Sub)
-                                 ChooseFile(dlg, Name, "Save")
-                             End Sub)
-            Main.mnuFileSaveCopyOfDatabase.PerformClick()
-            Assert.Equal("Invalid file name: OK", Messages.Single())
+            ' The file exists: OK to replacing it, then OK to the refusal.
+            Using Messages As New Dialogs(Sub(dlg) ChooseFile(dlg, Name, "Save"), Sub(confirm) Dialogs.ClickButton(confirm, "OK"), Sub(msg) Dialogs.ClickButton(msg, "OK"))
+                Main.mnuFileSaveCopyOfDatabase.PerformClick()
+                Assert.Equal(3, Messages.Titles.Count)
+                Assert.Equal("Invalid file name", Messages.Titles(2))
+            End Using
         Next
-        AnswerNextDialog(Sub(dlg) ChooseFile(dlg, CopyFile, "Save"))
-        Main.mnuFileSaveCopyOfDatabase.PerformClick()
+        Using New Dialogs(Sub(dlg) ChooseFile(dlg, CopyFile, "Save"))
+            Main.mnuFileSaveCopyOfDatabase.PerformClick()
+        End Using
         Main.Close()
 
         Assert.Equal(File.ReadAllBytes(LiveFile), File.ReadAllBytes(CopyFile))
@@ -192,22 +142,24 @@ Public Class DatabaseTests
     <Fact>
     Public Sub HelpChangePassword_ThenAStartAsksForIt()
         Dim Main As frmMain = StartMainForm()
-        AnswerNextDialog(Sub(frm)
-                             AllControls(frm).First(Function(c) c.Name = "txtNewPassword").Text = "Secret"
-                             AllControls(frm).First(Function(c) c.Name = "txtConfirmNewPassword").Text = "Secret"
-                             ClickButton(frm, "OK")
-                         End Sub)
-        Main.mnuHelpChangePassword.PerformClick()
+        Using New Dialogs(Sub(frm)
+                              Dialogs.AllControls(frm).First(Function(c) c.Name = "txtNewPassword").Text = "Secret"
+                              Dialogs.AllControls(frm).First(Function(c) c.Name = "txtConfirmNewPassword").Text = "Secret"
+                              Dialogs.ClickButton(frm, "OK")
+                          End Sub)
+            Main.mnuHelpChangePassword.PerformClick()
+        End Using
         Main.Close()
         Assert.Equal("Secret", clsDatabase.ReadDatabaseField("tblConfig", "DatabasePassword").ToString)
 
         For Each Entry As String In {"secret", "Secret"}
-            Dim Asked As List(Of String) = AnswerNextDialog(Sub(frm)
-                                                                AllControls(frm).OfType(Of TextBox).Single().Text = Entry
-                                                                ClickButton(frm, "OK")
-                                                            End Sub)
-            Main = StartMainForm()
-            Assert.Equal("Password", Asked.Single().Split(":"c)(0))
+            Using Asked As New Dialogs(Sub(frm)
+                                           Dialogs.AllControls(frm).OfType(Of TextBox).Single().Text = Entry
+                                           Dialogs.ClickButton(frm, "OK")
+                                       End Sub)
+                Main = StartMainForm()
+                Assert.Equal("Password", Asked.Titles.Single())
+            End Using
             ' Only the right password opens the program.
             Assert.Equal(Entry = "Secret", Main.Visible AndAlso Not Main.IsDisposed)
             Main.Close()
@@ -227,9 +179,10 @@ Public Class DatabaseTests
             Form.txtCurrentPassword.Text = Entries(0)
             Form.txtNewPassword.Text = Entries(1)
             Form.txtConfirmNewPassword.Text = Entries(2)
-            Dim Seen As List(Of String) = AnswerNextDialog(Sub(msg) ClickButton(msg, "OK"))
-            Form.OK.PerformClick()
-            Refusals.AddRange(Seen)
+            Using Seen As New Dialogs("OK")
+                Form.OK.PerformClick()
+                Refusals.AddRange(Seen.Titles)
+            End Using
             Form.Close()
         Next
 

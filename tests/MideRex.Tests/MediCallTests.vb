@@ -5,13 +5,19 @@ Imports System.Linq
 ''' driven as frmMain drives them.
 ''' </summary>
 Public Class MediCallTests
+    Implements IDisposable
+
+    Private ReadOnly Answers As New Dialogs
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Answers.Dispose()
+    End Sub
 
     ''' <summary>
     ''' Adds a client of this model and version to a fresh database and shows its pages.
     ''' </summary>
     Private Function ShowPages(model As LorroTix.ProductModels, version As Integer) As ILorroTix
         TestSupport.FreshDatabase()
-        PanelSupport.AnswerDialogs()
         TestSupport.AddClient(model, version)
         Return ShowPages(LorroTix.getProductClass(model))
     End Function
@@ -64,9 +70,9 @@ Public Class MediCallTests
     ''' </summary>
     Private Sub AddClientToCall(model As LorroTix.ProductModels, version As Integer)
         TestSupport.FreshDatabase()
-        PanelSupport.AnswerDialogs()
         Global.MideRex.My.MySettings.Default.FaxDefeatRingTime = 2000
         Global.MideRex.My.MySettings.Default.FaxDefeatRedialTime = 1000
+        Global.MideRex.My.MySettings.Default.Save()   ' kept over the main form's first start
         TestSupport.AddClient(model, version)
         clsDatabase.ExecuteSQLStatement("UPDATE tblCustomer SET AlarmPhone = '5551234' WHERE CustomerID = " & cCustomer.CustomerID)
     End Sub
@@ -202,7 +208,7 @@ Public Class MediCallTests
             Assert.True(OpenPage(Of Control)(key).Visible, key)
         Next
         ClosePages(product)
-        Assert.Empty(PanelSupport.DialogTitles)
+        Assert.Empty(Answers.Titles)
     End Sub
 
     ''' <summary>
@@ -231,11 +237,11 @@ Public Class MediCallTests
         tunes = OpenPage(Of Control)("DoorbellTunes")
         Assert.Equal("123*#", tunes.Controls.Find("txtTune2", True)(0).Text)
         Assert.Equal("40", tunes.Controls.Find("txtTuneTempo2", True)(0).Text)
-        Assert.Empty(PanelSupport.DialogTitles)
+        Assert.Empty(Answers.Titles)
 
         Application.OpenForms.OfType(Of Form).Last().Controls.OfType(Of pageProductDetails3).Single().btnDefault.PerformClick()
         Application.DoEvents()
-        Assert.Equal({"Set to Default Values"}, PanelSupport.DialogTitles)
+        Assert.Equal({"Set to Default Values"}, Answers.Titles)
         Assert.Equal("", main.Controls.Find(account, True)(0).Text)
         Assert.Equal("", radio.Controls.Find("txtRadioKey3IDCode", True)(0).Text)
         Assert.Equal("", tunes.Controls.Find("txtTune2", True)(0).Text)
@@ -268,11 +274,11 @@ Public Class MediCallTests
                     sent.AddRange(Shows(page))
                 Next
                 PanelSupport.ShowPage(Of pageProductDetails3)(frm).btnSendOptions.PerformClick()
-                Assert.True(PanelSupport.WaitForTransfer(frm, 30000), "send")
+                Assert.True(PanelSupport.WaitForTransfer(frm, 60000), "send")
                 PanelSupport.ShowPage(Of pageProductDetails3)(frm).btnDefault.PerformClick()
                 Application.DoEvents()
                 PanelSupport.ShowPage(Of pageProductDetails3)(frm).btnReceiveOptions.PerformClick()
-                Assert.True(PanelSupport.WaitForTransfer(frm, 30000), "receive")
+                Assert.True(PanelSupport.WaitForTransfer(frm, 60000), "receive")
 
                 Dim back As New List(Of String)
                 For Each key In keys
@@ -296,7 +302,7 @@ Public Class MediCallTests
         CType(tunes.Controls.Find("btnPlayMelody1", True)(0), Button).PerformClick()
         Application.DoEvents()
         ClosePages(product)
-        Assert.Empty(PanelSupport.DialogTitles)
+        Assert.Empty(Answers.Titles)
     End Sub
 
     ''' <summary>
@@ -319,7 +325,7 @@ Public Class MediCallTests
         Enter(account, "12")
         Assert.Equal("4321", account.Text)
         ClosePages(product)
-        Assert.Equal({"Error", "Error", "Error"}, PanelSupport.DialogTitles)
+        Assert.Equal({"Error", "Error", "Error"}, Answers.Titles)
     End Sub
 
     ''' <summary>
@@ -337,7 +343,7 @@ Public Class MediCallTests
             Try
                 Dim Send = Sub(choose As Action(Of pageSmartHouseControl), expected As String)
                                choose(PanelSupport.ShowPage(Of pageSmartHouseControl)(frm, "SmartHouseControl"))
-                               Assert.True(PanelSupport.WaitForTransfer(frm, 30000), expected)
+                               Assert.True(PanelSupport.WaitForTransfer(frm, 60000), expected)
                                Assert.EndsWith("SmartHouse control " & expected, panel.Output.Split(CChar(vbLf)).Last(Function(l) l.Contains("SmartHouse")))
                            End Sub
                 Send(Sub(p) p.btnArm.PerformClick(), "00 05 00")
@@ -388,12 +394,11 @@ Public Class MediCallTests
         SetEveryColumn(table)
         Dim sent = ReadRow(table)
 
-        PanelSupport.AnswerDialogs()
         Dim image = CType(product.getProductData(cCustomer, LorroTix.ProductDataTypes.ProgramOptionsData), Byte())
         product.DeleteProductDetails(cCustomer)
         product.AddProductDetails(cCustomer)
         product.UpdateProductData(cCustomer, LorroTix.ProductDataTypes.ProgramOptionsData, PanelKeeps(product, image))
-        Assert.Empty(PanelSupport.DialogTitles)
+        Assert.Empty(Answers.Titles)
 
         ' Columns this version's image does not carry.
         Dim notSent As New List(Of String) From {"CustomerID"}

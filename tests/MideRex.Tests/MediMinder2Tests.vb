@@ -8,14 +8,16 @@ Public Class MediMinder2Tests
     Implements IDisposable
 
     Friend Shared frm As frmMain
+    Private ReadOnly Answers As Dialogs
 
     Public Sub New()
         TestSupport.FreshDatabase()
-        PanelSupport.AnswerDialogs()
+        Answers = New Dialogs
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseMain()
+        Answers.Dispose()
     End Sub
 
     Friend Shared Sub CloseMain()
@@ -61,35 +63,6 @@ Public Class MediMinder2Tests
         button.PerformClick()
         Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
     End Sub
-
-    ''' <summary>
-    ''' While it lives, answers the message boxes with OK in place of PanelSupport and keeps their texts.
-    ''' </summary>
-    Friend Class MessageTexts
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly tmr As New Timer With {.Interval = 50}
-        Private ReadOnly tmrPanelSupport As Timer = DirectCast(GetType(PanelSupport).GetField("tmrDialogs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Timer)
-
-        Public Sub New()
-            tmrPanelSupport.Stop()
-            AddHandler tmr.Tick, Sub()
-                                     For Each box As Form In Application.OpenForms
-                                         Dim fld = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                                         If fld Is Nothing OrElse Not box.Visible Then Continue For
-                                         Texts.Add(CStr(fld.GetValue(box)))
-                                         box.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                         Exit For
-                                     Next
-                                 End Sub
-            tmr.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmr.Dispose()
-            tmrPanelSupport.Start()
-        End Sub
-    End Class
 
     Friend Shared ReadOnly PageKeys As String() = {"ClientPhoneReports", "RadioDevices", "InputOutput", "Preferences", "System",
                                                    "Cellular", "DaylightSaving", "Timers", "Report", "Melody", "Time", "EventsHistory"}
@@ -191,48 +164,51 @@ Public Class MediMinder2Tests
 #Region "The jobs, for both families"
 
     Friend Shared Sub CheckEveryPageOpensWithItsValues(model As LorroTix.ProductModels, version As Integer)
-        ShowPages(model, version)
-        Dim blank As New List(Of String)
-        For Each key In PageKeys
-            Dim page = OpenPage(key)
-            Assert.True(page.Visible, key)
-            blank.AddRange(From cbo In Editable(page).OfType(Of ComboBox)() Where cbo.SelectedIndex < 0 Select cbo.Name)
-        Next
-        Assert.Empty(blank)
-        Assert.Empty(PanelSupport.DialogTitles)
+        Using Messages As New Dialogs
+            ShowPages(model, version)
+            Dim blank As New List(Of String)
+            For Each key In PageKeys
+                Dim page = OpenPage(key)
+                Assert.True(page.Visible, key)
+                blank.AddRange(From cbo In Editable(page).OfType(Of ComboBox)() Where cbo.SelectedIndex < 0 Select cbo.Name)
+            Next
+            Assert.Empty(blank)
+            Assert.Empty(Messages.Titles)
+        End Using
     End Sub
 
     Friend Shared Sub CheckEditsAreKept(model As LorroTix.ProductModels, version As Integer)
-        ShowPages(model, version)
-        Dim fresh = Shown()
-        Using Messages As New MessageTexts
+        Using Messages As New Dialogs
+            ShowPages(model, version)
+            Dim fresh = Shown()
             EditAll()
-            Assert.Empty(Messages.Texts)
+            Dim edited = Shown()
+            ReopenPages()
+            Assert.Empty(Differ(edited, Shown()))
+            Assert.NotEmpty(Differ(fresh, edited))
+            Assert.Empty(Messages.Titles)
         End Using
-        Dim edited = Shown()
-        ReopenPages()
-        Assert.Empty(Differ(edited, Shown()))
-        Assert.NotEmpty(Differ(fresh, edited))
-        Assert.Empty(PanelSupport.DialogTitles)
     End Sub
 
     Friend Shared Sub CheckDefaultValuesResetsAllButTheRadioDevices(model As LorroTix.ProductModels, version As Integer)
-        ShowPages(model, version)
-        Dim fresh = Shown()
-        EditAll()
-        Dim radio = Shown({"RadioDevices"})
-        Host().btnDefault.PerformClick()
-        Dim now = Shown()
-        Assert.Empty(Differ(fresh.Where(Function(kv) Not radio.ContainsKey(kv.Key)).ToDictionary(Function(kv) kv.Key, Function(kv) kv.Value), now))
-        Assert.Empty(Differ(radio, now))
-        Assert.Equal({"Set to Default Values"}, PanelSupport.DialogTitles)
+        Using Messages As New Dialogs
+            ShowPages(model, version)
+            Dim fresh = Shown()
+            EditAll()
+            Dim radio = Shown({"RadioDevices"})
+            Host().btnDefault.PerformClick()
+            Dim now = Shown()
+            Assert.Empty(Differ(fresh.Where(Function(kv) Not radio.ContainsKey(kv.Key)).ToDictionary(Function(kv) kv.Key, Function(kv) kv.Value), now))
+            Assert.Empty(Differ(radio, now))
+            Assert.Equal({"Set to Default Values"}, Messages.Titles)
+        End Using
     End Sub
 
     ''' <summary>
     ''' Every value sent comes back from the panel after the pages were set to their defaults.
     ''' </summary>
     Friend Shared Sub CheckSendThenReceiveOptionsBringsEveryValueBack(model As LorroTix.ProductModels, version As Integer)
-        Using Panel As New PanelSupport(model, version, "--direct")
+        Using Messages As New Dialogs, Panel As New PanelSupport(model, version, "--direct")
             ShowPages(model, version)
             EditAll()
             Dim sent = Shown()
@@ -241,7 +217,7 @@ Public Class MediMinder2Tests
             Assert.NotEmpty(Differ(sent, Shown()))
             Transfer(Host().btnReceiveOptions)
             Assert.Empty(Differ(sent, Shown()))
-            Assert.Equal({"Synchronise Options....", "Set to Default Values"}, PanelSupport.DialogTitles)
+            Assert.Equal({"Synchronise Options....", "Set to Default Values"}, Messages.Titles)
         End Using
     End Sub
 
@@ -272,13 +248,15 @@ Public Class MediMinder2Tests
     End Sub
 
     Friend Shared Sub CheckMelodyPlayBuildsTheTune(model As LorroTix.ProductModels, version As Integer)
-        ShowPages(model, version)
-        Dim page = OpenPage("Melody")
-        Enter(page.Controls.Find("txtMelodyDoorbell1Tune", True)(0), "1357*1#")
-        Enter(page.Controls.Find("txtMelodyDoorbell1Tempo", True)(0), "20")
-        DirectCast(page.Controls.Find("btnPlayMelody1", True)(0), Button).PerformClick()
-        Application.DoEvents()
-        Assert.Empty(PanelSupport.DialogTitles)
+        Using Messages As New Dialogs
+            ShowPages(model, version)
+            Dim page = OpenPage("Melody")
+            Enter(page.Controls.Find("txtMelodyDoorbell1Tune", True)(0), "1357*1#")
+            Enter(page.Controls.Find("txtMelodyDoorbell1Tempo", True)(0), "20")
+            DirectCast(page.Controls.Find("btnPlayMelody1", True)(0), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Empty(Messages.Titles)
+        End Using
     End Sub
 
     ''' <summary>
@@ -287,7 +265,7 @@ Public Class MediMinder2Tests
     ''' </summary>
     Friend Shared Function BadValueMessages(model As LorroTix.ProductModels, version As Integer) As IEnumerable(Of String)
         ShowPages(model, version)
-        Using Messages As New MessageTexts
+        Using Messages As New Dialogs
             For Each bad In {({"Preferences", "txtPreferencesSupervision", "99", "0"}), ({"RadioDevices", "txtRadioKey1IDCode", "12A", ""}),
                              ({"ClientPhoneReports", "txtClientAccountNumber", "12", ""})}
                 Dim box = OpenPage(bad(0)).Controls.Find(bad(1), True)(0)

@@ -8,13 +8,16 @@ Public Class MediMinder4GTests
     Private Const MEDI As LorroTix.ProductModels = LorroTix.ProductModels.ZensavioMediMinder_4G_Medi
     Private Const SECURITY As LorroTix.ProductModels = LorroTix.ProductModels.ZensavioMediMinder_4G_Security
 
+    Private ReadOnly Answers As Dialogs
+
     Public Sub New()
         TestSupport.FreshDatabase()
-        PanelSupport.AnswerDialogs()
+        Answers = New Dialogs
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MediMinder2Tests.CloseMain()
+        Answers.Dispose()
     End Sub
 
     <Theory>

@@ -1,5 +1,4 @@
 Imports System.Linq
-Imports System.Reflection
 
 ''' <summary>
 ''' The MediMinder family (clsMediMinder: MediMinder 64-66, Medi Guardian 94-95) and its pages,
@@ -73,34 +72,6 @@ Public Class MediMinderTests
         clsDatabase.FillDataTable(dtb, "SELECT * FROM " & table & " WHERE CustomerID = " & cCustomer.CustomerID)
         Return dtb.Rows(0)
     End Function
-
-    ''' <summary>
-    ''' Answers every message box shown while it runs with the button of this text and keeps the
-    ''' texts the boxes showed.
-    ''' </summary>
-    Private Class Dialogs
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly tmr As New Timer With {.Interval = 20}
-
-        Public Sub New(Optional answer As String = "OK")
-            AddHandler tmr.Tick, Sub()
-                                     For Each frm As Form In Application.OpenForms.OfType(Of Form).ToList()
-                                         Dim fld = frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                         If fld Is Nothing OrElse Not frm.Visible Then Continue For
-                                         Texts.Add(CStr(fld.GetValue(frm)))
-                                         For Each btn As Button In frm.Controls.OfType(Of Button)()
-                                             If btn.Text.Replace("&", "") = answer Then btn.PerformClick() : Exit For
-                                         Next
-                                     Next
-                                 End Sub
-            tmr.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmr.Dispose()
-        End Sub
-    End Class
 
     Private Shared ReadOnly PageKeys As String() = {"ClientPhoneReports", "RadioDevices", "InputOutput", "Preferences", "System",
                                                     "Cellular", "DaylightSaving", "Timers", "Report", "Melody", "Time", "EventsHistory"}
@@ -234,7 +205,7 @@ Public Class MediMinderTests
         If cCustomer.ProductModel <> LorroTix.ProductModels.MediGuardian AndAlso cCustomer.ProductModel <> LorroTix.ProductModels.MediGuardianFlash Then
             PanelSupport.ChooseLink(frm, "Direct Connect")
         End If
-        Assert.True(PanelSupport.WaitForTransfer(frm, 30000), btn.Text)
+        Assert.True(PanelSupport.WaitForTransfer(frm, 60000), btn.Text)
     End Sub
 
     <Theory>

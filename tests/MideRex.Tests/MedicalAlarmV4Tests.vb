@@ -17,38 +17,6 @@ Public Class MedicalAlarmV4Tests
     End Function
 
     ''' <summary>
-    ''' Answers every message box shown while it runs with the button of this text and keeps the
-    ''' texts the boxes showed. PanelSupport's own answering timer, if an earlier test started it,
-    ''' is held meanwhile so that it does not close a box before its text is kept.
-    ''' </summary>
-    Private Class Dialogs
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly strAnswer As String
-        Private ReadOnly PanelTimer As Timer = CType(GetType(PanelSupport).GetField("tmrDialogs", BindingFlags.NonPublic Or BindingFlags.Static)?.GetValue(Nothing), Timer)
-
-        Public Sub New(Optional answer As String = "OK")
-            strAnswer = answer
-            PanelTimer?.Stop()
-            AddHandler Application.Idle, AddressOf AnswerBoxes
-        End Sub
-
-        Private Sub AnswerBoxes(sender As Object, e As EventArgs)
-            For Each frm As Form In Application.OpenForms.OfType(Of Form).ToList()
-                Dim fld = frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                If fld Is Nothing OrElse Not frm.Visible Then Continue For
-                Texts.Add(CStr(fld.GetValue(frm)))
-                frm.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick()
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            RemoveHandler Application.Idle, AddressOf AnswerBoxes
-            PanelTimer?.Start()
-        End Sub
-    End Class
-
-    ''' <summary>
     ''' Gives every column of the option tables a value of its own, one the pages could hold.
     ''' </summary>
     Private Sub FillOptionTables(rnd As Random, radioCodeLength As Integer)
@@ -274,14 +242,13 @@ Public Class MedicalAlarmV4Tests
 
     ''' <summary>
     ''' Runs the test on the main form's product pages of the client, with a panel of this model,
-    ''' version and memory on a direct link.
+    ''' version and memory on a direct link, and the dialogs answered.
     ''' </summary>
-    Private Shared Sub OnPanel(model As LorroTix.ProductModels, version As Integer, test As Action(Of frmMain), ParamArray memory() As String)
-        PanelSupport.AnswerDialogs()
-        Using panel As New PanelSupport(model, version, "--direct", memory)
+    Private Shared Sub OnPanel(model As LorroTix.ProductModels, version As Integer, test As Action(Of frmMain, Dialogs), ParamArray memory() As String)
+        Using dlg As New Dialogs, panel As New PanelSupport(model, version, "--direct", memory)
             Dim frm = PanelSupport.OpenProductPages()
             Try
-                test(frm)
+                test(frm, dlg)
             Finally
                 frm.Dispose()
             End Try
@@ -315,7 +282,7 @@ Public Class MedicalAlarmV4Tests
         product.DeleteProductDetails(cCustomer)
         product.AddProductDetails(cCustomer)
         product.DecodeData(cCustomer, LorroTix.ProductDataTypes.ProgramOptionsData, image)
-        OnPanel(model, version, Sub(frm)
+        OnPanel(model, version, Sub(frm, dlg)
                                     Dim sent = OptionPagesShow(frm)
                                     Transfer(frm, Function(bar) bar.btnSendOptions)
                                     PanelSupport.ShowPage(Of pageProductDetails3)(frm).btnDefault.PerformClick()
@@ -323,7 +290,7 @@ Public Class MedicalAlarmV4Tests
                                     Assert.NotEqual(sent, OptionPagesShow(frm))
                                     Transfer(frm, Function(bar) bar.btnReceiveOptions)
                                     Assert.Equal(sent, OptionPagesShow(frm))
-                                    Assert.DoesNotContain("General Error", PanelSupport.DialogTitles)
+                                    Assert.DoesNotContain("General Error", dlg.Titles)
                                 End Sub)
     End Sub
 
@@ -337,7 +304,7 @@ Public Class MedicalAlarmV4Tests
         TestSupport.FreshDatabase()
         AddClient(model, version)
         ' 14 May 2024 10:30:00 alarm of pendant 3 (help), 15 May 2024 08:05:09 automatic test call.
-        OnPanel(model, version, Sub(frm)
+        OnPanel(model, version, Sub(frm, dlg)
                                     Transfer(frm, Function(bar) PanelSupport.ShowPage(Of pageMedicalAlarmV4EventHistory)(frm, "EventsHistory").btnReceiveProductTime)
                                     Dim page = PanelSupport.ShowPage(Of pageMedicalAlarmV4EventHistory)(frm, "EventsHistory")
                                     Assert.Equal(New Date(2024, 5, 15, 8, 5, 9).ToString("F"), Find(page, "lblEventTime1").Text)
@@ -356,7 +323,7 @@ Public Class MedicalAlarmV4Tests
     Public Sub SendTime_ThenReceiveTime_GivesBackTheTimeSent()
         TestSupport.FreshDatabase()
         AddClient(LorroTix.ProductModels.PrirenoMedicalAlarmAdemcoV4, 22)
-        OnPanel(LorroTix.ProductModels.PrirenoMedicalAlarmAdemcoV4, 22, Sub(frm)
+        OnPanel(LorroTix.ProductModels.PrirenoMedicalAlarmAdemcoV4, 22, Sub(frm, dlg)
                                                                           Dim page = PanelSupport.ShowPage(Of pageMedicalAlarmV4Time)(frm, "Time")
                                                                           Dim sent As New Date(2023, 3, 4, 5, 6, 7)
                                                                           page.MonthCalendar1.SetDate(sent)

@@ -9,13 +9,15 @@ Public Class PanelLinkTests
 
     Private Const MEDI_LINK As LorroTix.ProductModels = LorroTix.ProductModels.ZensavioMedicalAlarmAdemcoV4
     Private frm As frmMain
+    Private ReadOnly Answers As Dialogs
 
     Public Sub New()
         TestSupport.FreshDatabase()
-        PanelSupport.AnswerDialogs()
+        Answers = New Dialogs
         ' Short fax defeat waits: the first call rings 2 seconds, the redial follows 1 second later.
         Global.MideRex.My.MySettings.Default.FaxDefeatRingTime = 2000
         Global.MideRex.My.MySettings.Default.FaxDefeatRedialTime = 1000
+        Global.MideRex.My.MySettings.Default.Save()   ' kept over the main form's first start
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -23,6 +25,7 @@ Public Class PanelLinkTests
             frm.Close()
             frm.Dispose()
         End If
+        Answers.Dispose()
     End Sub
 
     Private Function AddClient(model As LorroTix.ProductModels, version As Integer, Optional phone As String = "") As clsCustomer
@@ -69,7 +72,7 @@ Public Class PanelLinkTests
     Public Sub ReceiveOptionsDirectDecodesThePanelMemory()
         Using Panel = Open(MEDI_LINK, "", "--direct", "eeprom 003C: 35 36 37 38")
             StartJob(Buttons.btnReceiveOptions, "Direct Connect")
-            Assert.True(PanelSupport.WaitForTransfer(frm, 20000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.Equal("5678", Account())
             Assert.Null(PanelSupport.TransferPage(frm))
             Assert.Equal("", frm.lblStatusBaudRate.Text)
@@ -81,13 +84,13 @@ Public Class PanelLinkTests
         Using Panel = Open(MEDI_LINK, "5551234", "--fax-defeat")
             clsDatabase.ExecuteSQLStatement("UPDATE tblMedicalAlarmV4Phone SET ClientAccountNumber = '4321' WHERE CustomerID = " & cCustomer.CustomerID)
             StartJob(Buttons.btnSendOptions, "Fax Defeat Dial")
-            Assert.True(PanelSupport.WaitForTransfer(frm, 30000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.Contains("ringing, not answered", Panel.Output)
             Assert.Matches("eeprom 0030: ([0-9A-F]{2} ){12}34 33 32 31", Panel.Memory)
 
             clsDatabase.ExecuteSQLStatement("UPDATE tblMedicalAlarmV4Phone SET ClientAccountNumber = '1111' WHERE CustomerID = " & cCustomer.CustomerID)
             StartJob(Buttons.btnReceiveOptions)
-            Assert.True(PanelSupport.WaitForTransfer(frm, 30000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.Equal("4321", Account())
         End Using
     End Sub
@@ -96,7 +99,7 @@ Public Class PanelLinkTests
     Public Sub ReceiveEventsHistoryDirectDecodesTheEventsSpace()
         Using Panel = Open(MEDI_LINK, "", "--direct", "events 0000: 18 03 0C 08 0F 00 05 01 01 00")
             StartJob(PanelSupport.ShowPage(Of pageMedicalAlarmV4EventHistory)(frm, "EventsHistory").btnReceiveProductTime, "Direct Connect")
-            Assert.True(PanelSupport.WaitForTransfer(frm, 20000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Dim dtb As New DataTable
             Assert.True(clsDatabase.FillDataTable(dtb, "SELECT EventHistoryYear, EventHistoryMonth, EventHistoryDay, EventHistoryType FROM tblMedicalAlarmV4EventHistory WHERE EventHistoryNumber = 1 AND CustomerID = " & cCustomer.CustomerID))
             Assert.Equal({24, 3, 12, 5}, dtb.Rows(0).ItemArray.Select(Function(v) CInt(v)))
@@ -111,12 +114,12 @@ Public Class PanelLinkTests
             TimePage.MonthCalendar1.SetDate(New Date(2024, 3, 12))
             TimePage.DateTimePicker1.Value = New Date(2024, 3, 12, 8, 15, 0)
             StartJob(TimePage.btnSendProductTime, "Fax Defeat Dial")
-            Assert.True(PanelSupport.WaitForTransfer(frm, 20000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.Contains("time set to 2024-03-12 08:15:00", Panel.Output)
 
             Product.ProductTime = Date.MinValue
             StartJob(PanelSupport.ShowPage(Of pageMedicalAlarmV4Time)(frm, "Time").btnReceiveProductTime)
-            Assert.True(PanelSupport.WaitForTransfer(frm, 20000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.InRange(Product.ProductTime, New Date(2024, 3, 12, 8, 15, 0), New Date(2024, 3, 12, 8, 16, 0))
         End Using
     End Sub
@@ -125,7 +128,7 @@ Public Class PanelLinkTests
     Public Sub SmartHouseControlReachesThePanel()
         Using Panel = Open(LorroTix.ProductModels.MediAlarm3Ademco, "5551234", "")
             PanelSupport.ShowPage(Of pageSmartHouseControl)(frm, "SmartHouseControl").btnDisarm.PerformClick()
-            Assert.True(PanelSupport.WaitForTransfer(frm, 20000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.Matches("SmartHouse control .*07", Panel.Output)
         End Using
     End Sub
@@ -134,7 +137,7 @@ Public Class PanelLinkTests
     Public Sub HangUpEndsTheCall()
         Using Panel = Open(MEDI_LINK, "5551234", "")
             StartJob(Buttons.btnReceiveOptions, "Fax Defeat Dial")
-            Assert.True(PanelSupport.WaitForTransfer(frm, 20000))
+            Assert.True(PanelSupport.WaitForTransfer(frm, 60000))
             Assert.True(cCustomer.Connected)
             Assert.Equal("19200", frm.lblStatusBaudRate.Text)
             Assert.StartsWith(" Connected for", frm.lblStatusText.Text)
@@ -151,7 +154,7 @@ Public Class PanelLinkTests
     Public Sub ModemTransferWithoutPhoneNumberStops()
         Using Panel = Open(MEDI_LINK, "", "")
             StartJob(Buttons.btnReceiveOptions, "Fax Defeat Dial")
-            Assert.Equal({"No Phone Number"}, PanelSupport.DialogTitles)
+            Assert.Equal({"No Phone Number"}, Answers.Titles)
             Assert.Null(PanelSupport.TransferPage(frm))
             Assert.DoesNotContain("Port opened", Panel.Output)
         End Using

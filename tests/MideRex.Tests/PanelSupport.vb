@@ -28,6 +28,7 @@ Public Class PanelSupport
         PortName = "TEST" & Process.GetCurrentProcess().Id & "-" & intPanels
         MemoryFile = Path.GetTempFileName()
         File.WriteAllLines(MemoryFile, memory)
+        File.Delete(PortFile)   ' a port file left by a run that was stopped
         Dim Info As New ProcessStartInfo("mono", String.Format("""{0}"" --port {1} --model {2} --version {3} --memory ""{4}"" {5}",
                                                                PanelExe(), PortName, CInt(model), version, MemoryFile, options))
         Info.UseShellExecute = False
@@ -39,8 +40,14 @@ Public Class PanelSupport
                                                         End SyncLock
                                                     End Sub
         PanelProcess.BeginOutputReadLine()
-        Assert.True(WaitUntil(Function() File.Exists(PortFile), 20000), "The panel stand-in did not start.")
+        If Not WaitUntil(Function() File.Exists(PortFile), 20000) Then
+            Dispose()
+            Assert.Fail("The panel stand-in did not start.")
+        End If
+        ' Kept as the Comm Port menu keeps a choice, so that the main form's first start, which
+        ' reloads the settings, keeps it too.
         Global.MideRex.My.MySettings.Default.SerialPort = PortName
+        Global.MideRex.My.MySettings.Default.Save()
     End Sub
 
     Private ReadOnly Property PortFile As String
@@ -95,11 +102,6 @@ Public Class PanelSupport
 #Region "Driving the program"
 
     ''' <summary>
-    ''' Titles of the message boxes answered by AnswerDialogs, in order.
-    ''' </summary>
-    Public Shared ReadOnly DialogTitles As New List(Of String)
-
-    ''' <summary>
     ''' Runs the message loop until the condition holds (True) or the time is up (False).
     ''' </summary>
     Public Shared Function WaitUntil(condition As Func(Of Boolean), milliseconds As Integer) As Boolean
@@ -111,30 +113,6 @@ Public Class PanelSupport
         Loop
         Return True
     End Function
-
-    ''' <summary>
-    ''' From now on, every message box is answered with its first button (OK, Yes) and its title kept
-    ''' in DialogTitles.
-    ''' </summary>
-    Public Shared Sub AnswerDialogs()
-        DialogTitles.Clear()
-        If tmrDialogs IsNot Nothing Then Exit Sub
-        tmrDialogs = New Timer With {.Interval = 100}
-        AddHandler tmrDialogs.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If frm.Modal Then
-                                         Dim btn As Button = frm.Controls.OfType(Of Button)().OrderBy(Function(b) b.Left).FirstOrDefault()
-                                         If btn IsNot Nothing Then
-                                             DialogTitles.Add(frm.Text)
-                                             btn.PerformClick()
-                                         End If
-                                     End If
-                                 Next
-                             End Sub
-        tmrDialogs.Start()
-    End Sub
-
-    Private Shared tmrDialogs As Timer
 
     ''' <summary>
     ''' Opens the program's main form as mdlMain does and shows the Product Details of the client on

@@ -8,8 +8,16 @@ Imports System.Reflection
 ''' screen is built from.
 ''' </summary>
 Public Class ShellTests
+    Implements IDisposable
 
     Private ReadOnly Settings As Global.MideRex.My.MySettings = Global.MideRex.My.MySettings.Default
+
+    ''' <summary>
+    ''' The user settings the tests kept go back to the program's defaults for the tests after.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Settings.Reset()
+    End Sub
 
     ''' <summary>
     ''' Opens the main window on a fresh database as mdlMain does.
@@ -90,6 +98,7 @@ Public Class ShellTests
             Settings.Reload()
             Assert.Equal("ZZSHELL10", Settings.SerialPort)
         Finally
+            frm.mnuCommport.HideDropDown()
             frm.Close()
             For Each strFile As String In PortFiles
                 File.Delete(strFile)
