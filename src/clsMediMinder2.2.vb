@@ -20,9 +20,6 @@ Partial Public Class clsMediMinder2
             SQLList.Add("INSERT INTO tblMediMinder2 (CustomerID) " &
                     "VALUES (" & strCustomerID & ")")
         End If
-        ' The security unit's button list has no Help (5), the column default; as in clsMediMinder,
-        ' it starts on Panic.
-        If IsSecurity(CustomerProductDetails.ProductModel) Then SQLList.Add("UPDATE tblMediMinder2 SET PreferencesUnitButtonsFunction = " & SecurityPendantOptions.Panic & " WHERE CustomerID = " & strCustomerID)
 
         ' Instert default data record into 'tblMediMinder2Radio'
         If Not DefaultOptionsOnly Then SQLList.Add("INSERT INTO tblMediMinder2Radio (CustomerID) VALUES (" & strCustomerID & ")")
@@ -204,6 +201,7 @@ Partial Public Class clsMediMinder2
         DeleteProductDetailsSQLStatements(Globals.cCustomer, strSQLList, True)
         AddProductDetailsSQLStatements(Globals.cCustomer, strSQLList, True)
         clsDatabase.ExecuteSQLStatements(strSQLList)
+        SetSecurityButtonsFunction(Globals.cCustomer)
         RefreshFormData(True)
     End Sub
 

@@ -504,7 +504,16 @@ Partial Public Class clsMediMinder2
         ' False here, matching the full delete in DeleteProductDetails.
         AddProductDetailsSQLStatements(CustomerProductDetails, SQLList, False)
         AddProductDetails = clsDatabase.ExecuteSQLStatements(SQLList)
+        SetSecurityButtonsFunction(CustomerProductDetails)
     End Function
+
+    ''' <summary>
+    ''' The security unit's button list has no Help (5), the column default; as in clsMediMinder,
+    ''' it starts on Panic.
+    ''' </summary>
+    Private Sub SetSecurityButtonsFunction(CustomerProductDetails As clsCustomer)
+        If IsSecurity(CustomerProductDetails.ProductModel) Then clsDatabase.ExecuteSQLUpdateStatement("UPDATE tblMediMinder2 SET PreferencesUnitButtonsFunction = ? WHERE CustomerID = ?", SecurityPendantOptions.Panic, CustomerProductDetails.CustomerID)
+    End Sub
 
 #End Region
 

@@ -1083,8 +1083,17 @@ Public Class clsMediMinder4G
 
         AddProductDetailsSQLStatements(CustomerProductDetails, SQLList, False)
 
-        Return clsDatabase.ExecuteSQLStatements(SQLList)
+        AddProductDetails = clsDatabase.ExecuteSQLStatements(SQLList)
+        SetSecurityButtonsFunction(CustomerProductDetails)
     End Function
+
+    ''' <summary>
+    ''' The security unit's button list has no Help (5), the column default; as in clsMediMinder,
+    ''' it starts on Panic.
+    ''' </summary>
+    Private Sub SetSecurityButtonsFunction(ByVal CustomerProductDetails As clsCustomer)
+        If IsSecurity(CustomerProductDetails.ProductModel) Then clsDatabase.ExecuteSQLUpdateStatement("UPDATE tblMediMinder4G SET PreferencesUnitButtonsFunction = ? WHERE CustomerID = ?", SecurityPendantOptions.Panic, CustomerProductDetails.CustomerID)
+    End Sub
 
     Private Function ILorroTix_AddProductDetails(ByVal CustomerProductDetails As clsCustomer) As Boolean Implements ILorroTix.AddProductDetails
         Return AddProductDetails(CustomerProductDetails)
@@ -1103,9 +1112,6 @@ Public Class clsMediMinder4G
         Else
             SQLList.Add("INSERT INTO tblMediMinder4G (CustomerID) VALUES (" & Customer & ")")
         End If
-        ' The security unit's button list has no Help (5), the column default; as in clsMediMinder,
-        ' it starts on Panic.
-        If IsSecurity(CustomerProductDetails.ProductModel) Then SQLList.Add("UPDATE tblMediMinder4G SET PreferencesUnitButtonsFunction = " & SecurityPendantOptions.Panic & " WHERE CustomerID = " & Customer)
         If DefaultOptionsOnly = False Then      ' Get Default does not reset Radio Devices
             SQLList.Add("INSERT INTO tblMediMinder4GRadio (CustomerID) VALUES (" & Customer & ")")
         End If
@@ -1307,6 +1313,7 @@ Public Class clsMediMinder4G
         DeleteProductDetailsSQLStatements(Globals.cCustomer, SQLList, True)
         AddProductDetailsSQLStatements(Globals.cCustomer, SQLList, True)
         clsDatabase.ExecuteSQLStatements(SQLList)
+        SetSecurityButtonsFunction(Globals.cCustomer)
         ' Passing True keeps the radio page from refreshing, since its table was not reset.
         RefreshFormData(True)
     End Sub

@@ -44,14 +44,12 @@ Public Class pageMedicalAlarmV4TimersV2_1
     Public Overrides Sub RefreshFormData()
         MyBase.RefreshFormData()
         If blnFormLoaded Then
-            Dim objDT As New DataTable
-            Dim row As DataRow
+            Dim strCustomerID As String = cCustomer.CustomerID.ToString
             Dim intDayWeeks, i As Integer
 
-            If FillDataTable(objDT, "SELECT * from " & PageTable & " WHERE CustomerID = " & cCustomer.CustomerID.ToString) AndAlso objDT.Rows.Count > 0 Then
-                row = objDT.Rows(0)
+            If RecordExists(PageTable, strCustomerID) Then
                 For i = 0 To 3
-                    intDayWeeks = CInt(row("TimersSystemCall" & (i + 1).ToString & "Day"))
+                    intDayWeeks = CInt(ReadDatabaseField(PageTable, "TimersSystemCall" & (i + 1).ToString & "Day", strCustomerID))
                     If intDayWeeks = 255 Then
                         FindComboItem(SystemCallBoxes(i)(0), 255)
                         FindComboItem(SystemCallBoxes(i)(3), 255)
@@ -60,7 +58,7 @@ Public Class pageMedicalAlarmV4TimersV2_1
                         FindComboItem(SystemCallBoxes(i)(3), intDayWeeks \ 8)
                     End If
                 Next
-                cboTimersSystemAwayMode.SelectedValue = CInt(row("TimersSystemAwayMode"))
+                cboTimersSystemAwayMode.SelectedValue = CInt(ReadDatabaseField(PageTable, "TimersSystemAwayMode", strCustomerID))
             End If
             blnDataChanged = False
         End If
@@ -72,6 +70,7 @@ Public Class pageMedicalAlarmV4TimersV2_1
     ''' </summary>
     Protected Overrides Sub UpdateDatabase()
         Dim strSQL As String
+        Dim Values As New List(Of Object)
         Dim intDay, intWeeks, i As Integer
 
         MyBase.UpdateDatabase()
@@ -81,12 +80,14 @@ Public Class pageMedicalAlarmV4TimersV2_1
             intDay = CType(SystemCallBoxes(i)(0).SelectedItem, ListItemNumeric).Value
             intWeeks = CType(SystemCallBoxes(i)(3).SelectedItem, ListItemNumeric).Value
             If intDay = 255 OrElse intWeeks = 255 Then intDay = 255 Else intDay += intWeeks * 8
-            strSQL &= "TimersSystemCall" & (i + 1).ToString & "Day = " & intDay.ToString & ", "
+            strSQL &= "TimersSystemCall" & (i + 1).ToString & "Day = ?, "
+            Values.Add(intDay)
         Next
-        strSQL &= "TimersSystemAwayMode = " & cboTimersSystemAwayMode.SelectedValue.ToString & _
-            " WHERE CustomerID = " & cCustomer.CustomerID.ToString
+        strSQL &= "TimersSystemAwayMode = ? WHERE CustomerID = ?"
+        Values.Add(CInt(cboTimersSystemAwayMode.SelectedValue))
+        Values.Add(cCustomer.CustomerID)
 
-        If Not ExecuteSQLUpdateStatement(strSQL) Then
+        If Not ExecuteSQLUpdateStatement(strSQL, Values.ToArray()) Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Update")
         End If
     End Sub
