@@ -211,6 +211,7 @@ Public Class MedicalAlarmV4Tests
                 Assert.Equal("Disable", Find(timers, "cboTimersSystemAwayMode").Text)
             End If
             Assert.Equal("", Find(melody, "txtMelodyDoorbell2Tune").Text)
+            Assert.Equal("1", Find(OpenPage(host, "System"), "txtSystemReportQuiteTime").Text)
             Assert.NotNull(product.EncodeProductData(cCustomer, LorroTix.ProductDataTypes.ProgramOptionsData))
             ClosePages(product, host)
         End Using
