@@ -204,9 +204,9 @@ Friend Class CheckData
                  , ByVal MaxValue As Integer, ByVal ValidationText As String) As Boolean
         ValidateNumber = False
         If IsNumeric(oTextBox.Text) Then
-            ' CInt rounds, so a numeric entry with a fraction such as "12.5" is tested and stored
-            ' as 12.
-            If CInt(oTextBox.Text) >= MinValue And CInt(oTextBox.Text) <= MaxValue Then ValidateNumber = True
+            ' The entry is rounded, so a numeric entry with a fraction such as "12.5" is tested and
+            ' stored as 12.
+            If Math.Round(CDbl(oTextBox.Text)) >= MinValue And Math.Round(CDbl(oTextBox.Text)) <= MaxValue Then ValidateNumber = True
         End If
         If Not ValidateNumber Then
             MessageBox.Show(ValidationText, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -377,7 +377,7 @@ Friend Class CheckData
 
         ValidateLineBalance = False
         If (IsNumeric(value)) Then
-            If (CInt(value) >= MinValueRange) And (CInt(value) <= MaxValueRange) Then
+            If (Math.Round(CDbl(value)) >= MinValueRange) And (Math.Round(CDbl(value)) <= MaxValueRange) Then
                 ValidateLineBalance = True
             End If
         End If
@@ -651,12 +651,13 @@ Friend Class CheckData
         ScanTableForDuplicateAccountNumber("tblMelnoLixMedi", "PrefClientAccountNumber", _
                                            ClientAccountNumber, Duplicates)
         If Duplicates.Count > 0 Then
-            Dim frmDuplicate As New frmDuplicateAccountNumber
-            frmDuplicate.LoadDuplicateAccountNumbers(ClientAccountNumber, Duplicates)
-            frmDuplicate.ShowDialog(ParentForm)
-            If frmDuplicate.DialogResult = DialogResult.Cancel Then
-                Return True
-            End If
+            Using frmDuplicate As New frmDuplicateAccountNumber
+                frmDuplicate.LoadDuplicateAccountNumbers(ClientAccountNumber, Duplicates)
+                frmDuplicate.ShowDialog(ParentForm)
+                If frmDuplicate.DialogResult = DialogResult.Cancel Then
+                    Return True
+                End If
+            End Using
         End If
         Return False
     End Function
