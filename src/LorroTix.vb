@@ -221,12 +221,12 @@ Public Class LorroTix
     Public Shared Function getProductIcon50(ProductModel As ProductModels) As Bitmap
 
         Select Case ProductModel
-            Case ProductModels.ZensavioMediMinderAdemco, ProductModels.ZensavioMediMinderContactID
+            Case ProductModels.ZensavioMediMinderAdemco, ProductModels.ZensavioMediMinderContactID, ProductModels.ZensavioMediMinderBritishDTMF
                 Return My.Resources.MediMinder50H
             Case ProductModels.ZensavioMediMinderGuardian2_Ademco, ProductModels.ZensavioMediMinderGuardian2_ContactID,
                 ProductModels.ZensavioMediGuardian_Ademco, ProductModels.ZensavioMediGuardian_ContactID
                 Return My.Resources.MediGuardian73x50
-            Case ProductModels.ZensavioMedicalAlarmAdemcoV4, ProductModels.ZensavioMedicalAlarmContactIDV4,
+            Case ProductModels.ZensavioMedicalAlarmAdemcoV4, ProductModels.ZensavioMedicalAlarmContactIDV4, ProductModels.MelnoLixMedicalAlarmContactIDV4,
                 ProductModels.MelnoLixMedicalAlarmBritishDTMFV4, ProductModels.PrirenoMedicalAlarmAdemcoV4, ProductModels.ZensavioMedicalAlarmBritishDTMFV4, ProductModels.ZensavioMedicalAlarmCellularAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularBritishDTMFV4, ProductModels.PrirenoMedicalAlarmCellularAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularBritishDTMFV4, ProductModels.ZensavioMedicalAlarm2WayAdemcoV4, ProductModels.ZensavioMedicalAlarm2WayContactIDV4, ProductModels.MelnoLixMedicalAlarm2WayContactIDV4,
                 ProductModels.MelnoLixMedicalAlarm2WayBritishDTMFV4, ProductModels.PrirenoMedicalAlarm2WayAdemcoV4, ProductModels.ZensavioMedicalAlarm2WayBritishDTMFV4, ProductModels.ZensavioMedicalAlarmCellularPSTNAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularPSTNContactIDV4,
                 ProductModels.MelnoLixMedicalAlarmCellularPSTNContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularPSTNBritishDTMFV4, ProductModels.PrirenoMedicalAlarmCellularPSTNAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularPSTNBritishDTMFV4, ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_Ademco,
@@ -340,7 +340,7 @@ Public Class LorroTix
                 Return My.Resources.ZensavioMediMinder4G102x198
 
             Case ProductModels.ZensavioMediMinder_4G_Medi, ProductModels.ZensavioMediMinder_4G_Security
-                Return My.Resources.MediAlarmV3_200
+                Return My.Resources.ZensavioMediMinder4G102x198
 
             ' Covers Unknown and every model without a picture.
             Case Else
@@ -508,8 +508,12 @@ Public Class LorroTix
                 ProductModels.PrirenoMedicalAlarmCellularAdemcoV4, ProductModels.ZensavioMedicalAlarmCellularBritishDTMFV4,
                 ProductModels.ZensavioMediMinderAdemco, ProductModels.ZensavioMediMinderContactID, ProductModels.ZensavioMediMinderBritishDTMF,
                 ProductModels.ZensavioMedicalAlarm2WayAdemcoV4, ProductModels.ZensavioMedicalAlarm2WayContactIDV4, ProductModels.PrirenoMedicalAlarm2WayAdemcoV4, ProductModels.ZensavioMedicalAlarm2WayBritishDTMFV4,
+                ProductModels.MelnoLixMedicalAlarmContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularContactIDV4, ProductModels.MelnoLixMedicalAlarm2WayContactIDV4, ProductModels.MelnoLixMedicalAlarm2WayBritishDTMFV4,
                 ProductModels.ZensavioMedicalAlarmCellularPSTNAdemcoV4,
                 ProductModels.ZensavioMedicalAlarmCellularPSTNContactIDV4, ProductModels.ZensavioMedicalAlarmCellularPSTNBritishDTMFV4,
+                ProductModels.MelnoLixMedicalAlarmCellularPSTNContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularPSTNBritishDTMFV4, ProductModels.PrirenoMedicalAlarmCellularPSTNAdemcoV4,
+                ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_ContactID, ProductModels.MelnoLixMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF, ProductModels.PrirenoMedicalAlarmV4_2Way_CellularPSTN_Ademco,
+                ProductModels.ZensavioMediMinder_4G_Medi, ProductModels.ZensavioMediMinder_4G_Security,
                 ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_Ademco, ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_ContactID, ProductModels.ZensavioMedicalAlarmV4_2Way_CellularPSTN_BritishDTMF
 
                 Return True
@@ -531,6 +535,8 @@ Public Class LorroTix
 
         Select Case ProductModel
             Case ProductModels.ZensavioMediMinderAdemco, ProductModels.ZensavioMediMinderContactID, ProductModels.ZensavioMediMinderBritishDTMF,
+                ProductModels.ZensavioMediMinderGuardian2_Ademco, ProductModels.ZensavioMediMinderGuardian2_ContactID,
+                ProductModels.ZensavioMediMinder_4G_Medi, ProductModels.ZensavioMediMinder_4G_Security,
                 ProductModels.ZensavioMedicalAlarmCellularPSTNAdemcoV4,
                 ProductModels.ZensavioMedicalAlarmCellularPSTNContactIDV4, ProductModels.MelnoLixMedicalAlarmCellularPSTNContactIDV4,
                 ProductModels.MelnoLixMedicalAlarmCellularPSTNBritishDTMFV4, ProductModels.PrirenoMedicalAlarmCellularPSTNAdemcoV4,
@@ -672,7 +678,7 @@ Public Class LorroTix
 
             Case 75 : Return "MelnoLix Medi-Link Cellular/PSTN - CONTACT ID"
 
-            Case 76 : Return "Zensavio Medi-Link Cellular/PSTN - BRITISH DTMF"
+            Case 76 : Return "MelnoLix Medi-Link Cellular/PSTN - BRITISH DTMF"
 
             Case 77 : Return "Prireno Medi-Link Cellular/PSTN - ADEMCO"
 
