@@ -29,8 +29,8 @@ Friend Class ModemComms
     Private swDebugFile As StreamWriter
 
     ''' <summary>
-    ''' Counts retries of the current step. Only StartNewFunction resets it, and RetrySendCommand
-    ''' gives up once it reaches 10.
+    ''' Counts retries of the current step. StartNewFunction and StartNewConnection reset it, and
+    ''' RetrySendCommand gives up once it reaches 10.
     ''' </summary>
     Private intRetryCounter As Integer
     ''' <summary>
@@ -450,6 +450,7 @@ Friend Class ModemComms
 
         strPhoneNumber = PhoneNumber
         oDialScheme = DialScheme
+        intRetryCounter = 0
 
         '************************************************************
         'SET STATUS OF COMMS AND CONNECT
@@ -718,7 +719,7 @@ Friend Class ModemComms
 
             ' Only OK and NO CARRIER move on. Any other reply is ignored, and the step ends by
             ' timeout instead.
-            Case ModemFunctionStates.FaxDefeatHangUp
+            Case ModemFunctionStates.FaxDefeatHangUp, ModemFunctionStates.FaxDefeatHangUpRetry
                 Select Case ModemResponse
                     Case ModemResponseCode.NoCarrier, ModemResponseCode.Ok
                         '**********************************************************************
@@ -739,7 +740,7 @@ Friend Class ModemComms
                         End If
                 End Select
 
-            Case ModemFunctionStates.CellularCallback1stHangup
+            Case ModemFunctionStates.CellularCallback1stHangup, ModemFunctionStates.CellularCallback1stHangupRetry
                 Select Case ModemResponse
                     Case ModemResponseCode.NoCarrier, ModemResponseCode.Ok
                         '**********************************************************************
@@ -760,7 +761,8 @@ Friend Class ModemComms
                         End If
                 End Select
 
-            Case ModemFunctionStates.CellularCallback2ndHangup, ModemFunctionStates.CellularCallbackConnectHangup
+            Case ModemFunctionStates.CellularCallback2ndHangup, ModemFunctionStates.CellularCallback2ndHangupRetry, _
+                 ModemFunctionStates.CellularCallbackConnectHangup
                 Select Case ModemResponse
                     Case ModemResponseCode.NoCarrier, ModemResponseCode.Ok
                         ' After the second dial, or after a connection that was dropped, the panel
