@@ -19,6 +19,8 @@ Public Class PrintForm
 
             Dim FormG As Graphics = .CreateGraphics()
 
+            If (formImage IsNot Nothing) Then formImage.Dispose()
+
             If (fullWindow) Then
                 formImage = New Bitmap(.Width, .Height, FormG)
             Else
