@@ -74,6 +74,7 @@ Class clsDatabaseCreator
                 MsgBox(se.Message, MsgBoxStyle.Critical, Title:="SQL Error")
 
                 ' Make sure we don't leave the database update form stuck on the screen
+                If UpdateDatabaseForm IsNot Nothing Then UpdateDatabaseForm.Close()
                 UpdateDatabaseForm = Nothing
 
                 updateResult = False
@@ -81,9 +82,12 @@ Class clsDatabaseCreator
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Title:="General Error")
 
                 ' Make sure we don't leave the database update form stuck on the screen
+                If UpdateDatabaseForm IsNot Nothing Then UpdateDatabaseForm.Close()
                 UpdateDatabaseForm = Nothing
 
                 updateResult = False
+            Finally
+                If Command IsNot Nothing AndAlso Command.Connection IsNot Nothing Then Command.Connection.Close()
             End Try
 
             If UpdateDatabaseForm IsNot Nothing Then
@@ -156,6 +160,8 @@ Class clsDatabaseCreator
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, Title:="General Error")
             updateResult = False
+        Finally
+            If Command IsNot Nothing AndAlso Command.Connection IsNot Nothing Then Command.Connection.Close()
         End Try
 
         If UpdateDatabaseForm IsNot Nothing Then
@@ -324,6 +330,7 @@ Class clsDatabaseCreator
         Command.Connection.Open()
         Dim RowCount As Integer
 
+        Try
         ' Enter details into Customer Table
         For Each objx In dataSet.Rows
             RowCount += 1
@@ -331,14 +338,14 @@ Class clsDatabaseCreator
             Call UpdateDatabaseForm.Update()
             sql = New StringBuilder
             iIDOld = objx("CustomerID")
-            iProductID = objx("CurrentProductIDDetails")
+            iProductID = If(IsDBNull(objx("CurrentProductIDDetails")), 0, objx("CurrentProductIDDetails"))
             ' CustomerID is not inserted, so the new database assigns its own. Text fields have
             ' single quotes doubled. The three numeric fields are written unquoted.
             sql.Append(" INSERT INTO tblCustomer (Client, LorroTixID, CurrentProductIDDetails, ProductVersion, AlarmPhone, CompanyName, Address, Postcode, City, State, Country, ContactName, ContactPhone, Fax, Email,  Notes) VALUES (")
             sql.Append("'" & objx("Client").ToString.Replace("'", "''") & "', ")
-            sql.Append(objx("LorroTixID").ToString & ", ")
+            sql.Append(If(objx("LorroTixID").ToString = "", "0", objx("LorroTixID").ToString) & ", ")
             sql.Append(iProductID.ToString & ", ")
-            sql.Append(objx("ProductVersion").ToString & ", ")
+            sql.Append(If(objx("ProductVersion").ToString = "", "0", objx("ProductVersion").ToString) & ", ")
             sql.Append("'" & objx("AlarmPhone").ToString.Replace("'", "''") & "', ")
             sql.Append("'" & objx("CompanyName").ToString.Replace("'", "''") & "', ")
             sql.Append("'" & objx("Address").ToString.Replace("'", "''") & "', ")
@@ -363,8 +370,9 @@ Class clsDatabaseCreator
             DetailsMap.ProductID = iProductID
             CustomerIDMaps.Add(DetailsMap)
         Next
-
+        Finally
         Command.Connection.Close()
+        End Try
         Command = Nothing
 
     End Sub
