@@ -147,7 +147,7 @@ Public Class clsDatabaseImport
                     If NewDataTable.Columns(strFieldName).DataType Is System.Type.GetType("System.String") Then
                         sql2.Append(strFieldName & " = '" & OldDataRow(strFieldName).ToString.Replace("'", "''") & "'")
                     Else
-                        sql2.Append(strFieldName & " = " & OldDataRow(strFieldName).ToString)
+                        sql2.Append(strFieldName & " = " & If(IsDBNull(OldDataRow(strFieldName)), NewDataRow(strFieldName), OldDataRow(strFieldName)).ToString)
                     End If
                     sql2.Append(", ")
                 End If
@@ -199,7 +199,7 @@ Public Class clsDatabaseImport
                         If NewDataTable.Columns(strFieldName).DataType Is System.Type.GetType("System.String") Then
                             sql2.Append(strFieldName & " = '" & OldDataRow(strFieldName).ToString.Replace("'", "''") & "'")
                         Else
-                            sql2.Append(strFieldName & " = " & OldDataRow(strFieldName).ToString)
+                            sql2.Append(strFieldName & " = " & If(IsDBNull(OldDataRow(strFieldName)), NewDataRowX(strFieldName), OldDataRow(strFieldName)).ToString)
                         End If
                         sql2.Append(", ")
                     End If
