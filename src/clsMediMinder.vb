@@ -1643,6 +1643,7 @@ Public Class clsMediMinder
     Friend Sub setCommunicationLinkMenu(ByVal sender As Object,
                                         ByVal UDLFunction As clsCustomer.ZenritroCommsFunctions)
         SelectedUDLFunction = UDLFunction
+        If CommunicationLinkMenu IsNot Nothing Then CommunicationLinkMenu.Dispose()
         CommunicationLinkMenu = New ContextMenuStrip
         CommunicationLinkMenu.Items.Add("Fax Defeat Dial", My.Resources.Phone16B, AddressOf CommunicationLinkMenu_Click)
         CommunicationLinkMenu.Items.Add("Cellular Callback", My.Resources.MobilePhone16, AddressOf CommunicationLinkMenu_Click)
@@ -2759,7 +2760,7 @@ Public Class clsMediMinder
                 strCommand = strCommand & "StatusAlarm = " & ((ProductData(MemoryMapEventsV1.StatusMainSystem) And 4) <> 0).ToString & ", "
                 ' Bit 0 of the fault byte is mains fail reported.
                 strCommand = strCommand & "StatusMainsFailReported = " & ((ProductData(MemoryMapEventsV1.StatusSystemFault) And 1) <> 0).ToString & ", "
-                strCommand = strCommand & "StatusMainsFailMinutes = " & (((ProductData(MemoryMapEventsV1.StatusSystemFault) And (1 + 4 + 8)) / 2)).ToString & ", " 'Resolution is 120s (not minutes)
+                strCommand = strCommand & "StatusMainsFailMinutes = " & (((ProductData(MemoryMapEventsV1.StatusSystemFault) And (2 + 4 + 8)) \ 2)).ToString & ", " 'Resolution is 120s (not minutes)
                 ' Bits 4 and 5 of the fault byte divided by 16 give 0 to 3; 0x30 gives 3.
                 strCommand = strCommand & "StatusLineFailMinutes = " & (((ProductData(MemoryMapEventsV1.StatusSystemFault) And (16 + 32)) / 16)).ToString & ", " 'Resolution is 960s (not hours)
                 ' Bit 6 of the fault byte is port fail and bit 7 is battery fail.
