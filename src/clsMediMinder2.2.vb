@@ -10,10 +10,10 @@ Partial Public Class clsMediMinder2
                                                ByVal SQLList As List(Of String), ByVal DefaultOptionsOnly As Boolean)
         Dim strCustomerID As String = CustomerProductDetails.CustomerID.ToString
         ' Instert default data record into 'tblMediMinder2'
-        If Globals.cCustomer.Version <= 12 Then
+        If CustomerProductDetails.Version <= 12 Then
             SQLList.Add("INSERT INTO tblMediMinder2 (CustomerID, ReportSMSTx, CellularNoiseSuppression, CellularSidetoneGain) " &
                     "VALUES (" & strCustomerID & ", 1, 0, 3)")
-        ElseIf Globals.cCustomer.Version <= 13 Then
+        ElseIf CustomerProductDetails.Version <= 13 Then
             SQLList.Add("INSERT INTO tblMediMinder2 (CustomerID, CellularNoiseSuppression, CellularSidetoneGain) " &
                     "VALUES (" & strCustomerID & ", 0, 3)")
         Else
