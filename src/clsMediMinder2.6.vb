@@ -171,7 +171,7 @@ Partial Public Class clsMediMinder2
                     Message(561) = CByte(CameraRecord.Item("ReportSMSTxPoll"))
                     Message(562) = CByte(CameraRecord.Item("ReportSMSResponse"))
                     Message(563) = CByte(CameraRecord.Item("ReportCSVIPAuthentication"))
-                    PlaceAsciiInBuffer(Message, 564, CameraRecord.Item("ReportCameraSnapShotURL").ToString, 128)
+                    PlaceAsciiInBuffer(Message, 564, CameraRecord.Item("ReportCameraSnapShotURL").ToString, 48)
 
                     ' Each melody takes 32 bytes, a tempo byte followed by its tune. Tempos sit at
                     ' 612, 644, 676 and 708, with each tune one byte later.
