@@ -1605,7 +1605,7 @@ Public Class clsMediMinder4G
                 ProductData(clsMediMinder4G.MemoryMapV10.ReportSMSTxPoll) = CByte(MediMinder4GDataRow("ReportSMSTxPoll"))
                 ProductData(clsMediMinder4G.MemoryMapV10.ReportSMSResponse) = CByte(MediMinder4GDataRow("ReportSMSResponse"))
                 ProductData(clsMediMinder4G.MemoryMapV10.ReportCSVIPAuthentication) = CByte(MediMinder4GDataRow("ReportCSVIPAuthentication"))
-                DataConversion.PlaceAsciiInBuffer(ProductData, &H24C, MediMinder4GDataRow("ReportCameraSnapShotURL").ToString, 128)
+                DataConversion.PlaceAsciiInBuffer(ProductData, &H24C, MediMinder4GDataRow("ReportCameraSnapShotURL").ToString, 48)
 
                 ' Each melody block starts with a tempo byte, and its tune text begins one byte
                 ' later. Blocks are &H20 apart (&H27C, &H29C, &H2BC, &H2DC), and 30 bytes of tune
@@ -1926,7 +1926,7 @@ Public Class clsMediMinder4G
                 SQL &= SQLEncoder.getNewSQLByte("ReportSMSTxPoll", &H249, clsMediMinder4G.ProductOption.ReportSMSTxPoll, ProductDataRow)
                 SQL &= SQLEncoder.getNewSQLByte("ReportSMSResponse", &H24A, clsMediMinder4G.ProductOption.ReportSMSResponse, ProductDataRow)
                 SQL &= SQLEncoder.getNewSQLByte("ReportCSVIPAuthentication", &H24B, clsMediMinder4G.ProductOption.ReportCSVIPAuthentication, ProductDataRow)
-                SQL &= SQLEncoder.getNewSQLString("ReportCameraSnapShotURL", &H24C, 128, clsMediMinder4G.ProductOption.ReportCameraSnapShotURL, ProductDataRow)
+                SQL &= SQLEncoder.getNewSQLString("ReportCameraSnapShotURL", &H24C, 48, clsMediMinder4G.ProductOption.ReportCameraSnapShotURL, ProductDataRow)
                 SQL &= SQLEncoder.getNewSQLString("MelodyDoorbell1Tune", &H27D, 30, clsMediMinder4G.ProductOption.MelodyDoorbell1Tune, ProductDataRow)
                 SQL &= SQLEncoder.getNewSQLString("MelodyDoorbell2Tune", &H29D, 30, clsMediMinder4G.ProductOption.MelodyDoorbell2Tune, ProductDataRow)
                 SQL &= SQLEncoder.getNewSQLString("MelodyDoorbell3Tune", &H2BD, 30, clsMediMinder4G.ProductOption.MelodyDoorbell3Tune, ProductDataRow)
