@@ -58,6 +58,9 @@ Partial Public Class clsMedicalAlarmV4
         seconds = ProductData(5)
 
         If month < 1 OrElse month > 12 Then month = 1
+        If hours > 23 Then hours = 0
+        If minutes > 59 Then minutes = 0
+        If seconds > 59 Then seconds = 0
 
         DaysInMonth = Date.DaysInMonth(year, month)
         If day < 1 Then day = 1
