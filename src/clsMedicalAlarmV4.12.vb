@@ -91,7 +91,7 @@ Partial Public Class clsMedicalAlarmV4
                 SQLString &= SQLBuilder.getNewSQLByte("Server1IPAddressByte2", 253, 188, TableRow)
                 SQLString &= SQLBuilder.getNewSQLByte("Server1IPAddressByte1", 254, 188, TableRow)
                 SQLString &= SQLBuilder.getNewSQLByte("Server1IPAddressByte0", 255, 188, TableRow)
-                SQLString &= SQLBuilder.getNewSQLIntegerAscii("Server1PortNumber", EVENT_HISTORY_RECORDS_V21, 5, 189, TableRow)
+                SQLString &= SQLBuilder.getNewSQLIntegerAscii("Server1PortNumber", 256, 5, 189, TableRow)
                 SQLString &= SQLBuilder.getNewSQLByte("Server2IPAddressByte3", 261, 191, TableRow)
                 SQLString &= SQLBuilder.getNewSQLByte("Server2IPAddressByte2", 262, 191, TableRow)
                 SQLString &= SQLBuilder.getNewSQLByte("Server2IPAddressByte1", 263, 191, TableRow)
