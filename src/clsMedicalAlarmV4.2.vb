@@ -287,6 +287,7 @@ Partial Public Class clsMedicalAlarmV4
         If MedicalAlarmTimers IsNot Nothing Then MedicalAlarmTimers.Dispose()
         If MedicalAlarmTimersV2_1 IsNot Nothing Then MedicalAlarmTimersV2_1.Dispose()
         If MedicalAlarmRemoteControl IsNot Nothing Then MedicalAlarmRemoteControl.Dispose()
+        If MedicalAlarmStatus IsNot Nothing Then MedicalAlarmStatus.Dispose()
         If MedicalAlarmDaylightSaving IsNot Nothing Then MedicalAlarmDaylightSaving.Dispose()
         If MedicalAlarmTime IsNot Nothing Then MedicalAlarmTime.Dispose()
         If MedicalAlarmPages IsNot Nothing Then MedicalAlarmPages.Dispose()
@@ -305,6 +306,7 @@ Partial Public Class clsMedicalAlarmV4
         MedicalAlarmTimers = Nothing
         MedicalAlarmTimersV2_1 = Nothing
         MedicalAlarmRemoteControl = Nothing
+        MedicalAlarmStatus = Nothing
         MedicalAlarmDaylightSaving = Nothing
         MedicalAlarmTime = Nothing
 
