@@ -704,7 +704,7 @@ Class clsMelnoLixMediV1
         '
         '##########################################################################################################################################################
 
-        clsDatabase.ExecuteSQLStatement("DELETE from tblMelnoLixMedi WHERE CustomerID = " & CustomerProductDetails.CustomerID.ToString)
+        Return clsDatabase.ExecuteSQLStatement("DELETE from tblMelnoLixMedi WHERE CustomerID = " & CustomerProductDetails.CustomerID.ToString)
 
     End Function
 
@@ -3150,7 +3150,7 @@ Class clsMelnoLixMediV1
                 PrefUpDownloadList(0) = New ListItemNumeric("0 = Udload enabled only in program mode, DTMF disabled", 0)
                 PrefUpDownloadList(1) = New ListItemNumeric("1 = Udload enabled, DTMF enabled", 1)
                 PrefUpDownloadList(2) = New ListItemNumeric("2 = Udload enabled only in program mode, DTMF enabled", 2)
-                PrefUpDownloadList(3) = New ListItemNumeric("3 = Udload enabled, DTMF disabled", 3)
+                PrefUpDownloadList(3) = New ListItemNumeric("3 = Udload disabled, DTMF enabled", 3)
 
                 Return PrefUpDownloadList
 
