@@ -77,7 +77,6 @@ Public Class clsSQLEncoder
                            , ByVal Address As Integer _
                            , ByVal ProductOption As Integer _
                            , ByVal dbRow As DataRow) As String
-        Dim bytData As Byte = dbRow(FieldName)
 
         getNewSQLByte = FieldName & " = " & CheckData.CheckByte(bytProductData(Address), dbRow(FieldName), ProductOption).ToString & ", "
     End Function
