@@ -577,10 +577,10 @@ Public Class frmMain
 
             ' The default database and the live database cannot be chosen as the target, so the
             ' copy below never overwrites either of them.
-            If sfd.FileName = clsDatabase.getDefaultDatabaseFileName Then
+            If String.Equals(sfd.FileName, clsDatabase.getDefaultDatabaseFileName, StringComparison.OrdinalIgnoreCase) Then
                 MessageBox.Show("Default034.mdb file name cannot be used." + vbCrLf + "Please choose different file name.", "Invalid file name", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
-            ElseIf sfd.FileName = clsDatabase.getDatabaseFileName() Then
+            ElseIf String.Equals(sfd.FileName, clsDatabase.getDatabaseFileName(), StringComparison.OrdinalIgnoreCase) Then
                 MessageBox.Show("SLUDLoad.mdb file name cannot be used." + vbCrLf + "Please choose different file name.", "Invalid file name", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
 
