@@ -24,6 +24,7 @@ Module mdlMain
             'Show the splash screen
             StartUpForm = New frmStartup
             StartUpForm.Show()
+            Dim DatabaseReady As Boolean = False
             ' Lets the splash paint before the database check; no message loop runs before Application.Run.
             Application.DoEvents()
 
@@ -37,6 +38,7 @@ Module mdlMain
                     CloseStartUpForm()
                     Exit Sub
                 End If
+                DatabaseReady = True
                 ' Repaints the splash, since no message loop runs before Application.Run.
                 StartUpForm.Update()
 
@@ -50,8 +52,12 @@ Module mdlMain
                 fs.Close()
                 Call CommonApplicationData.GrantAccessToAllUsers(DebugFileName)
             Catch ex As Exception
-                ' Startup errors are reported, but the main window still opens.
+                ' Startup errors are reported; the main window still opens unless the database step did not complete.
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+                If Not DatabaseReady Then
+                    CloseStartUpForm()
+                    Exit Sub
+                End If
             End Try
 
             MainForm = New frmMain
