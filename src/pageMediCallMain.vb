@@ -103,12 +103,11 @@ Public Class pageMediCallMain
         ' sets blnDataChanged before the check below.
         Validate()
         If blnDataChanged Then
+            ' Cleared before the save attempt. UpdateDatabase sets it again when the update
+            ' reports failure, so a second save with no further edits writes again.
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        ' Cleared after the save attempt, even when the update reports failure. A second save with
-        ' no further edits writes nothing.
-        blnDataChanged = False
     End Sub
 
     Private Sub FillComboBoxes()
@@ -286,8 +285,10 @@ Public Class pageMediCallMain
                  "Output3 = " & cboOutput3.SelectedValue.ToString & " " &
                  "WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
-        ' A failed update shows a message only. The form keeps the entered values.
+        ' A failed update shows a message and keeps the page marked as changed. The form keeps
+        ' the entered values.
         If Not clsDatabase.ExecuteSQLUpdateStatement(cmdSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub
