@@ -31,9 +31,11 @@ Public Class pageMediCallRadioDevices
         ' Validate runs the checks for the control that has focus, so an edit in progress sets
         ' blnDataChanged before it is tested.
         Me.Validate()
-        If blnDataChanged Then UpdateDatabase()
-        ' The flag is cleared whether or not the update succeeded.
-        blnDataChanged = False
+        If blnDataChanged Then
+            ' The flag is cleared first, and UpdateDatabase sets it again if the update fails.
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     Private Sub CreateIndexes()
@@ -188,8 +190,11 @@ Public Class pageMediCallRadioDevices
         ' Every field in the loop ends with ", ", so the last two characters are cut off before
         ' the WHERE clause is added.
         strSQL = strSQL.Remove(strSQL.Length - 2) & " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
-        ' A failed update only shows a message, and the form values stay as entered.
-        If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+        ' A failed update shows a message and keeps the page marked as changed, and the form values stay as entered.
+        If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
+        End If
 
     End Sub
 #End Region
