@@ -119,12 +119,11 @@ Public Class pageMediMinder2Cellular
         Me.Validate()
 
         If blnDataChanged Then
+            ' The flag is cleared before the update, and UpdateDatabase sets it again when the
+            ' update reports failure, so a later call to SaveFormData retries the write.
+            blnDataChanged = False
             UpdateDatabase()
         End If
-     
-        ' The flag is cleared even when the update reports failure. A later call to SaveFormData
-        ' with no new edits writes nothing.
-        blnDataChanged = False
 
     End Sub
 
@@ -365,6 +364,7 @@ Public Class pageMediMinder2Cellular
         ' Execute Database Update
         If Not ExecuteSQLUpdateStatement(strSQL.ToString) Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
 
     End Sub
