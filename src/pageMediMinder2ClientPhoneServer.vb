@@ -16,10 +16,12 @@ Public Class pageMediMinder2ClientPhoneServer
         ' Validate runs Validating and Validated for the focused box, so an edit not yet left
         ' still sets blnDataChanged before the check below.
         Me.Validate()
-        If blnDataChanged Then UpdateDatabase()
-        ' Cleared even when UpdateDatabase reports failure, so the same edits are not written
-        ' again on the next save.
-        blnDataChanged = False
+        If blnDataChanged Then
+            ' Cleared before the write; UpdateDatabase sets it again when the update fails, so the
+            ' same edits are written on the next save.
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     Public Sub setComboDataSource(ByVal cboComboBox As System.Windows.Forms.ComboBox, ByVal oList As List(Of KeyValuePair(Of Integer, String)))
@@ -150,6 +152,7 @@ Public Class pageMediMinder2ClientPhoneServer
         saSQL.Add(strSQL)
 
         If Not ExecuteSQLUpdateStatement(saSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 
