@@ -14,6 +14,10 @@ Public Class pageMediMinder2EventHistory
     Private Sub DisplayEventHistory(ByVal EventHistoryList As List(Of clsEventHistoryXML))
         ' ReDim takes an upper bound, so each array has one slot more than the count; slot 0 stays
         ' empty and rows are stored from 1.
+        RemoveLabels(lblEventNumber)
+        RemoveLabels(lblEventTime)
+        RemoveLabels(lblEventText)
+        RemoveLabels(lblEventZENRITRO)
         ReDim lblEventNumber(Math.Max(intNumberOfEvents, EventHistoryList.Count))
         ReDim lblEventTime(Math.Max(intNumberOfEvents, EventHistoryList.Count))
         ReDim lblEventText(Math.Max(intNumberOfEvents, EventHistoryList.Count))
@@ -77,13 +81,23 @@ Public Class pageMediMinder2EventHistory
         pnlDetails.ResumeLayout()
     End Sub
 
+    Private Sub RemoveLabels(ByVal Labels() As System.Windows.Forms.Label)
+        If Labels Is Nothing Then Return
+        For Each lbl As System.Windows.Forms.Label In Labels
+            If lbl IsNot Nothing Then
+                pnlDetails.Controls.Remove(lbl)
+                lbl.Dispose()
+            End If
+        Next
+    End Sub
+
     Private Sub pageMediMinder2History_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RefreshFormData()
     End Sub
 
     Public Sub RefreshFormData()
-        Dim dbCmd As System.Data.OleDb.OleDbCommand
-        Dim dbRdr As System.Data.OleDb.OleDbDataReader
+        Dim dbCmd As System.Data.OleDb.OleDbCommand = Nothing
+        Dim dbRdr As System.Data.OleDb.OleDbDataReader = Nothing
         Dim strData As String
         Dim intRecord As Integer
 
@@ -205,6 +219,9 @@ Public Class pageMediMinder2EventHistory
             MsgBox(ExceptionErr.Message, MsgBoxStyle.Critical, "SQL Error")
         Catch ExceptionErr As Exception
             MsgBox(ExceptionErr.Message, MsgBoxStyle.Critical, "General Error")
+        Finally
+            If dbRdr IsNot Nothing Then dbRdr.Close()
+            If dbCmd IsNot Nothing AndAlso dbCmd.Connection IsNot Nothing Then dbCmd.Connection.Close()
         End Try
 
         ' With no events, nothing is redrawn and any rows already on the panel stay as they are.
