@@ -152,7 +152,8 @@ Public Class pageMediMinder2Melody
                     txtMelodyDoorbell2Tune.Enter, _
                     txtMelodyDoorbell2Tempo.Enter, _
                     txtMelodyDoorbell1Tune.Enter, _
-                    txtMelodyDoorbell1Tempo.Enter
+                    txtMelodyDoorbell1Tempo.Enter, _
+                    txtMelodyRingTempo.Enter
 
         ' One shared field, so it holds the text of whichever box was entered last.
         strOriginalText = DirectCast(sender, TextBox).Text
@@ -163,7 +164,8 @@ Public Class pageMediMinder2Melody
                                         ByVal e As System.Windows.Forms.KeyPressEventArgs) _
                                     Handles txtMelodyDoorbell3Tempo.KeyPress, _
                                             txtMelodyDoorbell2Tempo.KeyPress, _
-                                            txtMelodyDoorbell1Tempo.KeyPress
+                                            txtMelodyDoorbell1Tempo.KeyPress, _
+                                            txtMelodyRingTempo.KeyPress
         ' Allows only numbers to be entered
 
         If e.KeyChar = ChrW(Keys.Return) Then
@@ -202,7 +204,8 @@ Public Class pageMediMinder2Melody
                                     ByVal e As CancelEventArgs) _
                                 Handles txtMelodyDoorbell3Tempo.Validating, _
                                         txtMelodyDoorbell2Tempo.Validating, _
-                                        txtMelodyDoorbell1Tempo.Validating
+                                        txtMelodyDoorbell1Tempo.Validating, _
+                                        txtMelodyRingTempo.Validating
 
         ' MaxLength 3 allows up to 999, so this check rejects 256 to 999. A cancel keeps focus in
         ' the box.
