@@ -57,8 +57,6 @@ Public Class pageMediMinder2Preferences
         If blnDataChanged Then
             UpdateDatabase()
         End If
-        'Clear the dirty flag since changes have been saved
-        blnDataChanged = False
 
     End Sub
 
@@ -181,6 +179,9 @@ Public Class pageMediMinder2Preferences
         "PreferencesInactivityTimer = " & txtPreferencesInactivityTimer.Text & _
         " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString) Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+        Else
+            'Clear the dirty flag since changes have been saved
+            blnDataChanged = False
         End If
 
 
