@@ -59,10 +59,9 @@ Public Class pageMediMinder2RadioDevices
         Me.ActiveControl = Nothing
 
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        blnDataChanged = False
 
     End Sub
 #End Region
@@ -249,8 +248,9 @@ Public Class pageMediMinder2RadioDevices
 
         'Update
         If clsDatabase.ExecuteSQLUpdateStatement(strSQL) = False Then
-            ' A failed update is only reported here. SaveFormData still clears blnDataChanged
-            ' afterwards.
+            ' A failed update is reported here, and blnDataChanged is set again so a later save
+            ' retries the write.
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub
