@@ -14,7 +14,7 @@ Public Class pageMediMinder2System
 
     ''' <summary>
     ''' Set when any control passes validation or a trackbar is scrolled. Cleared after a load and
-    ''' after every save.
+    ''' after every save that succeeds.
     ''' </summary>
     Private blnDataChanged As Boolean
 
@@ -44,9 +44,9 @@ Public Class pageMediMinder2System
         ' is checked and marks the page dirty before the flag is tested.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     Private Sub FillComboBoxes()
@@ -134,23 +134,24 @@ Public Class pageMediMinder2System
 
     Private Sub UpdateDatabase()
 
-        ' The combos write their Key, so every combo needs a selection here. The text boxes go in
+        ' The combos write their Key; a combo with no selection keeps the column's stored value. The text boxes go in
         ' unquoted, which relies on the digit-only key filter and the 1 to 250 checks.
         If clsDatabase.ExecuteSQLUpdateStatement("UPDATE " & PageTable & " SET " &
-                                                 "SystemLightDim = " & cboSystemLightDim.SelectedValue.ToString & ", " &
-                                                 "SystemListenPin = " & cboSystemListenPin.SelectedValue.ToString & ", " &
-                                                 "SystemMicrophoneSensitivity = " & cboSystemMicrophoneSensitivity.SelectedValue.ToString & ", " &
-                                                 "SystemSpeakerVolume = " & cboSystemSpeakerVolume.SelectedValue.ToString & ", " &
-                                                 "SystemTransmitLevel = " & cboSystemTransmitLevel.SelectedValue.ToString & ", " &
-                                                 "SystemReceiveLevel = " & cboSystemReceiveLevel.SelectedValue.ToString & ", " &
-                                                 "SystemRadioRepeater = " & cboSystemRadioRepeater.SelectedValue.ToString & ", " &
-                                                 "SystemRS232BaudRate = " & cboSystemRS232BaudRate.SelectedValue.ToString & ", " &
+                                                 "SystemLightDim = " & If(cboSystemLightDim.SelectedValue Is Nothing, "SystemLightDim", cboSystemLightDim.SelectedValue.ToString) & ", " &
+                                                 "SystemListenPin = " & If(cboSystemListenPin.SelectedValue Is Nothing, "SystemListenPin", cboSystemListenPin.SelectedValue.ToString) & ", " &
+                                                 "SystemMicrophoneSensitivity = " & If(cboSystemMicrophoneSensitivity.SelectedValue Is Nothing, "SystemMicrophoneSensitivity", cboSystemMicrophoneSensitivity.SelectedValue.ToString) & ", " &
+                                                 "SystemSpeakerVolume = " & If(cboSystemSpeakerVolume.SelectedValue Is Nothing, "SystemSpeakerVolume", cboSystemSpeakerVolume.SelectedValue.ToString) & ", " &
+                                                 "SystemTransmitLevel = " & If(cboSystemTransmitLevel.SelectedValue Is Nothing, "SystemTransmitLevel", cboSystemTransmitLevel.SelectedValue.ToString) & ", " &
+                                                 "SystemReceiveLevel = " & If(cboSystemReceiveLevel.SelectedValue Is Nothing, "SystemReceiveLevel", cboSystemReceiveLevel.SelectedValue.ToString) & ", " &
+                                                 "SystemRadioRepeater = " & If(cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", cboSystemRadioRepeater.SelectedValue.ToString) & ", " &
+                                                 "SystemRS232BaudRate = " & If(cboSystemRS232BaudRate.SelectedValue Is Nothing, "SystemRS232BaudRate", cboSystemRS232BaudRate.SelectedValue.ToString) & ", " &
                                                  "SystemReportPreTime = " & txtSystemReportPreTime.Text & ", " &
                                                  "SystemReportToneTime = " & txtSystemReportToneTime.Text & ", " &
                                                  "SystemReportQuiteTime = " & txtSystemReportQuiteTime.Text & ", " &
                                                  "SystemReportBetweenTime = " & txtSystemReportBetweenTime.Text & " " &
                                                  "WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString) = False Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
     End Sub
 
