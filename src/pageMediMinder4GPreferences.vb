@@ -69,7 +69,7 @@ Public Class pageMediMinder4GPreferences
         setComboDataSource(cboPreferencesCallbackMainUnit, getOptionsList(ProductOption.PreferencesCallbackMainUnit, cCustomer.ProductModel, cCustomer.Version))
         setComboDataSource(cboPreferencesCallbackPendant, getOptionsList(ProductOption.PreferencesCallbackPendant, cCustomer.ProductModel, cCustomer.Version))
         setComboDataSource(cboPreferencesCallbackDetector, getOptionsList(ProductOption.PreferencesCallbackDetector, cCustomer.ProductModel, cCustomer.Version))
-        setComboDataSource(cboPreferencesCallbackInput, getOptionsList(ProductOption.PreferencesCallbackMainUnit, cCustomer.ProductModel, cCustomer.Version))
+        setComboDataSource(cboPreferencesCallbackInput, getOptionsList(ProductOption.PreferencesCallbackInput, cCustomer.ProductModel, cCustomer.Version))
 
         setComboDataSource(cboPreferencesPABXTones, getOptionsList(ProductOption.PreferencesPABXTones, cCustomer.ProductModel, cCustomer.Version))
 		setComboDataSource(cboPreferencesPhoneRings, getOptionsList(ProductOption.PreferencesPhoneRings, cCustomer.ProductModel, cCustomer.Version))
