@@ -285,6 +285,7 @@ Public Class pageMediMinder4GReport
 
     Private Sub EnterTextBoxToBeValidated(sender As Object, e As EventArgs) _
         Handles txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter, _
+                txtReportRS232TxPoll.Enter, txtReportSMSTxPoll.Enter, _
                 txtReportCameraSnapShotURL.Enter
         strOriginalText = DirectCast(sender, TextBox).Text
     End Sub
