@@ -174,16 +174,16 @@ Public Class pageMediMinder4GSystem
         Dim blnResult As Boolean
 
         ' Text box values go into the statement as typed. Each box must hold a number before this
-        ' runs, and an empty box leaves a column with no value. Line balance is stored as entered
+        ' runs, and an empty box leaves a column with no value; an unselected combo keeps the column's stored value. Line balance is stored as entered
         ' (0-127 or 1000-1127), without the period conversion.
         strUpdateCommand = "UPDATE tblMediMinder4G" & " SET " &
-            "SystemLightDim = " & cboSystemLightDim.SelectedValue.ToString & ", " &
-            "SystemListenPin = " & cboSystemListenPin.SelectedValue.ToString & ", " &
-            "SystemMicrophoneSensitivity = " & cboSystemMicrophoneSensitivity.SelectedValue.ToString & ", " &
-            "SystemSpeakerVolume = " & cboSystemSpeakerVolume.SelectedValue.ToString & ", " &
+            "SystemLightDim = " & If(cboSystemLightDim.SelectedValue Is Nothing, "SystemLightDim", cboSystemLightDim.SelectedValue.ToString) & ", " &
+            "SystemListenPin = " & If(cboSystemListenPin.SelectedValue Is Nothing, "SystemListenPin", cboSystemListenPin.SelectedValue.ToString) & ", " &
+            "SystemMicrophoneSensitivity = " & If(cboSystemMicrophoneSensitivity.SelectedValue Is Nothing, "SystemMicrophoneSensitivity", cboSystemMicrophoneSensitivity.SelectedValue.ToString) & ", " &
+            "SystemSpeakerVolume = " & If(cboSystemSpeakerVolume.SelectedValue Is Nothing, "SystemSpeakerVolume", cboSystemSpeakerVolume.SelectedValue.ToString) & ", " &
             "SystemLineBalance = " & txtSystemLineBalance.Text & ", " &
-            "SystemRadioRepeater = " & cboSystemRadioRepeater.SelectedValue.ToString & ", " &
-            "SystemRS232BaudRate = " & cboSystemRS232BaudRate.SelectedValue.ToString & ", " &
+            "SystemRadioRepeater = " & If(cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", cboSystemRadioRepeater.SelectedValue.ToString) & ", " &
+            "SystemRS232BaudRate = " & If(cboSystemRS232BaudRate.SelectedValue Is Nothing, "SystemRS232BaudRate", cboSystemRS232BaudRate.SelectedValue.ToString) & ", " &
             "SystemReportPreTime = " & txtSystemReportPreTime.Text & ", " &
             "SystemReportToneTime = " & txtSystemReportToneTime.Text & ", " &
             "SystemReportQuiteTime = " & txtSystemReportQuiteTime.Text & ", " &
