@@ -22,7 +22,7 @@ Partial Class pageMediMinder4GTime
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(pageMediMinderTime))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(pageMediMinder4GTime))
         Me.MonthCalendar1 = New System.Windows.Forms.MonthCalendar
         Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker
         Me.btnSetToCurrentTime = New System.Windows.Forms.Button
