@@ -48,8 +48,7 @@ Public Class pageMediMinderCellular
         Me.Validate()
 
         If blnDataChanged Then UpdateDatabase()
-        ' Cleared whether or not the update reported success.
-        blnDataChanged = False
+        ' UpdateDatabase clears the flag only when the update reports success.
 
     End Sub
 
@@ -146,6 +145,8 @@ Public Class pageMediMinderCellular
         If Not clsDatabase.ExecuteSQLUpdateStatement(sb.ToString) Then
             'Error Condition
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+        Else
+            blnDataChanged = False
         End If
     End Sub
 
