@@ -92,9 +92,18 @@ Public Class pageMediMinderDaylightSaving
                 cboDLSBeginOrdinal_SelectionChangeCommitted(cboDLSBeginOrdinal, Nothing)
                 cboDLSEndOrdinal_SelectionChangeCommitted(cboDLSEndOrdinal, Nothing)
 
-                ' This overrides the fallback day that the ordinal handlers picked.
+                ' This overrides the fallback day that the ordinal handlers picked, unless the stored
+                ' day is not in the bound list.
+                Dim beginFallback As Object = cboDLSBeginDay.SelectedValue
+                Dim endFallback As Object = cboDLSEndDay.SelectedValue
                 cboDLSBeginDay.SelectedValue = CInt(dr("DaylightSavingBeginDay"))
+                If cboDLSBeginDay.SelectedValue Is Nothing AndAlso beginFallback IsNot Nothing Then
+                    cboDLSBeginDay.SelectedValue = beginFallback
+                End If
                 cboDLSEndDay.SelectedValue = CInt(dr("DaylightSavingEndDay"))
+                If cboDLSEndDay.SelectedValue Is Nothing AndAlso endFallback IsNot Nothing Then
+                    cboDLSEndDay.SelectedValue = endFallback
+                End If
 
                 dr = Nothing
 
@@ -135,6 +144,7 @@ Public Class pageMediMinderDaylightSaving
         If clsDatabase.ExecuteSQLUpdateStatement(strSQL) = False Then
             ' Update Failed
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
 
             Exit Sub
         End If
@@ -187,9 +197,9 @@ Public Class pageMediMinderDaylightSaving
         Me.Validate()
 
         If blnDataChanged = True Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
     ''' <summary>
     ''' Control has been validated
