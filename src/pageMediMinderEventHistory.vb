@@ -11,6 +11,9 @@ Public Class pageMediMinderEventHistory
         ' The arrays get upper bound intNumberOfEvents and are filled from index 1, so the list
         ' must hold no more than intNumberOfEvents items. RefreshFormData keeps this by reading at
         ' most one row per slot.
+        RemoveLabels(lblEventNumber)
+        RemoveLabels(lblEventTime)
+        RemoveLabels(lblEventText)
         ReDim lblEventNumber(intNumberOfEvents)
         ReDim lblEventTime(intNumberOfEvents)
         ReDim lblEventText(intNumberOfEvents)
@@ -65,6 +68,16 @@ Public Class pageMediMinderEventHistory
         pnlDetails.ResumeLayout()
     End Sub
 
+    Private Sub RemoveLabels(lblArray() As Label)
+        If lblArray Is Nothing Then Return
+        For Each lblOld As Label In lblArray
+            If lblOld IsNot Nothing Then
+                pnlDetails.Controls.Remove(lblOld)
+                lblOld.Dispose()
+            End If
+        Next
+    End Sub
+
 
     Private Sub pageMediMinderHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RefreshFormData()
@@ -72,9 +85,9 @@ Public Class pageMediMinderEventHistory
 
     Public Sub RefreshFormData()
 
-        Dim dbLntHistory As OleDbCommand
+        Dim dbLntHistory As OleDbCommand = Nothing
 
-        Dim dbLRdrZenritro As OleDbDataReader
+        Dim dbLRdrZenritro As OleDbDataReader = Nothing
 
         Dim strConnect As String
         Dim intID As Integer
@@ -117,7 +130,7 @@ Public Class pageMediMinderEventHistory
                     intMinutes = CInt(dbLRdrZenritro("EventHistoryMinutes"))
                     intSeconds = CInt(dbLRdrZenritro("EventHistorySeconds"))
                     If intMonth >= 1 And intMonth <= 12 Then
-                        If intDay >= 1 And intDay <= 31 Then
+                        If intDay >= 1 And intDay <= Date.DaysInMonth(intYear + 2000, intMonth) Then
                             If intMinutes >= 0 And intMinutes < 60 Then
                                 If intHour >= 0 And intHour < 24 Then
                                     If intSeconds >= 0 And intSeconds < 60 Then
@@ -151,6 +164,9 @@ Public Class pageMediMinderEventHistory
             MsgBox(ex.Message, MsgBoxStyle.Critical, "SQL Error")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "General Error")
+        Finally
+            If dbLRdrZenritro IsNot Nothing Then dbLRdrZenritro.Close()
+            If dbLntHistory IsNot Nothing AndAlso dbLntHistory.Connection IsNot Nothing Then dbLntHistory.Connection.Close()
         End Try
 
         ' With no events, the panel is left as it was.
