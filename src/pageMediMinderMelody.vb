@@ -122,7 +122,7 @@ Public Class pageMediMinderMelody
     End Sub
 
     Private Sub EnterTextBoxToBeValidated(sender As Object, e As EventArgs) Handles txtMelodyDoorbell3Tune.Enter, _
-        txtMelodyDoorbell3Tempo.Enter, txtMelodyDoorbell2Tune.Enter, txtMelodyDoorbell2Tempo.Enter, txtMelodyDoorbell1Tune.Enter, txtMelodyDoorbell1Tempo.Enter
+        txtMelodyDoorbell3Tempo.Enter, txtMelodyDoorbell2Tune.Enter, txtMelodyDoorbell2Tempo.Enter, txtMelodyDoorbell1Tune.Enter, txtMelodyDoorbell1Tempo.Enter, txtMelodyRingTempo.Enter
 
         strOriginalText = DirectCast(sender, TextBox).Text
 
@@ -130,7 +130,7 @@ Public Class pageMediMinderMelody
 
 
     Private Sub NumericTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtMelodyDoorbell3Tempo.KeyPress, _
-    txtMelodyDoorbell2Tempo.KeyPress, txtMelodyDoorbell1Tempo.KeyPress
+    txtMelodyDoorbell2Tempo.KeyPress, txtMelodyDoorbell1Tempo.KeyPress, txtMelodyRingTempo.KeyPress
 
         ' Return moves focus to the group box, so the edit is validated instead of the key being
         ' typed.
@@ -145,7 +145,7 @@ Public Class pageMediMinderMelody
 
 
     Private Sub TuneTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtMelodyDoorbell3Tune.KeyPress, _
-    txtMelodyDoorbell2Tune.KeyPress, txtMelodyDoorbell1Tune.KeyPress
+    txtMelodyDoorbell2Tune.KeyPress, txtMelodyDoorbell1Tune.KeyPress, txtMelodyRingTune.KeyPress
 
         ' Only digits, * and # are allowed, which are the codes listed in the guide.
         If Not (e.KeyChar Like "[0-9*#]") AndAlso e.KeyChar >= " "c Then e.Handled = True
@@ -153,7 +153,7 @@ Public Class pageMediMinderMelody
     End Sub
 
     Private Sub txtTempo_Validating(sender As Object, e As CancelEventArgs) Handles txtMelodyDoorbell3Tempo.Validating, _
-    txtMelodyDoorbell2Tempo.Validating, txtMelodyDoorbell1Tempo.Validating
+    txtMelodyDoorbell2Tempo.Validating, txtMelodyDoorbell1Tempo.Validating, txtMelodyRingTempo.Validating
 
         ' The text captured on Enter is passed along with the 0 to 255 range.
         If CheckData.ValidateNumber(DirectCast(sender, TextBox), 0, 255, "The Tempo can be from 0 to 255.", strOriginalText) = False Then e.Cancel = True
