@@ -53,10 +53,11 @@ Public Class pageMediMinderPreferences
         ' progress can set blnDataChanged before it is tested.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' Reset after every save, so a second save with no edits in between writes nothing.
-        blnDataChanged = False
+        ' Cleared before the update and set again only if it fails, so a second save with no
+        ' edits in between writes nothing after a successful save.
     End Sub
 
     Private Sub FillComboBoxes()
@@ -175,8 +176,9 @@ Public Class pageMediMinderPreferences
           "PreferencesInactivityTimer = " & Me.txtPreferencesInactivityTimer.Text &
           " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
 
-        ' A failed update only shows a message. The form values stay as the user left them.
+        ' A failed update shows a message and keeps the page dirty. The form values stay as the user left them.
         If Not ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 
