@@ -288,10 +288,10 @@ Public Class pageMediMinderReport
 #Region "Text Box Validation"
 
     ''' <summary>
-    ''' Only the two mains-fail boxes record their text on entry.
+    ''' The mains-fail and poll boxes record their text on entry.
     ''' </summary>
     Private Sub EnterTextBoxToBeValidated(sender As Object, e As EventArgs) Handles _
-        txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter
+        txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter, txtReportRS232TxPoll.Enter, txtReportSMSTxPoll.Enter
 
         ' Save the original value so that it can be restored should the check fail.
         Me.strOriginalText = CType(sender, TextBox).Text
