@@ -44,9 +44,9 @@ Public Class pageMediMinderTimersX
         setComboDataSource(cboTimersTestCallDay, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersTestCall1Day, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboTimersTestCallHour, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersTestCall1Hour, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboTimersTestCallMinute, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersTestCall1Minute, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
-        setComboDataSource(cboTimersOverdueDay, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersSystemCall1Day, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
-        setComboDataSource(cboTimersOverdueHour, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersSystemCall1Hour, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
-        setComboDataSource(cboTimersOverdueMinute, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersSystemCall1Minute, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
+        setComboDataSource(cboTimersOverdueDay, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersOverdue1Day, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
+        setComboDataSource(cboTimersOverdueHour, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersOverdue1Hour, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
+        setComboDataSource(cboTimersOverdueMinute, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersOverdue1Minute, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboTimersSystemCallAwayMode, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.TimersSystemCallAwayMode, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
     End Sub
 
