@@ -146,9 +146,10 @@ Public Class pageMedicalAlarmV4DaylightSaving
         Dim intOrdinal As Integer
         intDay = CInt(cboDLSBeginDay.SelectedValue)
         intOrdinal = CInt(CType(sender, ComboBox).SelectedValue)
-        ' With ordinal 6 and a day list already present, the day list and its selection are left
-        ' as they are.
-        If intOrdinal = 6 AndAlso cboDLSBeginDay.DataSource IsNot Nothing Then Exit Sub ' don't move
+        ' With ordinal 6 and the non-zero ordinals' day list already present, the day list and its
+        ' selection are left as they are.
+        If intOrdinal = 6 AndAlso cboDLSBeginDay.DataSource IsNot Nothing AndAlso
+            cboDLSBeginDay.Items.Count = clsMedicalAlarmV4.getOptionsList(clsMedicalAlarmV4.ProductOption.DaylightSavingBeginDay, cCustomer.ProductModel, cCustomer.Version).Count Then Exit Sub ' don't move
         If intOrdinal = 0 Then
             intDay = 1
             setComboDataSource(cboDLSBeginDay, clsMedicalAlarmV4.getDaysOfMonth(CInt(cboDLSBeginMonth.SelectedValue)))
