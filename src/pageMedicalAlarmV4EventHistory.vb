@@ -283,6 +283,8 @@ Public Class pageMedicalAlarmV4EventHistory
         ' The unit keeps at most 256 history records, numbered 1 to 256, and every number is
         ' queried even after gaps or invalid records.
         intNumberOfEvents = 256
+        cmd = Nothing
+        reader = Nothing
 
         strConnect = clsDatabase.ConnectStringBuild
 
@@ -323,6 +325,7 @@ Public Class pageMedicalAlarmV4EventHistory
                     ' remaining record numbers.
                     If intMonth < 1 OrElse intMonth > 12 _
                     OrElse intDay < 1 OrElse intDay > 31 _
+                    OrElse intDay > Date.DaysInMonth(2000 + intYear, intMonth) _
                     OrElse intMinute < 0 OrElse intMinute >= 60 _
                     OrElse intHour < 0 OrElse intHour >= 24 _
                     OrElse intSecond < 0 OrElse intSecond >= 60 _
@@ -373,6 +376,11 @@ Public Class pageMedicalAlarmV4EventHistory
         Catch ex As Exception
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "General Error")
+
+        Finally
+
+            If reader IsNot Nothing Then reader.Close()
+            If cmd IsNot Nothing AndAlso cmd.Connection IsNot Nothing Then cmd.Connection.Close()
 
         End Try
 
