@@ -58,6 +58,8 @@ Public Class pageMedicalAlarmV4Events
         chklstEventsMainsFail.Items.Clear()
         chklstEventsSupervision.Items.Clear()
         chklstEventsInactivity.Items.Clear()
+        chklstEventsTrouble.Items.Clear()
+        chklstEventsArm.Items.Clear()
 
         ' Key Value List is mapping the key to the bit value used to determine the state of the checkbox.
         KeyValueList = New Dictionary(Of String, Integer)
