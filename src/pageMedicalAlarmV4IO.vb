@@ -105,40 +105,45 @@ Public Class pageMedicalAlarmV4IO
     End Sub
 
     ''' <summary>
-    ''' Every combo must have a ListItemNumeric selected. An empty selection makes the cast return
-    ''' Nothing and .Value throw, and nothing here catches it.
+    ''' A combo with no ListItemNumeric selected keeps its column's stored value.
     ''' </summary>
     Private Sub UpdateDatabase()
         Dim strSQL As String
 
         'Prepare the SQL statement
         strSQL = "UPDATE tblMedicalAlarmV4 " & _
-                 "SET Input1 = " & CType(cboInput1.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Input2 = " & CType(cboInput2.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Input3 = " & CType(cboInput3.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Input4 = " & CType(cboInput4.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output1Event = " & CType(cboOutput1Event.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output2Event = " & CType(cboOutput2Event.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output3Event = " & CType(cboOutput3Event.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", OutputRadioEvent = " & CType(cboOutputRadioEvent.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output1Identity = " & CType(cboOutput1Identity.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output2Identity = " & CType(cboOutput2Identity.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output3Identity = " & CType(cboOutput3Identity.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", OutputRadioIdentity = " & CType(cboOutputRadioIdentity.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output1Function = " & CType(cboOutput1Function.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output2Function = " & CType(cboOutput2Function.SelectedItem, ListItemNumeric).Value.ToString & _
-                 ", Output3Function = " & CType(cboOutput3Function.SelectedItem, ListItemNumeric).Value.ToString & _
+                 "SET Input1 = " & ComboValue(cboInput1, "Input1") & _
+                 ", Input2 = " & ComboValue(cboInput2, "Input2") & _
+                 ", Input3 = " & ComboValue(cboInput3, "Input3") & _
+                 ", Input4 = " & ComboValue(cboInput4, "Input4") & _
+                 ", Output1Event = " & ComboValue(cboOutput1Event, "Output1Event") & _
+                 ", Output2Event = " & ComboValue(cboOutput2Event, "Output2Event") & _
+                 ", Output3Event = " & ComboValue(cboOutput3Event, "Output3Event") & _
+                 ", OutputRadioEvent = " & ComboValue(cboOutputRadioEvent, "OutputRadioEvent") & _
+                 ", Output1Identity = " & ComboValue(cboOutput1Identity, "Output1Identity") & _
+                 ", Output2Identity = " & ComboValue(cboOutput2Identity, "Output2Identity") & _
+                 ", Output3Identity = " & ComboValue(cboOutput3Identity, "Output3Identity") & _
+                 ", OutputRadioIdentity = " & ComboValue(cboOutputRadioIdentity, "OutputRadioIdentity") & _
+                 ", Output1Function = " & ComboValue(cboOutput1Function, "Output1Function") & _
+                 ", Output2Function = " & ComboValue(cboOutput2Function, "Output2Function") & _
+                 ", Output3Function = " & ComboValue(cboOutput3Function, "Output3Function") & _
                  " WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
         'Execute the SQL against the database
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
-            ' The failure is only reported. SaveFormData still clears blnDataChanged, so the same
-            ' edits are not retried on the next save.
+            ' The failure is only reported. blnDataChanged stays set, so the same edits are
+            ' written again on the next save.
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
             Exit Sub
         End If
+        blnDataChanged = False
 
     End Sub
+
+    Private Function ComboValue(ByVal cbo As ComboBox, ByVal ColumnName As String) As String
+        If cbo.SelectedItem Is Nothing Then Return ColumnName
+        Return CType(cbo.SelectedItem, ListItemNumeric).Value.ToString
+    End Function
 
     ''' <summary>
     ''' Labels are only ever turned red and never reset. Event, Identity and Function for one output
@@ -195,7 +200,6 @@ Public Class pageMedicalAlarmV4IO
         ' still in focus is counted before the check.
         Me.Validate()
         If blnDataChanged Then UpdateDatabase()
-        blnDataChanged = False
     End Sub
 
     '*************************************************************************************************
