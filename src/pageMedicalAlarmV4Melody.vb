@@ -41,10 +41,10 @@ Public Class pageMedicalAlarmV4Melody
         Me.ActiveControl = Nothing
         'SAVE DATA FROM FORM CONTROLS TO THE DATASET
         If blnDataChanged = True Then
+            blnDataChanged = False
             Call UpdateDatabase()
         End If
-        ' The flag is cleared whether or not the update ran or succeeded.
-        blnDataChanged = False
+        ' UpdateDatabase sets the flag again when the update does not succeed, so a later save retries it.
 
     End Sub
 
@@ -96,6 +96,7 @@ Public Class pageMedicalAlarmV4Melody
         For Each txtTempo As TextBox In New TextBox() {Me.txtMelodyDoorbell1Tempo, Me.txtMelodyDoorbell2Tempo, Me.txtMelodyDoorbell3Tempo, Me.txtMelodyRingTempo}
             If Not Integer.TryParse(txtTempo.Text, intTempo) Then
                 MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+                blnDataChanged = True
                 Exit Sub
             End If
         Next
@@ -116,6 +117,7 @@ Public Class pageMedicalAlarmV4Melody
         Dim blnOK As Boolean = clsDatabase.ExecuteSQLUpdateStatement(sqlString)
         If blnOK = False Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
     End Sub
 
@@ -162,13 +164,13 @@ Public Class pageMedicalAlarmV4Melody
 
 #Region "Data Validation"
     Private Sub EnterTextBoxToBeValidated(sender As Object, e As EventArgs) _
-        Handles txtMelodyDoorbell1Tempo.Enter, txtMelodyDoorbell2Tempo.Enter, txtMelodyDoorbell3Tempo.Enter, _
+        Handles txtMelodyDoorbell1Tempo.Enter, txtMelodyDoorbell2Tempo.Enter, txtMelodyDoorbell3Tempo.Enter, txtMelodyRingTempo.Enter, _
          txtMelodyDoorbell1Tune.Enter, txtMelodyDoorbell2Tune.Enter, txtMelodyDoorbell3Tune.Enter
         ' The text held on entry is passed to ValidateNumber as its original value.
         strOriginalText = CType(sender, TextBox).Text
     End Sub
 
-    Private Sub NumericTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMelodyDoorbell1Tempo.KeyPress, txtMelodyDoorbell2Tempo.KeyPress, txtMelodyDoorbell3Tempo.KeyPress
+    Private Sub NumericTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMelodyDoorbell1Tempo.KeyPress, txtMelodyDoorbell2Tempo.KeyPress, txtMelodyDoorbell3Tempo.KeyPress, txtMelodyRingTempo.KeyPress
         ' Enter moves focus to the parent so the box validates. Digits and control keys below
         ' space, such as Backspace, pass through; other characters are dropped.
         If e.KeyChar = ChrW(13) Then
@@ -179,7 +181,7 @@ Public Class pageMedicalAlarmV4Melody
         End If
     End Sub
 
-    Private Sub TuneTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMelodyDoorbell1Tune.KeyPress, txtMelodyDoorbell2Tune.KeyPress, txtMelodyDoorbell3Tune.KeyPress
+    Private Sub TuneTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMelodyDoorbell1Tune.KeyPress, txtMelodyDoorbell2Tune.KeyPress, txtMelodyDoorbell3Tune.KeyPress, txtMelodyRingTune.KeyPress
         ' Only digits, * and # are typed, the characters listed in the programming legend; control
         ' keys still pass.
         If Not e.KeyChar Like "[0-9*#]" AndAlso e.KeyChar >= " "c Then
@@ -187,7 +189,7 @@ Public Class pageMedicalAlarmV4Melody
         End If
     End Sub
 
-    Private Sub txtTempo_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMelodyDoorbell1Tempo.Validating, txtMelodyDoorbell2Tempo.Validating, txtMelodyDoorbell3Tempo.Validating
+    Private Sub txtTempo_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMelodyDoorbell1Tempo.Validating, txtMelodyDoorbell2Tempo.Validating, txtMelodyDoorbell3Tempo.Validating, txtMelodyRingTempo.Validating
         ' Cancelling keeps focus in the box until its value is from 0 to 255.
         If Not CheckData.ValidateNumber(CType(sender, TextBox), 0, 255, "The Tempo can be from 0 to 255.", strOriginalText) Then
             e.Cancel = True
