@@ -302,7 +302,7 @@ Public Class pageMedicalAlarmV4Report
     ''' strOriginalText is shared by all boxes. It holds the text of whichever box was entered last,
     ''' and that box's Validating handler restores it on failure.
     ''' </summary>
-    Private Sub EnterTextBoxToBeValidated(ByVal sender As Object, ByVal e As EventArgs) Handles txtReportPrimaryPhoneStartHour.Enter, txtReportSecondaryPhoneStartHour.Enter, txtReportSecondaryPhoneStopHour.Enter, txtReportPrimaryPhoneStopHour.Enter, txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter
+    Private Sub EnterTextBoxToBeValidated(ByVal sender As Object, ByVal e As EventArgs) Handles txtReportPrimaryPhoneStartHour.Enter, txtReportSecondaryPhoneStartHour.Enter, txtReportSecondaryPhoneStopHour.Enter, txtReportPrimaryPhoneStopHour.Enter, txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter, txtReportRS232TxPoll.Enter, txtReportSMSTxPoll.Enter
 
     '    This procedure handles the Enter event on textboxes that require validation 
     '     By saving the original contents of the textbox, the original contents can be restored if no legal number is input.
