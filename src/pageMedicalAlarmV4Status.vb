@@ -21,7 +21,7 @@ Public Class pageMedicalAlarmV4Status
 
     ''' <summary>
     ''' Does nothing until Load has set blnFormLoaded, so a host can call it early; Load then calls
-    ''' it once. The text is only appended to, never cleared here.
+    ''' it once. The text is cleared before each new fill is appended.
     ''' </summary>
     Public Sub RefreshFormData()
 
@@ -34,6 +34,7 @@ Public Class pageMedicalAlarmV4Status
             ' Rows(0) throws if the query returns no row, and a DBNull column fails conversion to
             ' Integer or Boolean. Both end in the Catch below, leaving the text partly filled.
             If FillDataTable(dtOptions, strSQL) Then
+                txtStatus.Clear()
                 Try
                     With dtOptions.Rows(0)
                         ' A tab stop at 140 pixels lines each value up after its label.
@@ -99,6 +100,7 @@ Public Class pageMedicalAlarmV4Status
         ' The font must be set before AppendText so the inserted heading is bold.
         txtStatus.SelectionFont = New Drawing.Font(txtStatus.Font.Name, txtStatus.Font.Size, FontStyle.Bold)
         txtStatus.AppendText(HeadingText & vbCrLf)
+        txtStatus.SelectionFont = txtStatus.Font
     End Sub
 
     Public Sub StatusTextAddStatusData(ByVal Data As StatusData)
