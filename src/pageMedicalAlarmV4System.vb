@@ -338,7 +338,7 @@ Public Class pageMedicalAlarmV4System
     Private Sub ControlValidated(ByVal sender As Object, ByVal e As EventArgs) Handles txtSystemLineBalance.Validated, cboSystemListenPin.Validated, _
         cboSystemLightDim.Validated, cboSystemMicrophoneSensitivity.Validated, cboSystemSpeakerVolume.Validated, _
         cboSystemLineInLevel.Validated, cboSystemLineInLevelDTMF.Validated, cboSystemLineInLevelTone.Validated, cboSystemLineInLevelModem.Validated, _
-        cboSystemLineOutLevel.Validated, cboSystemLineOutLevelDTMF.Validated, cboSystemLineOutLevelTone.Validated, cboSystemLineOutLevelModem.Validated _
+        cboSystemLineOutLevel.Validated, cboSystemLineOutLevelDTMF.Validated, cboSystemLineOutLevelTone.Validated, cboSystemLineOutLevelModem.Validated, cboSystemRadioRepeater.Validated _
         , txtSystemReportPreTime.Validated, txtSystemReportToneTime.Validated, txtSystemReportQuiteTime.Validated, txtSystemReportBetweenTime.Validated
         blnDataChanged = True
 
