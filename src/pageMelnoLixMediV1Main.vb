@@ -91,9 +91,7 @@ Public Class pageMelnoLixMediV1Main
 
         If blnDataChanged Then UpdateDatabase()
 
-        ' The flag is cleared whether or not UpdateDatabase succeeded. After a failed update, a
-        ' later save writes nothing unless another control is validated first.
-        blnDataChanged = False
+        ' UpdateDatabase clears the flag only when the update succeeds, so a later save retries.
 
     End Sub
 
@@ -331,10 +329,11 @@ Public Class pageMelnoLixMediV1Main
         "WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
 
-        ' A failure is only reported to the user. The caller still clears blnDataChanged
-        ' afterwards.
+        ' A failure is only reported to the user, and blnDataChanged stays set.
         If Not ExecuteSQLUpdateStatement(strSQL) Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+        Else
+            blnDataChanged = False
         End If
 
     End Sub
@@ -408,7 +407,7 @@ Public Class pageMelnoLixMediV1Main
 
 #Region " EventHandlers "
 
-    Private Sub EnterTextBoxToBeValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSystemVoiceMessageStartTime.Enter, txtSystemVoiceMessageFrequency.Enter, txtSystemLineToneOutputLevel.Enter, txtSystemLineBalanceAttenuation.Enter, txtReportTestCallTime.Enter, txtReportNextTestCallTime.Enter, txtPrefSupervision.Enter, txtPrefOverDueTimer.Enter, txtPrefInactivityTimer.Enter, txtPrefClientAccountNumber.Enter
+    Private Sub EnterTextBoxToBeValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSystemVoiceMessageStartTime.Enter, txtSystemVoiceMessageFrequency.Enter, txtSystemLineToneOutputLevel.Enter, txtSystemLineBalanceAttenuation.Enter, txtReportTestCallTime.Enter, txtReportNextTestCallTime.Enter, txtPrefSupervision.Enter, txtPrefOverDueTimer.Enter, txtPrefInactivityTimer.Enter, txtPrefClientAccountNumber.Enter, txtPhone1.Enter, txtPhone2.Enter, txtPhone3.Enter, txtPhone4.Enter
         ' Kept so the Validating handlers can pass the value on entry to the CheckData validators.
         ' The client account handler also restores it on a duplicate.
         strOriginalText = CType(sender, TextBox).Text
