@@ -15,6 +15,7 @@ Public Class pageMelnoLixMediV1RadioDevices
     Private cboRadioDetectorOption(8) As ComboBox
     Private bytRadioKeyType(8) As Byte
     Private bytRadioDetectorType(8) As Byte
+    Private intRadioDetectorOption(8) As Integer
 
     Private Sub pageMedicalAlarmV4RadioDevices_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
@@ -222,6 +223,7 @@ Public Class pageMelnoLixMediV1RadioDevices
                         FindComboItem(cboRadioKeyOption(i), CType(dr(strField), Integer))
                         strField = "RadioDetector" & i & "Option"
                         FindComboItem(cboRadioDetectorOption(i), CType(dr(strField), Integer))
+                        intRadioDetectorOption(i) = CType(dr(strField), Integer)
 
                         ' ID Type
                         strField = "RadioKey" & i & "Type"
@@ -296,6 +298,8 @@ Public Class pageMelnoLixMediV1RadioDevices
             If strUpdate = "" Then
                 intOption = 0
                 bytRadioDetectorType(i) = 0
+            ElseIf cboRadioDetectorOption(i).SelectedItem Is Nothing Then
+                intOption = intRadioDetectorOption(i)
             Else
                 intOption = CType(cboRadioDetectorOption(i).SelectedItem, ListItemNumeric).Value
             End If
