@@ -31,7 +31,7 @@ Public Class pageProductDetails
 
     Public Property ShowUploadEventsButton As Boolean
         Set(value As Boolean)
-            btnUploadEvents.Visible = False
+            btnUploadEvents.Visible = value
         End Set
         Get
             Return btnUploadEvents.Visible
