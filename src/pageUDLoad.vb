@@ -359,7 +359,7 @@ Public Class pageUDLoad
                 UpdateProgressDisplay(ProgressValues.Verified)
                 ResetReceiveData(UDLCommsFunctionList(0).DataType)
                 InitiateSendCommFunctionState(CommFunctionStates.RequestMemoryMappedData, intTransmitDelay)
-            Case clsPacket.PacketCommands.EepromData, clsPacket.PacketCommands.EventsData, clsPacket.PacketCommands.SmartHouseControl
+            Case clsPacket.PacketCommands.EepromData, clsPacket.PacketCommands.EventsData, clsPacket.PacketCommands.SmartHouseControl, clsPacket.PacketCommands.KeypadString
                 UpdateProgressDisplay(ProgressValues.Verified)
                 ' Getting nothing to send means the product data could not be encoded. The
                 ' function then stops with a message instead of starting a send.
@@ -375,8 +375,12 @@ Public Class pageUDLoad
                 InitiateSendCommFunctionState(CommFunctionStates.RequestSingleStructuredData, intTransmitDelay)
             Case clsPacket.PacketCommands.SendSingleStructuredData
                 UpdateProgressDisplay(ProgressValues.Verified)
-                ResetStructuredData(UDLCommsFunctionList(0))
-                InitiateSendCommFunctionState(CommFunctionStates.SendSingleStructuredData, intTransmitDelay)
+                If Not ResetStructuredData(UDLCommsFunctionList(0)) Then
+                    ' Error Encoding product data
+                    DataEncodingError()
+                Else
+                    InitiateSendCommFunctionState(CommFunctionStates.SendSingleStructuredData, intTransmitDelay)
+                End If
             Case clsPacket.PacketCommands.RequestPolledStructuredData
                 UpdateProgressDisplay(ProgressValues.Verified)
                 ResetStructuredData(UDLCommsFunctionList(0))
