@@ -74,7 +74,7 @@ Public Class pageMediMinder2Preferences
         setComboDataSource(cboPreferencesCallbackMainUnit, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesCallbackMainUnit, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboPreferencesCallbackPendant, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesCallbackPendant, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboPreferencesCallbackDetector, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesCallbackDetector, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
-        setComboDataSource(cboPreferencesCallbackInput, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesCallbackMainUnit, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
+        setComboDataSource(cboPreferencesCallbackInput, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesCallbackInput, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboPreferencesPABXTones, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesPABXTones, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboPreferencesPhoneRings, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesPhoneRings, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(cboPreferencesCountryDial, clsMediMinder2.getOptionsList(clsMediMinder2.ProductOption.PreferencesCountryDial, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))

@@ -74,7 +74,7 @@ Public Class pageMediMinderPreferences
         setComboDataSource(Me.cboPreferencesCallbackMainUnit, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesCallbackMainUnit, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(Me.cboPreferencesCallbackPendant, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesCallbackPendant, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(Me.cboPreferencesCallbackDetector, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesCallbackDetector, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
-        setComboDataSource(Me.cboPreferencesCallbackInput, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesCallbackMainUnit, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
+        setComboDataSource(Me.cboPreferencesCallbackInput, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesCallbackInput, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(Me.cboPreferencesPABXTones, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesPABXTones, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(Me.cboPreferencesPhoneRings, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesPhoneRings, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
         setComboDataSource(Me.cboPreferencesCountryDial, clsMediMinder.getOptionsList(clsMediMinder.ProductOption.PreferencesCountryDial, Globals.cCustomer.ProductModel, Globals.cCustomer.Version))
