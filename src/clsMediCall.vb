@@ -358,7 +358,7 @@ Friend Class clsMediCall
     End Function
 
     Friend Function DeleteProductDetails(ByVal CustomerProductDetails As clsCustomer) As Boolean Implements ILorroTix.DeleteProductDetails
-        clsDatabase.ExecuteSQLStatement("DELETE from tblMediCall WHERE CustomerID = " & CustomerProductDetails.CustomerID.ToString)
+        Return clsDatabase.ExecuteSQLStatement("DELETE from tblMediCall WHERE CustomerID = " & CustomerProductDetails.CustomerID.ToString)
 
     End Function
 

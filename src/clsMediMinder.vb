@@ -2231,8 +2231,7 @@ Public Class clsMediMinder
     ''' <summary>
     ''' Needs at least six bytes: year, month, day, hour, minute, second. A month outside 1 to 12
     ''' becomes January, and the day is clamped to the length of that month. Example: year 24, month
-    ''' 2, day 31 gives day 29. Hour, minute and second are not clamped; an hour above 23, or a
-    ''' minute or second above 59, makes the DateTime constructor throw.
+    ''' 2, day 31 gives day 29. An hour above 23, or a minute or second above 59, becomes 0.
     ''' </summary>
     Public Sub DecodeProductTimeV10(ByVal CustomerProductDetails As clsCustomer, ByVal ProductData() As Byte)
         'Update receive time
@@ -2260,6 +2259,9 @@ Public Class clsMediMinder
         ProductHour = ProductData(3)
         ProductMinute = ProductData(4)
         ProductSecond = ProductData(5)
+        If ProductHour > 23 Then ProductHour = 0
+        If ProductMinute > 59 Then ProductMinute = 0
+        If ProductSecond > 59 Then ProductSecond = 0
         ProductTime = New DateTime(ProductYear, ProductMonth, ProductDay, ProductHour, ProductMinute, ProductSecond)
     End Sub
 

@@ -155,7 +155,7 @@ Partial Public Class clsMediMinder2
                 strSQL += bytSQL.getNewSQLByte("ReportSMSTxPoll", 561, 91, dr)
                 strSQL += bytSQL.getNewSQLByte("ReportSMSResponse", 562, 92, dr)
                 strSQL += bytSQL.getNewSQLByte("ReportCSVIPAuthentication", 563, 93, dr)
-                strSQL += bytSQL.getNewSQLString("ReportCameraSnapShotURL", 564, 128, 94, dr)
+                strSQL += bytSQL.getNewSQLString("ReportCameraSnapShotURL", 564, 48, 94, dr)
 
                 strSQL += bytSQL.getNewSQLString("MelodyDoorbell1Tune", 613, 30, 41, dr)
                 strSQL += bytSQL.getNewSQLString("MelodyDoorbell2Tune", 645, 30, 42, dr)
@@ -311,7 +311,7 @@ Partial Public Class clsMediMinder2
                 strSQL &= "StatusArmed = " & (ProductData(596) And &H3).ToString & ", "
                 strSQL &= "StatusAlarm = " & ((ProductData(596) And &H4) <> &H0).ToString & ", "
                 strSQL &= "StatusMainsFailReported = " & ((ProductData(597) And &H1) <> &H0).ToString & ", "
-                strSQL &= "StatusMainsFailMinutes = " & ((ProductData(597) And &HD) / 2).ToString & ", "
+                strSQL &= "StatusMainsFailMinutes = " & ((ProductData(597) And &HE) \ 2).ToString & ", "
                 ' Dividing by 16 shifts bits 4 and 5 down: &H30 gives 48 / 16 = 3, so the value is
                 ' 0 to 3.
                 strSQL &= "StatusLineFailMinutes = " & ((ProductData(597) And &H30) / 16).ToString & ", "

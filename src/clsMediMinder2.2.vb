@@ -135,6 +135,7 @@ Partial Public Class clsMediMinder2
 
     Friend Sub setCommunicationLinkMenu(ByVal sender As Object, ByVal UDLFunction As clsCustomer.ZenritroCommsFunctions)
         SelectedUDLFunction = UDLFunction
+        If CommunicationLinkMenu IsNot Nothing Then CommunicationLinkMenu.Dispose()
         CommunicationLinkMenu = New ContextMenuStrip
         CommunicationLinkMenu.Items.Add("Fax Defeat Dial", My.Resources.Phone16B, AddressOf CommunicationLinkMenu_Click)
         CommunicationLinkMenu.Items.Add("Cellular Callback", My.Resources.MobilePhone16, AddressOf CommunicationLinkMenu_Click)

@@ -347,6 +347,9 @@ Partial Public Class clsMediMinder2
         ' Day is clamped into the month: day 31 with month 4 becomes 30, and day 0 becomes 1.
         If Day < 1 Then Day = 1
         If Day > DaysInMonth Then Day = DaysInMonth
+        If Hour > 23 Then Hour = 0
+        If Minute > 59 Then Minute = 0
+        If Second > 59 Then Second = 0
 
         ProductTime = New DateTime(Year, Month, Day, Hour, Minute, Second)
     End Sub

@@ -1244,6 +1244,7 @@ Public Class clsMediMinder4G
 
     Friend Sub setCommunicationLinkMenu(ByVal sender As Object, ByVal UDLFunction As clsCustomer.ZenritroCommsFunctions)
         SelectedUDLFunction = UDLFunction
+        If CommunicationLinkMenu IsNot Nothing Then CommunicationLinkMenu.Dispose()
         CommunicationLinkMenu = New ContextMenuStrip()
         CommunicationLinkMenu.Items.Add("Fax Defeat Dial", My.Resources.Phone16B, AddressOf CommunicationLinkMenu_Click)
         CommunicationLinkMenu.Items.Add("Cellular Callback", My.Resources.MobilePhone16, AddressOf CommunicationLinkMenu_Click)
@@ -1761,8 +1762,7 @@ Public Class clsMediMinder4G
     Public Sub DecodeProductTimeV10(ByVal CustomerProductDetails As clsCustomer, ByVal ProductData() As Byte)
         ' The unit sends a two-digit year, read here as 2000 + byte, so years 2000 to 2255 can be
         ' decoded. A month outside 1 to 12 becomes January, and the day is clamped into that
-        ' month. Hour, minute and second are passed through as received, and a value out of range
-        ' for any of them makes the Date constructor throw. For example, bytes 24, 2, 30 give 30
+        ' month. An hour above 23, or a minute or second above 59, becomes 0. For example, bytes 24, 2, 30 give 30
         ' February 2024, which is clamped to the 29th because 2024 is a leap year.
         Dim Year As Integer = ProductData(0) + 2000
         Dim Month As Integer = ProductData(1)
@@ -1785,6 +1785,9 @@ Public Class clsMediMinder4G
         If Day > DaysInMonth Then
             Day = DaysInMonth
         End If
+        If Hour > 23 Then Hour = 0
+        If Minute > 59 Then Minute = 0
+        If Second > 59 Then Second = 0
 
         ProductTime = New Date(Year, Month, Day, Hour, Minute, Second)
     End Sub

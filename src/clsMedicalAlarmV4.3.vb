@@ -59,6 +59,7 @@ Partial Public Class clsMedicalAlarmV4
             RaiseEvent RequestUpDownload(clsCustomer.ZenritroCommsFunctions.CommsFunctionList)
         Else
             SelectedUDLFunction = UDLFunction
+            If CommunicationLinkMenu IsNot Nothing Then CommunicationLinkMenu.Dispose()
             CommunicationLinkMenu = New ContextMenuStrip()
             If LorroTix.hasPSTNLine(cCustomer.ProductModel) Then
                 CommunicationLinkMenu.Items.Add("Fax Defeat Dial", My.Resources.Phone16B, AddressOf Me.setCommunicationLink)
