@@ -233,7 +233,7 @@ Friend Class CheckData
 
         ValidateNumber = False
         If IsNumeric(oTextBox.Text) Then
-            If CInt(oTextBox.Text) >= MinValue And CInt(oTextBox.Text) <= MaxValue Then ValidateNumber = True
+            If Math.Round(CDbl(oTextBox.Text)) >= MinValue And Math.Round(CDbl(oTextBox.Text)) <= MaxValue Then ValidateNumber = True
         End If
         If Not ValidateNumber Then
             MessageBox.Show(ValidationText, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -288,7 +288,7 @@ Friend Class CheckData
 
         ValidateNumber = False
         If IsNumeric(oTextBox.Text) Then
-            If CInt(oTextBox.Text) >= MinValue And CInt(oTextBox.Text) <= MaxValue Then ValidateNumber = True
+            If Math.Round(CDbl(oTextBox.Text)) >= MinValue And Math.Round(CDbl(oTextBox.Text)) <= MaxValue Then ValidateNumber = True
         End If
         If Not ValidateNumber Then
             MessageBox.Show(ValidationText, "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -346,9 +346,9 @@ Friend Class CheckData
              ByVal ValidationText As String, ByVal strOriginalValue As String) As Boolean
         ValidateNumber = False
         If IsNumeric(oTextBox.Text) Then
-            If CInt(oTextBox.Text) >= MinValueRange1 And CInt(oTextBox.Text) <= MaxValueRange1 Then
+            If Math.Round(CDbl(oTextBox.Text)) >= MinValueRange1 And Math.Round(CDbl(oTextBox.Text)) <= MaxValueRange1 Then
                 ValidateNumber = True
-            ElseIf CInt(oTextBox.Text) >= MinValueRange2 And CInt(oTextBox.Text) <= MaxValueRange2 Then
+            ElseIf Math.Round(CDbl(oTextBox.Text)) >= MinValueRange2 And Math.Round(CDbl(oTextBox.Text)) <= MaxValueRange2 Then
                 ValidateNumber = True
             End If
         End If
