@@ -387,8 +387,12 @@ Public Class pageUDLoad
                 InitiateSendCommFunctionState(CommFunctionStates.RequestPolledStructuredData, intTransmitDelay)
             Case clsPacket.PacketCommands.SendPolledStructuredData
                 UpdateProgressDisplay(ProgressValues.Verified)
-                ResetStructuredData(UDLCommsFunctionList(0))
-                InitiateSendCommFunctionState(CommFunctionStates.SendPolledStructuredData, intTransmitDelay)
+                If Not ResetStructuredData(UDLCommsFunctionList(0)) Then
+                    ' Error Encoding product data
+                    DataEncodingError()
+                Else
+                    InitiateSendCommFunctionState(CommFunctionStates.SendPolledStructuredData, intTransmitDelay)
+                End If
 
             Case clsPacket.PacketCommands.SaveEeprom
                 InitiateSendCommFunctionState(CommFunctionStates.RequestSaveDataToEeprom, intTransmitDelay)
