@@ -92,5 +92,13 @@ Public Class ListItems
         End If
     End Sub
 
+    ''' <summary>
+    ''' The selected item's Value for an UPDATE, or the column's own name when nothing is
+    ''' selected, so that the stored value is kept.
+    ''' </summary>
+    Public Shared Function ComboValue(ByVal cbo As ComboBox, ByVal ColumnName As String) As String
+        If cbo.SelectedItem Is Nothing Then Return ColumnName
+        Return CType(cbo.SelectedItem, ListItemNumeric).Value.ToString
+    End Function
 #End Region
 End Class

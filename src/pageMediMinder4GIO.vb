@@ -68,18 +68,19 @@ Public Class pageMediMinder4GIO
     End Sub
 
     ''' <summary>
-    ''' All six columns are written together. Every combo must have a selection when this runs.
+    ''' All six columns are written together. A combo with no selection sets its column to itself.
     ''' </summary>
     Private Sub UpdateDatabase()
         Dim Sql As String = "UPDATE " & PageTable & " SET" &
-                        " Input1 = " & cboInput1.SelectedValue.ToString &
-                        ", Input2 = " & cboInput2.SelectedValue.ToString &
-                        ", Output1 = " & cboOutput1.SelectedValue.ToString &
-                        ", Output2 = " & cboOutput2.SelectedValue.ToString &
-                        ", Output3 = " & cboOutput3.SelectedValue.ToString &
-                        ", OutputRadio = " & cboOutputRadio.SelectedValue.ToString &
+                        " Input1 = " & If(cboInput1.SelectedValue Is Nothing, "Input1", cboInput1.SelectedValue.ToString) &
+                        ", Input2 = " & If(cboInput2.SelectedValue Is Nothing, "Input2", cboInput2.SelectedValue.ToString) &
+                        ", Output1 = " & If(cboOutput1.SelectedValue Is Nothing, "Output1", cboOutput1.SelectedValue.ToString) &
+                        ", Output2 = " & If(cboOutput2.SelectedValue Is Nothing, "Output2", cboOutput2.SelectedValue.ToString) &
+                        ", Output3 = " & If(cboOutput3.SelectedValue Is Nothing, "Output3", cboOutput3.SelectedValue.ToString) &
+                        ", OutputRadio = " & If(cboOutputRadio.SelectedValue Is Nothing, "OutputRadio", cboOutputRadio.SelectedValue.ToString) &
                         " WHERE CustomerID = " & cCustomer.CustomerID.ToString
         If Not (clsDatabase.ExecuteSQLUpdateStatement(Sql)) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub
@@ -112,9 +113,10 @@ Public Class pageMediMinder4GIO
         'To Save Form Data, we must validate the form
         Me.Validate()
         'Then check if data has changed.
-        If blnDataChanged Then UpdateDatabase()
-        'Finally reset the flag
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     ''' <summary>

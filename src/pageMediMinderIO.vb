@@ -68,16 +68,17 @@ Public Class pageMediMinderIO
         Dim strSQL As String
 
         strSQL = "UPDATE tblMediMinder SET "
-        ' Every combo needs a selection here, since SelectedValue is read without a Nothing check.
-        strSQL = strSQL & "Input1 = " & cboInput1.SelectedValue.ToString
-        strSQL = strSQL & ", Input2 = " & cboInput2.SelectedValue.ToString
-        strSQL = strSQL & ", Output1 = " & cboOutput1.SelectedValue.ToString
-        strSQL = strSQL & ", Output2 = " & cboOutput2.SelectedValue.ToString
-        strSQL = strSQL & ", Output3 = " & cboOutput3.SelectedValue.ToString
-        strSQL = strSQL & ", OutputRadio = " & cboOutputRadio.SelectedValue.ToString
+        ' A combo with no selection sets its column to itself, so the saved value is kept.
+        strSQL = strSQL & "Input1 = " & If(cboInput1.SelectedValue Is Nothing, "Input1", cboInput1.SelectedValue.ToString)
+        strSQL = strSQL & ", Input2 = " & If(cboInput2.SelectedValue Is Nothing, "Input2", cboInput2.SelectedValue.ToString)
+        strSQL = strSQL & ", Output1 = " & If(cboOutput1.SelectedValue Is Nothing, "Output1", cboOutput1.SelectedValue.ToString)
+        strSQL = strSQL & ", Output2 = " & If(cboOutput2.SelectedValue Is Nothing, "Output2", cboOutput2.SelectedValue.ToString)
+        strSQL = strSQL & ", Output3 = " & If(cboOutput3.SelectedValue Is Nothing, "Output3", cboOutput3.SelectedValue.ToString)
+        strSQL = strSQL & ", OutputRadio = " & If(cboOutputRadio.SelectedValue Is Nothing, "OutputRadio", cboOutputRadio.SelectedValue.ToString)
         strSQL = strSQL & " WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 
@@ -102,8 +103,10 @@ Public Class pageMediMinderIO
         ' Validate raises Validated on the focused combo, so its edit sets blnDataChanged before
         ' the check below.
         Me.Validate()
-        If blnDataChanged Then UpdateDatabase()
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     Private Sub ControlValidated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboInput1.Validated, cboInput2.Validated, cboOutput1.Validated, cboOutput2.Validated, cboOutput3.Validated, cboOutputRadio.Validated

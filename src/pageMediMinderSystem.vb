@@ -6,7 +6,7 @@ Public Class pageMediMinderSystem
     Private Const PageTable As String = "tblMediMinder"
 
     ''' <summary>
-    ''' Set by any validated edit or track bar scroll, and cleared after a save or a reload.
+    ''' Set by any validated edit or track bar scroll, and cleared after a save that succeeds or a reload.
     ''' </summary>
     Private blnDataChanged As Boolean
     ''' <summary>
@@ -30,8 +30,10 @@ Public Class pageMediMinderSystem
         ' Validate runs validation on the focused control, so an edit still in progress can set
         ' blnDataChanged before it is tested.
         Me.Validate()
-        If blnDataChanged Then UpdateDatabase()
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     Private Sub FillComboBoxes()
@@ -147,19 +149,20 @@ Public Class pageMediMinderSystem
     Private Sub UpdateDatabase()
         ' Combo values are the option Keys. Text box values have been limited to digits and
         ' checked ranges. One row is updated for the current CustomerID.
-        If Not clsDatabase.ExecuteSQLUpdateStatement("UPDATE " & PageTable & " SET SystemLightDim = " & Me.cboSystemLightDim.SelectedValue.ToString & _
-                                                     ", SystemListenPin = " & Me.cboSystemListenPin.SelectedValue.ToString & _
-                                                     ", SystemMicrophoneSensitivity = " & Me.cboSystemMicrophoneSensitivity.SelectedValue.ToString & _
-                                                     ", SystemSpeakerVolume = " & Me.cboSystemSpeakerVolume.SelectedValue.ToString & _
-                                                     ", SystemLineInLevel = " & Me.cboSystemLineInLevel.SelectedValue.ToString & _
-                                                     ", SystemLineInLevelDTMF = " & Me.cboSystemLineInLevelDTMF.SelectedValue.ToString & _
-                                                     ", SystemLineInLevelTone = " & Me.cboSystemLineInLevelTone.SelectedValue.ToString & _
-                                                     ", SystemLineInLevelModem = " & Me.cboSystemLineInLevelModem.SelectedValue.ToString & _
-                                                     ", SystemLineOutLevel = " & Me.cboSystemLineOutLevel.SelectedValue.ToString & _
-                                                     ", SystemLineOutLevelDTMF = " & Me.cboSystemLineOutLevelDTMF.SelectedValue.ToString & _
-                                                     ", SystemLineOutLevelTone = " & Me.cboSystemLineOutLevelTone.SelectedValue.ToString & _
-                                                     ", SystemLineOutLevelModem = " & Me.cboSystemLineOutLevelModem.SelectedValue.ToString & _
-                                                     ", SystemRadioRepeater = " & Me.cboSystemRadioRepeater.SelectedValue.ToString & _
+        ' A combo with no selection sets its column to itself, so the saved value is kept.
+        If Not clsDatabase.ExecuteSQLUpdateStatement("UPDATE " & PageTable & " SET SystemLightDim = " & If(Me.cboSystemLightDim.SelectedValue Is Nothing, "SystemLightDim", Me.cboSystemLightDim.SelectedValue.ToString) & _
+                                                     ", SystemListenPin = " & If(Me.cboSystemListenPin.SelectedValue Is Nothing, "SystemListenPin", Me.cboSystemListenPin.SelectedValue.ToString) & _
+                                                     ", SystemMicrophoneSensitivity = " & If(Me.cboSystemMicrophoneSensitivity.SelectedValue Is Nothing, "SystemMicrophoneSensitivity", Me.cboSystemMicrophoneSensitivity.SelectedValue.ToString) & _
+                                                     ", SystemSpeakerVolume = " & If(Me.cboSystemSpeakerVolume.SelectedValue Is Nothing, "SystemSpeakerVolume", Me.cboSystemSpeakerVolume.SelectedValue.ToString) & _
+                                                     ", SystemLineInLevel = " & If(Me.cboSystemLineInLevel.SelectedValue Is Nothing, "SystemLineInLevel", Me.cboSystemLineInLevel.SelectedValue.ToString) & _
+                                                     ", SystemLineInLevelDTMF = " & If(Me.cboSystemLineInLevelDTMF.SelectedValue Is Nothing, "SystemLineInLevelDTMF", Me.cboSystemLineInLevelDTMF.SelectedValue.ToString) & _
+                                                     ", SystemLineInLevelTone = " & If(Me.cboSystemLineInLevelTone.SelectedValue Is Nothing, "SystemLineInLevelTone", Me.cboSystemLineInLevelTone.SelectedValue.ToString) & _
+                                                     ", SystemLineInLevelModem = " & If(Me.cboSystemLineInLevelModem.SelectedValue Is Nothing, "SystemLineInLevelModem", Me.cboSystemLineInLevelModem.SelectedValue.ToString) & _
+                                                     ", SystemLineOutLevel = " & If(Me.cboSystemLineOutLevel.SelectedValue Is Nothing, "SystemLineOutLevel", Me.cboSystemLineOutLevel.SelectedValue.ToString) & _
+                                                     ", SystemLineOutLevelDTMF = " & If(Me.cboSystemLineOutLevelDTMF.SelectedValue Is Nothing, "SystemLineOutLevelDTMF", Me.cboSystemLineOutLevelDTMF.SelectedValue.ToString) & _
+                                                     ", SystemLineOutLevelTone = " & If(Me.cboSystemLineOutLevelTone.SelectedValue Is Nothing, "SystemLineOutLevelTone", Me.cboSystemLineOutLevelTone.SelectedValue.ToString) & _
+                                                     ", SystemLineOutLevelModem = " & If(Me.cboSystemLineOutLevelModem.SelectedValue Is Nothing, "SystemLineOutLevelModem", Me.cboSystemLineOutLevelModem.SelectedValue.ToString) & _
+                                                     ", SystemRadioRepeater = " & If(Me.cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", Me.cboSystemRadioRepeater.SelectedValue.ToString) & _
                                                      ", SystemReportPreTime = " & Me.txtSystemReportPreTime.Text & _
                                                      ", SystemReportToneTime = " & Me.txtSystemReportToneTime.Text & _
                                                      ", SystemReportQuiteTime = " & Me.txtSystemReportQuiteTime.Text & _
@@ -167,6 +170,7 @@ Public Class pageMediMinderSystem
                                                      ", SystemLineBalance = " & ConvertLineBalanceStringValue(Me.txtSystemLineBalanceAttenuation.Text) & _
                                                      " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString) Then
 
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
 
         End If

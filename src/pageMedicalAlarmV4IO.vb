@@ -140,11 +140,6 @@ Public Class pageMedicalAlarmV4IO
 
     End Sub
 
-    Private Function ComboValue(ByVal cbo As ComboBox, ByVal ColumnName As String) As String
-        If cbo.SelectedItem Is Nothing Then Return ColumnName
-        Return CType(cbo.SelectedItem, ListItemNumeric).Value.ToString
-    End Function
-
     ''' <summary>
     ''' Labels are only ever turned red and never reset. Event, Identity and Function for one output
     ''' share one label, so any one of them marks the whole row.

@@ -109,11 +109,10 @@ Public Class pageMedicalAlarmV4System
         If blnDataChanged = True Then
             ' Nothing is written unless some control or slider has set the flag since the last
             ' load or save.
+            ' set the data changed to false
+            blnDataChanged = False
             Call UpdateDatabase()
         End If
-
-        ' set the data changed to false
-        blnDataChanged = False
 
     End Sub
     ''' <summary>
@@ -210,19 +209,19 @@ Public Class pageMedicalAlarmV4System
         ' update database 
         strSQL = "UPDATE tblMedicalAlarmV4 " & _
                     " SET " & _
-                        "SystemLightDim = " & CType(Me.cboSystemLightDim.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemListenPin = " & CType(Me.cboSystemListenPin.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemMicrophoneSensitivity = " & CType(Me.cboSystemMicrophoneSensitivity.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemSpeakerVolume = " & CType(Me.cboSystemSpeakerVolume.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineInLevel = " & CType(Me.cboSystemLineInLevel.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineInLevelDTMF = " & CType(Me.cboSystemLineInLevelDTMF.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineInLevelTone = " & CType(Me.cboSystemLineInLevelTone.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineInLevelModem = " & CType(Me.cboSystemLineInLevelModem.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineOutLevel = " & CType(Me.cboSystemLineOutLevel.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineOutLevelDTMF = " & CType(Me.cboSystemLineOutLevelDTMF.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineOutLevelTone = " & CType(Me.cboSystemLineOutLevelTone.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                        "SystemLineOutLevelModem = " & CType(Me.cboSystemLineOutLevelModem.SelectedItem, ListItemNumeric).Value.ToString & ", " & _
-                         "SystemRadioRepeater = " & Me.cboSystemRadioRepeater.SelectedValue.ToString & ", " & _
+                        "SystemLightDim = " & ComboValue(Me.cboSystemLightDim, "SystemLightDim") & ", " & _
+                        "SystemListenPin = " & ComboValue(Me.cboSystemListenPin, "SystemListenPin") & ", " & _
+                        "SystemMicrophoneSensitivity = " & ComboValue(Me.cboSystemMicrophoneSensitivity, "SystemMicrophoneSensitivity") & ", " & _
+                        "SystemSpeakerVolume = " & ComboValue(Me.cboSystemSpeakerVolume, "SystemSpeakerVolume") & ", " & _
+                        "SystemLineInLevel = " & ComboValue(Me.cboSystemLineInLevel, "SystemLineInLevel") & ", " & _
+                        "SystemLineInLevelDTMF = " & ComboValue(Me.cboSystemLineInLevelDTMF, "SystemLineInLevelDTMF") & ", " & _
+                        "SystemLineInLevelTone = " & ComboValue(Me.cboSystemLineInLevelTone, "SystemLineInLevelTone") & ", " & _
+                        "SystemLineInLevelModem = " & ComboValue(Me.cboSystemLineInLevelModem, "SystemLineInLevelModem") & ", " & _
+                        "SystemLineOutLevel = " & ComboValue(Me.cboSystemLineOutLevel, "SystemLineOutLevel") & ", " & _
+                        "SystemLineOutLevelDTMF = " & ComboValue(Me.cboSystemLineOutLevelDTMF, "SystemLineOutLevelDTMF") & ", " & _
+                        "SystemLineOutLevelTone = " & ComboValue(Me.cboSystemLineOutLevelTone, "SystemLineOutLevelTone") & ", " & _
+                        "SystemLineOutLevelModem = " & ComboValue(Me.cboSystemLineOutLevelModem, "SystemLineOutLevelModem") & ", " & _
+                         "SystemRadioRepeater = " & If(Me.cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", Me.cboSystemRadioRepeater.SelectedValue.ToString) & ", " & _
                          "SystemReportPreTime = " & CLng(Val(Me.txtSystemReportPreTime.Text)).ToString & ", " & _
                          "SystemReportToneTime = " & CLng(Val(Me.txtSystemReportToneTime.Text)).ToString & ", " & _
                          "SystemReportQuiteTime = " & CLng(Val(Me.txtSystemReportQuiteTime.Text)).ToString & ", " & _
@@ -231,6 +230,7 @@ Public Class pageMedicalAlarmV4System
                     " WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
         If clsDatabase.ExecuteSQLUpdateStatement(strSQL) = False Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -16,6 +16,7 @@ Public Class pageMelnoLixMediV1RadioDevices
     Private bytRadioKeyType(8) As Byte
     Private bytRadioDetectorType(8) As Byte
     Private intRadioDetectorOption(8) As Integer
+    Private intRadioKeyOption(8) As Integer
 
     Private Sub pageMedicalAlarmV4RadioDevices_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
@@ -41,8 +42,8 @@ Public Class pageMelnoLixMediV1RadioDevices
     ''' <summary>
     ''' Validate runs first so that a code still being typed in the focused box goes through its
     ''' Validating and Validated handlers. That can set blnDataChanged before the test below. The
-    ''' flag is cleared even when the update fails, so a failed save is reported once and not
-    ''' retried.
+    ''' flag is cleared before the update and set again if it fails, so a failed save is retried
+    ''' by the next save.
     ''' </summary>
     Public Sub SaveFormData()
 
@@ -50,13 +51,11 @@ Public Class pageMelnoLixMediV1RadioDevices
         ' before moving to another page.
         Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         Else
             ' Nothing to do.
         End If
-
-        ' Reset flag
-        blnDataChanged = False
 
     End Sub
 
@@ -221,6 +220,7 @@ Public Class pageMelnoLixMediV1RadioDevices
                         ' runs. When the stored option is 0, that handler blanks the ID code
                         ' loaded just above and zeroes the type.
                         FindComboItem(cboRadioKeyOption(i), CType(dr(strField), Integer))
+                        intRadioKeyOption(i) = CType(dr(strField), Integer)
                         strField = "RadioDetector" & i & "Option"
                         FindComboItem(cboRadioDetectorOption(i), CType(dr(strField), Integer))
                         intRadioDetectorOption(i) = CType(dr(strField), Integer)
@@ -278,8 +278,10 @@ Public Class pageMelnoLixMediV1RadioDevices
             If strUpdate = "" Then
                 intOption = 0
                 bytRadioKeyType(i) = 0
+            ElseIf cboRadioKeyOption(i).SelectedItem Is Nothing Then
+                intOption = intRadioKeyOption(i)
             Else
-                ' A non-empty code needs a selected option here. The Validated handlers select
+                ' A non-empty code with no selected option keeps its stored one. The Validated handlers select
                 ' item 1 when a code is entered while nothing or Unprogrammed is chosen.
                 intOption = CType(cboRadioKeyOption(i).SelectedItem, ListItemNumeric).Value
             End If
@@ -320,6 +322,7 @@ Public Class pageMelnoLixMediV1RadioDevices
         strSQL += " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 
