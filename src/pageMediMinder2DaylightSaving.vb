@@ -64,8 +64,16 @@ Public Class pageMediMinder2DaylightSaving
                     ' assigned.
                     cboDLSBeginOrdinal_SelectionChangeCommitted(cboDLSBeginOrdinal, Nothing)
                     cboDLSEndOrdinal_SelectionChangeCommitted(cboDLSEndOrdinal, Nothing)
+                    Dim beginFallback As Object = cboDLSBeginDay.SelectedValue
+                    Dim endFallback As Object = cboDLSEndDay.SelectedValue
                     cboDLSBeginDay.SelectedValue = CInt(.Item("DaylightSavingBeginDay"))
+                    If cboDLSBeginDay.SelectedValue Is Nothing AndAlso beginFallback IsNot Nothing Then
+                        cboDLSBeginDay.SelectedValue = beginFallback
+                    End If
                     cboDLSEndDay.SelectedValue = CInt(.Item("DaylightSavingEndDay"))
+                    If cboDLSEndDay.SelectedValue Is Nothing AndAlso endFallback IsNot Nothing Then
+                        cboDLSEndDay.SelectedValue = endFallback
+                    End If
                 End With
 
             Catch ex As Exception
@@ -90,6 +98,7 @@ Public Class pageMediMinder2DaylightSaving
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
     End Sub
 
@@ -123,9 +132,9 @@ Public Class pageMediMinder2DaylightSaving
         ' the check below.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
 

@@ -73,8 +73,16 @@ Public Class pageMediMinder4GDaylightSaving
                     ' nothing to match.
                     cboDLSBeginOrdinal_SelectionChangeCommitted(cboDLSBeginOrdinal, Nothing)
                     cboDLSEndOrdinal_SelectionChangeCommitted(cboDLSEndOrdinal, Nothing)
+                    Dim beginFallback As Object = cboDLSBeginDay.SelectedValue
+                    Dim endFallback As Object = cboDLSEndDay.SelectedValue
                     cboDLSBeginDay.SelectedValue = CInt(oDataRow("DaylightSavingBeginDay"))
+                    If cboDLSBeginDay.SelectedValue Is Nothing AndAlso beginFallback IsNot Nothing Then
+                        cboDLSBeginDay.SelectedValue = beginFallback
+                    End If
                     cboDLSEndDay.SelectedValue = CInt(oDataRow("DaylightSavingEndDay"))
+                    If cboDLSEndDay.SelectedValue Is Nothing AndAlso endFallback IsNot Nothing Then
+                        cboDLSEndDay.SelectedValue = endFallback
+                    End If
 
                     oDataRow = Nothing
 
@@ -104,6 +112,7 @@ Public Class pageMediMinder4GDaylightSaving
 
         If clsDatabase.ExecuteSQLUpdateStatement(strSQL) = False Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
     End Sub
 
@@ -139,11 +148,11 @@ Public Class pageMediMinder4GDaylightSaving
         Validate()
 
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
 
-        ' Cleared even when the update failed, so a failed save is not retried on the next call.
-        blnDataChanged = False
+        ' Cleared before the update and set again if it fails, so a failed save is retried on the next call.
     End Sub
 
     ''' <summary>

@@ -54,8 +54,16 @@ Public Class pageMedicalAlarmV4DaylightSaving
                     ' day is set, so the stored day is matched against the right list.
                     cboDLSBeginOrdinal_SelectionChangeCommitted(cboDLSBeginOrdinal, Nothing)
                     cboDLSEndOrdinal_SelectionChangeCommitted(cboDLSEndOrdinal, Nothing)
+                    Dim beginFallback As Object = cboDLSBeginDay.SelectedValue
+                    Dim endFallback As Object = cboDLSEndDay.SelectedValue
                     cboDLSBeginDay.SelectedValue = CType(.Item("DaylightSavingBeginDay"), Integer)
+                    If cboDLSBeginDay.SelectedValue Is Nothing AndAlso beginFallback IsNot Nothing Then
+                        cboDLSBeginDay.SelectedValue = beginFallback
+                    End If
                     cboDLSEndDay.SelectedValue = CType(.Item("DaylightSavingEndDay"), Integer)
+                    If cboDLSEndDay.SelectedValue Is Nothing AndAlso endFallback IsNot Nothing Then
+                        cboDLSEndDay.SelectedValue = endFallback
+                    End If
                 End With
             Catch ex As Exception
                 MsgBox(ex.Message, vbCritical, "General Error")
@@ -77,7 +85,10 @@ Public Class pageMedicalAlarmV4DaylightSaving
                                                         "DaylightSavingBeginMonth = " & cboDLSBeginMonth.SelectedValue.ToString & ", " &
                                                         "DaylightSavingEndMonth = " & cboDLSEndMonth.SelectedValue.ToString &
                 " WHERE CustomerID = " & cCustomer.CustomerID.ToString
-        If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then MsgBox("Update Failed.", vbCritical, "Update")
+        If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
+            MsgBox("Update Failed.", vbCritical, "Update")
+        End If
     End Sub
 
     Private Sub CheckChanges()
@@ -98,9 +109,9 @@ Public Class pageMedicalAlarmV4DaylightSaving
         ' the check below.
         Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     Private Sub ControlValidated(sender As Object, e As EventArgs) _
