@@ -153,12 +153,11 @@ Public Class pageMediMinder2EventHistory
 
                         ' Stored text is read as "day-month-year hour:minute:second" with a
                         ' two-digit year, so "05-03-24 14:07:09" becomes 5 March 2024 14:07:09.
-                        ' Day is only checked against 31, so a day past the end of its month
-                        ' passes here but makes New Date throw, and the general Catch then ends
-                        ' all further loading.
+                        ' Day is checked against the length of its month, so a day such as
+                        ' 30 February is skipped here instead of making New Date throw.
                         If Integer.TryParse(DateSplit(2), Year) AndAlso
                            Integer.TryParse(DateSplit(1), Month) AndAlso Month >= 1 AndAlso Month <= 12 AndAlso
-                           Integer.TryParse(DateSplit(0), Day) AndAlso Day >= 1 AndAlso Day <= 31 AndAlso
+                           Integer.TryParse(DateSplit(0), Day) AndAlso Day >= 1 AndAlso Day <= Date.DaysInMonth(Year + 2000, Month) AndAlso
                            Integer.TryParse(TimeSplit(0), Hour) AndAlso Hour >= 0 AndAlso Hour < 24 AndAlso
                            Integer.TryParse(TimeSplit(1), minutes) AndAlso minutes >= 0 AndAlso minutes < 60 AndAlso
                            Integer.TryParse(TimeSplit(2), seconds) AndAlso seconds >= 0 AndAlso seconds < 60 Then
@@ -195,7 +194,7 @@ Public Class pageMediMinder2EventHistory
                     ' Year is an offset from 2000 and is not range-checked, so only month, day and
                     ' time are validated before building the date.
                     If Month >= 1 AndAlso Month <= 12 AndAlso
-                         Day >= 1 AndAlso Day <= 31 AndAlso
+                         Day >= 1 AndAlso Day <= Date.DaysInMonth(Year + 2000, Month) AndAlso
                          minutes >= 0 AndAlso minutes < 60 AndAlso
                          Hour >= 0 AndAlso Hour < 24 AndAlso
                          seconds >= 0 AndAlso seconds < 60 Then

@@ -15,6 +15,10 @@ Public Class pageMediMinder4GEventHistory
     Private Sub DisplayEventHistory(EventHistoryList As List(Of clsEventHistoryXML))
         ' ReDim gives indices 0 to 192 and rows fill 1 to Count, so index 0 stays empty. This
         ' needs intNumberOfEvents set first and at most 192 entries in the list.
+        RemoveLabels(lblEventNumber)
+        RemoveLabels(lblEventTime)
+        RemoveLabels(lblEventText)
+        RemoveLabels(lblEventZENRITRO)
         ReDim lblEventNumber(intNumberOfEvents)
         ReDim lblEventTime(intNumberOfEvents)
         ReDim lblEventText(intNumberOfEvents)
@@ -83,14 +87,24 @@ Public Class pageMediMinder4GEventHistory
         pnlDetails.ResumeLayout()
     End Sub
 
+    Private Sub RemoveLabels(lblArray() As Label)
+        If lblArray Is Nothing Then Return
+        For Each lblOld As Label In lblArray
+            If lblOld IsNot Nothing Then
+                pnlDetails.Controls.Remove(lblOld)
+                lblOld.Dispose()
+            End If
+        Next
+    End Sub
+
     Private Sub pageMediMinder4GHistory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call RefreshFormData()
     End Sub
     Public Sub RefreshFormData()
         ' Get the current Event history entries extracted from the product.
 
-        Dim objdbcmd As OleDb.OleDbCommand
-        Dim objMemberReader As OleDb.OleDbDataReader
+        Dim objdbcmd As OleDb.OleDbCommand = Nothing
+        Dim objMemberReader As OleDb.OleDbDataReader = Nothing
         Dim strSQL As String
         Dim strConnect As String
         Dim intReadSequentialNumber As Integer
@@ -148,11 +162,11 @@ Public Class pageMediMinder4GEventHistory
                         Dim arrTime() As String = Split(arrDateAndTime(1), ":", 3)
 
                         ' A row is used only if every field parses and lies in range; any other
-                        ' row is skipped without a message. Day is bounded only to 1-31, not to
-                        ' the month's length.
+                        ' row is skipped without a message. Day is bounded to the month's
+                        ' length.
                         If Integer.TryParse(arrDate(2), YY) _
                          AndAlso Integer.TryParse(arrDate(1), MM) AndAlso 1 <= MM AndAlso MM <= 12 _
-                         AndAlso Integer.TryParse(arrDate(0), DD) AndAlso 1 <= DD AndAlso DD <= 31 _
+                         AndAlso Integer.TryParse(arrDate(0), DD) AndAlso 1 <= DD AndAlso DD <= Date.DaysInMonth(YY + 2000, MM) _
                          AndAlso Integer.TryParse(arrTime(0), HH) AndAlso 0 <= HH AndAlso HH <= 23 _
                          AndAlso Integer.TryParse(arrTime(1), Minutes) AndAlso 0 <= Minutes AndAlso Minutes <= 59 _
                          AndAlso Integer.TryParse(arrTime(2), Seconds) AndAlso 0 <= Seconds AndAlso Seconds <= 59 Then
@@ -174,6 +188,9 @@ Public Class pageMediMinder4GEventHistory
             MsgBox(myerror.Message, vbCritical, "SQL Error")
         Catch ex As Exception
             MsgBox(ex.Message, vbCritical, "General Error")
+        Finally
+            If objMemberReader IsNot Nothing Then objMemberReader.Close()
+            If objdbcmd IsNot Nothing AndAlso objdbcmd.Connection IsNot Nothing Then objdbcmd.Connection.Close()
         End Try
 
         ' Display runs after the Try, so rows gathered before an error are still shown. Sort uses

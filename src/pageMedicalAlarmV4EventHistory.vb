@@ -94,6 +94,9 @@ Public Class pageMedicalAlarmV4EventHistory
     Private Sub DisplayEventHistory(ByVal EventHistoryList As List(Of EventHistoryItem))
 
 
+        RemoveLabels(lblEventNumber)
+        RemoveLabels(lblEventTime)
+        RemoveLabels(lblEventText)
         ReDim lblEventNumber(intNumberOfEvents)
         ReDim lblEventTime(intNumberOfEvents)
         ReDim lblEventText(intNumberOfEvents)
@@ -152,6 +155,16 @@ Public Class pageMedicalAlarmV4EventHistory
 
         pnlDetails.ResumeLayout()
 
+    End Sub
+
+    Private Sub RemoveLabels(lblArray() As Label)
+        If lblArray Is Nothing Then Return
+        For Each lblOld As Label In lblArray
+            If lblOld IsNot Nothing Then
+                pnlDetails.Controls.Remove(lblOld)
+                lblOld.Dispose()
+            End If
+        Next
     End Sub
 
     ''' <summary>
