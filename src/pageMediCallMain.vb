@@ -358,7 +358,7 @@ Public Class pageMediCallMain
     ''' Keeps the text from before the edit so a validator can restore it. One shared field is
     ''' enough because only one box has focus at a time.
     ''' </summary>
-    Private Sub EnterTextBoxToBeValidated(ByVal sender As Object, ByVal e As EventArgs) Handles txtPrefAccountNumber.Enter, txtReportTestCallTime.Enter, txtReportNextTestCallTime.Enter, txtPrefInactivityTimer.Enter, txtSystemLineToneOutputLevel.Enter, txtSystemLineBalanceAttenuation.Enter, txtPrefOverDueTimer.Enter, txtPrefSupervision.Enter
+    Private Sub EnterTextBoxToBeValidated(ByVal sender As Object, ByVal e As EventArgs) Handles txtPrefAccountNumber.Enter, txtReportTestCallTime.Enter, txtReportNextTestCallTime.Enter, txtPrefInactivityTimer.Enter, txtSystemLineToneOutputLevel.Enter, txtSystemLineBalanceAttenuation.Enter, txtPrefOverDueTimer.Enter, txtPrefSupervision.Enter, txtPhone1.Enter, txtPhone2.Enter, txtPhone3.Enter, txtPhone4.Enter
         strOriginalText = CType(sender, TextBox).Text
     End Sub
 

@@ -37,9 +37,9 @@ Public Class pageMediMinder2Melody
         Me.ActiveControl = Nothing
 
         If blnDataChanged Then
+            blnDataChanged = False ' Changing the form data
             Call UpdateDatabase()
         End If
-        blnDataChanged = False ' Changing the form data
 
     End Sub
 
@@ -107,6 +107,7 @@ Public Class pageMediMinder2Melody
 
         If clsDatabase.ExecuteSQLUpdateStatement(strSQL) = False Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
 
     End Sub
@@ -190,7 +191,8 @@ Public Class pageMediMinder2Melody
                                         ByVal e As System.Windows.Forms.KeyPressEventArgs) _
                                     Handles txtMelodyDoorbell3Tune.KeyPress, _
                                             txtMelodyDoorbell2Tune.KeyPress, _
-                                            txtMelodyDoorbell1Tune.KeyPress
+                                            txtMelodyDoorbell1Tune.KeyPress, _
+                                            txtMelodyRingTune.KeyPress
         ' Allows only numbers, * and # to be entered
 
         If (e.KeyChar Like "[0-9*#]" = False) AndAlso (e.KeyChar >= " "c) Then

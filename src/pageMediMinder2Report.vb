@@ -16,7 +16,7 @@ Public Class pageMediMinder2Report
     Private blnFormLoaded As Boolean
 
     ''' <summary>
-    ''' Shared by all validated text boxes; only the two mains fail boxes store into it on Enter,
+    ''' Shared by all validated text boxes; the mains fail and poll boxes store into it on Enter,
     ''' and it is passed to ValidateNumber as the prior text.
     ''' </summary>
     Private strOriginalText As String
@@ -82,11 +82,11 @@ Public Class pageMediMinder2Report
         ' does not set blnDataChanged.
         Me.Validate()       '   Triggers control_validating if the last changed data has not been validated yet.
         If blnDataChanged = True Then   'If something has changed
+            blnDataChanged = False
             UpdateDatabase()        'Update the database.
         End If
-        ' Cleared whether or not UpdateDatabase succeeded; after a failed update nothing is
-        ' written again until another control is validated.
-        blnDataChanged = False
+        ' Cleared before the update and set again if it fails, so a failed update is written
+        ' again on the next save.
 
     End Sub
 
@@ -249,6 +249,7 @@ Public Class pageMediMinder2Report
         ' Only a False return is reported; the page values are left as typed.
         If clsDatabase.ExecuteSQLUpdateStatement(sqlUpdate.ToString, txtReportCameraSnapShotURL.Text) = False Then
             MsgBox("Update Failed.", 0 + 16, "Update")      'Message type error.
+            blnDataChanged = True
         End If
     End Sub
 
@@ -307,7 +308,7 @@ Public Class pageMediMinder2Report
     '*************************************************************************************************
 
     Private Sub EnterTextBoxToBeValidated(sender As Object, e As EventArgs) Handles _
-        txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter
+        txtReportMainsFailDelay.Enter, txtReportMainsFailRepeat.Enter, txtReportRS232TxPoll.Enter, txtReportSMSTxPoll.Enter
 
         ' Captures the text on entry so the Validating handlers can pass it to ValidateNumber.
         strOriginalText = DirectCast(sender, TextBox).Text
