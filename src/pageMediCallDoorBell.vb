@@ -43,9 +43,9 @@ Public Class pageMediCallDoorBell
     Public Sub SaveFormData()
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     Public Sub RefreshFormData()
@@ -95,6 +95,7 @@ Public Class pageMediCallDoorBell
                             " WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strUpdate) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -88,6 +88,7 @@ Public Class pageMediMinder2IO
         bOK = clsDatabase.ExecuteSQLUpdateStatement(sUpdate)
         If bOK = False Then
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
+            blnDataChanged = True
         End If
     End Sub
 
@@ -126,9 +127,9 @@ Public Class pageMediMinder2IO
         ' before the check.
         Me.Validate()
         If (blnDataChanged) Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     ''' <summary>

@@ -53,12 +53,10 @@ Public Class pageMediMinder2Timers
 
         ' Update the database if any data changed
         If blnDataChanged Then
+            blnDataChanged = False
             ' Writes every column in one statement, not only the ones that changed.
             UpdateDatabase()
         End If
-
-        ' Clear the datachanged flag
-        blnDataChanged = False
     End Sub
 
     Private Sub FillComboBoxes()
@@ -259,8 +257,9 @@ Public Class pageMediMinder2Timers
                           "TimersSunriseHour = " & cboTimersSunriseHour.SelectedValue.ToString & ", " &
                           "TimersSunsetHour = " & cboTimersSunsetHour.SelectedValue.ToString &
                       " WHERE CustomerID = " & cCustomer.CustomerID.ToString
-        ' On failure only a message is shown. SaveFormData still clears blnDataChanged afterwards.
+        ' On failure a message is shown and blnDataChanged is set again, so a later save retries.
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

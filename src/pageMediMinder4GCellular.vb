@@ -77,11 +77,9 @@ Public Class pageMediMinder4GCellular
         If blnDataChanged Then
             ' Me.Validate above runs Validating and Validated for the focused control, so an edit
             ' still in progress sets blnDataChanged before this test.
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        ' Reset Changed flag
-        blnDataChanged = False
     End Sub
 
 #Region "Combo Box Loading routines"
@@ -237,7 +235,8 @@ Public Class pageMediMinder4GCellular
 
         ' Save data in database
         If (Not ClsDatabase.ExecuteSQLUpdateStatement(strSQL.ToString)) Then
-            ' A failure is only reported here. SaveFormData clears blnDataChanged either way.
+            ' A failure is reported here, and blnDataChanged is set again so a later save retries.
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

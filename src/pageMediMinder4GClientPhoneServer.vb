@@ -23,9 +23,9 @@ Public Class pageMediMinder4GClientPhoneServer
         Me.Validate()
 
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     Public Sub setComboDataSource(ByVal cboComboBox As ComboBox, ByVal oList As List(Of KeyValuePair(Of Integer, String)))
@@ -147,6 +147,7 @@ Public Class pageMediMinder4GClientPhoneServer
         lstOfCommands.Add(strSQL)
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(lstOfCommands) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

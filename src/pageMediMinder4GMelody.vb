@@ -46,9 +46,10 @@ Public Class pageMediMinder4GMelody
         ' Validated events run and set blnDataChanged before it is tested below.
         Me.ActiveControl = Nothing
 
-        If blnDataChanged Then UpdateDatabase()
-
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     Public Sub RefreshFormData()
@@ -107,6 +108,7 @@ Public Class pageMediMinder4GMelody
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strUpdate) Then
 
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
 
         End If

@@ -47,12 +47,12 @@ Public Class pageMediMinder4GPreferences
 		' progress is checked and can set blnDataChanged before the test below.
 		Me.Validate()
 		If blnDataChanged = True Then
+			blnDataChanged = False
 			' Update the database
 			UpdateDatabase()
 		End If
-		' Cleared whether or not the update succeeded; UpdateDatabase only shows a message on
+		' Cleared before the update; UpdateDatabase shows a message and sets it again on
 		' failure.
-		blnDataChanged = False
 	End Sub
 
 	Private Sub FillComboBoxes()
@@ -164,6 +164,7 @@ Public Class pageMediMinder4GPreferences
 									 "PreferencesSupervision = " & txtPreferencesSupervision.Text & ", " &
 									 "PreferencesInactivityTimer = " & txtPreferencesInactivityTimer.Text &
 									 " WHERE CustomerID = " & cCustomer.CustomerID.ToString) = False Then
+			blnDataChanged = True
 			MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
 		End If
 	End Sub

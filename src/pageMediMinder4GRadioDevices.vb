@@ -36,12 +36,12 @@ Public Class pageMediMinder4GRadioDevices
         Me.ActiveControl = Nothing ' Force any validation
 
         ' Clearing ActiveControl above raises Validating and Validated on the focused box, which
-        ' sets blnDataChanged for an edit still in progress. The flag is cleared even when the
+        ' sets blnDataChanged for an edit still in progress. The flag is set again when the
         ' update fails.
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     Private Sub CreateIndexes()
@@ -211,6 +211,7 @@ Public Class pageMediMinder4GRadioDevices
         strSQL = strSQL.Remove(strSQL.Length - 2) & " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -40,13 +40,11 @@ Public Class pageMediMinder4GReport
         'When cursor is inside a text box, make sure and validate to capture change before saving.
         Me.Validate()
 
-        ' The flag is cleared below whether or not the update succeeded.
+        ' The flag is cleared before the update and set again if it fails.
         If blnDataChanged = True Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        'Set data changed flag back to false
-        blnDataChanged = False
     End Sub
 
     ''' <summary>
@@ -229,6 +227,7 @@ Public Class pageMediMinder4GReport
         sbSQL.Append(" WHERE CustomerID = " & cCustomer.CustomerID.ToString)
 
         If Not ExecuteSQLUpdateStatement(sbSQL.ToString) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

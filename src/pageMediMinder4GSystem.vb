@@ -22,11 +22,11 @@ Public Class pageMediMinder4GSystem
         ' that has not been left yet can set blnDataChanged before the check below.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' Cleared even when the update reports failure, so saving again without a further edit
-        ' does not retry.
-        blnDataChanged = False
+        ' Set again when the update reports failure, so saving again without a further edit
+        ' retries.
     End Sub
 
     ''' <summary>
@@ -193,7 +193,8 @@ Public Class pageMediMinder4GSystem
         blnResult = clsDatabase.ExecuteSQLUpdateStatement(strUpdateCommand)
 
         If Not blnResult Then
-            ' The failure is only reported. The values stay on screen.
+            ' The failure is reported and the page stays dirty. The values stay on screen.
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -52,10 +52,10 @@ Public Class pageMediMinder4GTimers
         ' value could be skipped.
         Me.Validate()
         If (blnDataChanged) Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' Cleared whether or not the update succeeded.
-        blnDataChanged = False
+        ' Cleared before the update and set again if it fails.
 
     End Sub
 
@@ -278,8 +278,9 @@ Public Class pageMediMinder4GTimers
             & "TimersSunsetHour = " & cboTimersSunsetHour.SelectedValue.ToString _
             & " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
 
-        ' A failed update only shows a message, and the values on the form are kept.
+        ' A failed update shows a message and keeps the page dirty, and the values on the form are kept.
         If Not (clsDatabase.ExecuteSQLUpdateStatement(strSQL)) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", vbCritical, "Update")
         End If
 

@@ -35,8 +35,10 @@ Public Class pageMediMinderClientPhoneServer
         ' Validate runs Validating/Validated on the focused box, so an edit still in progress sets
         ' blnDataChanged before it is tested.
         Validate()
-        If blnDataChanged Then UpdateDatabase()
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
     End Sub
 
     Public Sub setComboDataSource(ByVal cboComboBox As ComboBox, ByVal oList As List(Of System.Collections.Generic.KeyValuePair(Of Integer, String)))
@@ -131,7 +133,10 @@ Public Class pageMediMinderClientPhoneServer
         SQLStmtCol.Add(SQLStmt)
 
         'Execute the SQL Statement
-        If Not (clsDatabase.ExecuteSQLUpdateStatement(SQLStmtCol)) Then MsgBox("Update Failed.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Update")
+        If Not (clsDatabase.ExecuteSQLUpdateStatement(SQLStmtCol)) Then
+            blnDataChanged = True
+            MsgBox("Update Failed.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Update")
+        End If
     End Sub
 
     Private Sub CheckChanges()

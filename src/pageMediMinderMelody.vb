@@ -33,10 +33,9 @@ Public Class pageMediMinderMelody
         Me.ActiveControl = Nothing
 
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        blnDataChanged = False
 
     End Sub
 
@@ -95,6 +94,7 @@ Public Class pageMediMinderMelody
                                         "',MelodyRingTune = '" & txtMelodyRingTune.Text.Replace("'", "''") & _
                                         "' WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString) Then
 
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -42,10 +42,12 @@ Public Class pageMediMinderRadioDevices
         ' Clearing the active control makes the focused box run Validating and Validated now, so
         ' an edit still in progress sets blnDataChanged before it is tested below.
         ActiveControl = Nothing
-        If blnDataChanged Then UpdateDatabase()
-        ' Cleared even when the update reports failure, because UpdateDatabase returns nothing to
-        ' say so.
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            UpdateDatabase()
+        End If
+        ' Cleared before the update; UpdateDatabase sets it again when the update reports failure,
+        ' so a later save retries.
     End Sub
 
     Private Sub CreateIndexes()
@@ -226,6 +228,7 @@ Public Class pageMediMinderRadioDevices
         strSQL = strSQL & " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
             Exit Sub
         End If

@@ -69,12 +69,12 @@ Public Class pageMediMinderReport
         Me.Validate()
 
         If Me.blnDataChanged Then
+            Me.blnDataChanged = False
             Me.UpdateDatabase()
         End If
 
-        ' The flag is cleared whether or not UpdateDatabase succeeded, so a failed update is only
-        ' attempted again after another control is validated.
-        Me.blnDataChanged = False
+        ' The flag is cleared before the update and set again if it fails, so a failed update is
+        ' attempted again on the next save.
 
     End Sub
 
@@ -244,6 +244,7 @@ Public Class pageMediMinderReport
         strSQL.Append(" WHERE CustomerID = " & cCustomer.CustomerID.ToString)
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL.ToString) Then
+            Me.blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -61,9 +61,9 @@ Public Class pageMediMinderTimers
         Me.Validate()
 
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
     Private Sub FillComboBoxes()
@@ -197,6 +197,7 @@ Public Class pageMediMinderTimers
                         " WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
         If Not ExecuteSQLUpdateStatement(SQLStatement) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

@@ -39,10 +39,10 @@ Public Class pageMediMinderTimersV2_2
         Me.Validate()
 
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' The flag is cleared whether or not the update succeeded.
-        blnDataChanged = False
+        ' The flag is cleared before the update and set again if the update fails.
 
     End Sub
 
@@ -223,6 +223,7 @@ Public Class pageMediMinderTimersV2_2
                                                      ", TimersSystemCallRepeat = " & txtTimersSystemCallRepeat.Text & _
                                                      ", TimersSystemCallAwayMode = " & cboTimersSystemCallAwayMode.SelectedValue.ToString & _
                                                      " WHERE CustomerID = " & cCustomer.CustomerID.ToString) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

@@ -30,11 +30,11 @@ Public Class pageMediMinderTimersX
         ' edit sets blnDataChanged before it is tested below.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' The flag is cleared even when the update fails, so a failed save is not retried by a
-        ' later call.
-        blnDataChanged = False
+        ' The flag is cleared before the update and set again if it fails, so a failed save is
+        ' retried by a later call.
     End Sub
 
     Private Sub FillComboBoxes()
@@ -119,6 +119,7 @@ Public Class pageMediMinderTimersX
                 "TimersSystemCallAwayMode = " & cboTimersSystemCallAwayMode.SelectedValue.ToString &
                 " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString) Then
 
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

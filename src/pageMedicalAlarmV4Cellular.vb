@@ -33,10 +33,10 @@ Public Class pageMedicalAlarmV4Cellular
         ' progress sets blnDataChanged before it is tested.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' Cleared even when the update fails, so a failed save is not retried by the next call.
-        blnDataChanged = False
+        ' Cleared before the update and set again if it fails, so a failed save is retried by the next call.
     End Sub
 
     Private Sub FillComboBoxes()
@@ -107,6 +107,7 @@ Public Class pageMedicalAlarmV4Cellular
                                          & "CellularSidetoneGain = " & txtCellularSidetoneGain.Text & " " _
                                          & "WHERE CustomerID = " & cCustomer.CustomerID.ToString) Then
 
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

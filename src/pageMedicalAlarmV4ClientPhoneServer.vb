@@ -168,7 +168,7 @@ Public Class pageMedicalAlarmV4ClientPhoneServer
     ''' <summary>
     ''' Me.Validate runs Validating and Validated on the control that still has focus. This lets an
     ''' edit the user has not tabbed out of set the dirty flag before it is tested. The flag is
-    ''' cleared afterwards whether or not the update succeeded.
+    ''' cleared before the update and set again by UpdateDatabase if the update fails.
     ''' </summary>
     Public Sub SaveFormData()
 
@@ -176,12 +176,11 @@ Public Class pageMedicalAlarmV4ClientPhoneServer
         Me.Validate()
 
         If blnDataChanged = True Then
+            ' Reset dirty flag.
+            blnDataChanged = False
             ' Update Database
             UpdateDatabase()
         End If
-
-        ' Reset dirty flag.
-        blnDataChanged = False
 
     End Sub
 
@@ -451,6 +450,7 @@ Public Class pageMedicalAlarmV4ClientPhoneServer
 
         ' Add string to save array.
         If clsDatabase.ExecuteSQLUpdateStatement(cSQLStatements) = False Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

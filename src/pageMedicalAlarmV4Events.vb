@@ -131,9 +131,9 @@ Public Class pageMedicalAlarmV4Events
         Me.Validate()
         'Save the data
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
     Public Sub RefreshFormData()
         ' Calls made before the page has loaded do nothing, because the list items and
@@ -207,6 +207,7 @@ Public Class pageMedicalAlarmV4Events
         ' Val reads only the leading number and gives 0 for an empty box, so a cleared count is
         ' saved as 0. The counts of hidden boxes are written too, with whatever text they hold.
         If clsDatabase.ExecuteSQLUpdateStatement("UPDATE tblMedicalAlarmV4Events SET EventsHelpAlarmReports = " & CInt(Val(txtEventsHelpAlarmReports.Text)) & ", EventsCallAlarmReports = " & CInt(Val(txtEventsCallAlarmReports.Text)) & ", EventsAutoExcludeReports = " & CInt(Val(txtEventsAutoExcludeReports.Text)) & ", EventsLowBatteryReports = " & CInt(Val(txtEventsLowBatteryReports.Text)) & ", EventsInactivityReports = " & CInt(Val(txtEventsInactivityReports.Text)) & ", EventsMainsFailReports = " & CInt(Val(txtEventsMainsFailReports.Text)) & ", EventsArmReports = " & CInt(Val(txtEventsArmReports.Text)) & ", EventsSupervisionReports = " & CInt(Val(txtEventsSupervisionReports.Text)) & ", EventsTroubleReports = " & CInt(Val(txtEventsTroubleReports.Text)) & ", EventsActivate = " & getCheckedItems(chklstEventsActivate).ToString & ", EventsPortFail = " & getCheckedItems(chklstEventsPortFail).ToString & ", EventsHelpAlarm = " & getCheckedItems(chklstEventsHelpAlarm).ToString & ", EventsCallAlarm = " & getCheckedItems(chklstEventsCallAlarm).ToString & ", EventsArm = " & getCheckedItems(chklstEventsArm).ToString & ", EventsAutoExclude = " & getCheckedItems(chklstEventsAutoExclude).ToString & ", EventsLowBattery = " & getCheckedItems(chklstEventsLowBattery).ToString & ", EventsPreAlarm = " & getCheckedItems(chklstEventsPreAlarm).ToString & ", EventsExitDelay = " & getCheckedItems(chklstEventsExitDelay).ToString & ", EventsInactivity = " & getCheckedItems(chklstEventsInactivity).ToString & ", EventsMainsFail = " & getCheckedItems(chklstEventsMainsFail).ToString & ", EventsPhoneReportFail = " & getCheckedItems(chklstEventsPhoneReportFail).ToString & ", EventsSupervision = " & getCheckedItems(chklstEventsSupervision).ToString & ", EventsTrouble = " & getCheckedItems(chklstEventsTrouble).ToString & ", EventsLineFail = " & getCheckedItems(chklstEventsLineFail).ToString & " WHERE CustomerID = " & cCustomer.CustomerID.ToString) = False Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

@@ -54,11 +54,10 @@ Public Class pageMedicalAlarmV4Phone
         Me.Validate()
 
         If blnDataChanged = True Then
+            ' Cleared before the update; UpdateDatabase sets it again if the update fails.
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        ' Cleared whether or not the update succeeded.
-        blnDataChanged = False
 
     End Sub
 
@@ -189,8 +188,9 @@ Public Class pageMedicalAlarmV4Phone
         strSQLArr.Add(strSQL)
 
 
-        ' A failure is only reported to the user. The caller is not told.
+        ' A failure is reported to the user and marks the page dirty again, so the next save retries it.
         If clsDatabase.ExecuteSQLUpdateStatement(strSQLArr) = False Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

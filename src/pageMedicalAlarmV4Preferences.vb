@@ -49,10 +49,10 @@ Public Class pageMedicalAlarmV4Preferences
         Me.Validate()
 
         If blnDataChanged = True Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' The flag is cleared whether or not UpdateDatabase succeeded.
-        blnDataChanged = False
+        ' The flag is cleared before UpdateDatabase, which sets it again if the update fails.
     End Sub
 
     ''' <summary>
@@ -190,9 +190,10 @@ Public Class pageMedicalAlarmV4Preferences
                     "PreferencesCallbackMainUnit = " & chkPreferencesCallbackManiUnit.Checked.ToString & " " & _
                     "WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
-        ' On failure the only effect is this message. Nothing is retried and the form values are
-        ' left as they are.
+        ' On failure this message is shown and the page is marked dirty again, so the next save
+        ' retries the write. The form values are left as they are.
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub

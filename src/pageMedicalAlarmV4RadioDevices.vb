@@ -67,9 +67,9 @@ Public Class pageMedicalAlarmV4RadioDevices
         ' Validated handlers run first. Without that, the last edit might not yet have set
         ' blnDataChanged.
         If blnDataChanged Then
+            blnDataChanged = False
             Call UpdateDatabase()
         End If
-        blnDataChanged = False
     End Sub
 
 
@@ -253,6 +253,7 @@ Public Class pageMedicalAlarmV4RadioDevices
         strSQL = strSQL.Remove(strSQL.Length - 2) & " WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "Update")
         End If
     End Sub

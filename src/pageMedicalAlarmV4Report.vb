@@ -6,7 +6,7 @@
 Public Class pageMedicalAlarmV4Report
 
     ''' <summary>
-    ''' Set by any control's Validated event, and cleared after a load or a save attempt.
+    ''' Set by any control's Validated event, and cleared after a load or a successful save.
     ''' </summary>
     Private blnDataChanged As Boolean
     Private blnFormLoaded As Boolean
@@ -77,12 +77,11 @@ Public Class pageMedicalAlarmV4Report
         ' The database is written only if some control has raised Validated since the last load or
         ' save.
         If blnDataChanged Then
+            ' This is cleared before UpdateDatabase, which sets it again if it reports a failure,
+            ' so the next call will retry that save.
+            blnDataChanged = False
             UpdateDatabase()
         End If
-
-        ' This is cleared even if UpdateDatabase reports a failure, so the next call will not
-        ' retry that save.
-        blnDataChanged = False
 
     End Sub
 
@@ -247,6 +246,7 @@ Public Class pageMedicalAlarmV4Report
         strSQL.Append(" WHERE CustomerID = " & cCustomer.CustomerID.ToString)
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL.ToString) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
 

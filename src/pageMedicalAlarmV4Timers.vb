@@ -34,11 +34,11 @@ Public Class pageMedicalAlarmV4Timers
         ' progress is checked this way and can set blnDataChanged before the test below.
         Me.Validate()
         If blnDataChanged Then
+            blnDataChanged = False
             UpdateDatabase()
         End If
-        ' The flag is cleared whether UpdateDatabase wrote the row or showed "Update Failed.". A
-        ' repeat call writes again only after another control has been validated.
-        blnDataChanged = False
+        ' The flag is cleared before UpdateDatabase, which sets it again when it shows
+        ' "Update Failed.", so a repeat call writes again.
     End Sub
 
     ''' <summary>
@@ -189,6 +189,7 @@ Public Class pageMedicalAlarmV4Timers
            Not Integer.TryParse(txtTimersSystemRepeat.Text, intRepeat) Then
             ' Returns before any SQL is built, so no column is updated when either text box is
             ' empty or does not parse as a whole number.
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Update")
             Exit Sub
         End If
@@ -237,6 +238,7 @@ Public Class pageMedicalAlarmV4Timers
 
         'Update the database
         If Not ExecuteSQLUpdateStatement(strSQL) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Update")
         End If
     End Sub

@@ -88,6 +88,7 @@ Public Class pageMedicalAlarmV4TimersV2_1
         Values.Add(cCustomer.CustomerID)
 
         If Not ExecuteSQLUpdateStatement(strSQL, Values.ToArray()) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Update")
         End If
     End Sub

@@ -38,8 +38,10 @@ Public Class pageMelnoLixMediV1DoorbellTunes
     ''' </summary>
     Public Sub SaveFormData()
         Me.Validate()
-        If blnDataChanged Then Call UpdateDatabase()
-        blnDataChanged = False
+        If blnDataChanged Then
+            blnDataChanged = False
+            Call UpdateDatabase()
+        End If
     End Sub
 
     Public Sub RefreshFormData()
@@ -79,6 +81,7 @@ Public Class pageMelnoLixMediV1DoorbellTunes
                                                      "', DoorbellTune2 = '" & txtTune2.Text.Replace("'", "''") & _
                                                      "', DoorbellTune3 = '" & txtTune3.Text.Replace("'", "''") & _
                                                      "' WHERE CustomerID = " & Globals.cCustomer.CustomerID.ToString) Then
+            blnDataChanged = True
             MsgBox("Update Failed.", MsgBoxStyle.Critical, "Update")
         End If
     End Sub
