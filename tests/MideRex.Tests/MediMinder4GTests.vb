@@ -44,6 +44,12 @@ Public Class MediMinder4GTests
     <InlineData(SECURITY, 40)>
     Public Sub SendThenReceiveOptionsBringsEveryValueBack(model As LorroTix.ProductModels, version As Integer)
         MediMinder2Tests.CheckSendThenReceiveOptionsBringsEveryValueBack(model, version)
+        ' A snapshot URL that fills its 48 bytes comes back without the melody bytes that follow it.
+        Dim url As New String("a"c, 48)
+        clsDatabase.ExecuteSQLStatement("UPDATE tblMediMinder4G SET ReportCameraSnapShotURL = '" & url & "', MelodyDoorbell1Tempo = 20 WHERE CustomerID = " & cCustomer.CustomerID)
+        Dim product = DirectCast(LorroTix.getProductClass(model), clsMediMinder4G)
+        product.DecodeData(cCustomer, LorroTix.ProductDataTypes.ProgramOptionsData, product.EncodeProductData(cCustomer, LorroTix.ProductDataTypes.ProgramOptionsData))
+        Assert.Equal(url, clsDatabase.ReadDatabaseField("tblMediMinder4G", "ReportCameraSnapShotURL", cCustomer.CustomerID.ToString).ToString)
     End Sub
 
     ''' <summary>

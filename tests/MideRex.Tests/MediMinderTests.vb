@@ -305,10 +305,12 @@ Public Class MediMinderTests
         Using dlg As New Dialogs
             Enter(OpenPage(Of pageMediMinderPreferences)("Preferences").txtPreferencesSupervision, "99")
             Enter(OpenPage(Of pageMediMinderMelody)("Melody").txtMelodyDoorbell2Tempo, "300")
-            Assert.Equal({"Supervision time can be from 0 to 24 hours. 0 disables the feature.", "The Tempo can be from 0 to 255."}, dlg.Texts)
+            Enter(OpenPage(Of pageMediMinderMelody)("Melody").txtMelodyRingTempo, "300")
+            Assert.Equal({"Supervision time can be from 0 to 24 hours. 0 disables the feature.", "The Tempo can be from 0 to 255.", "The Tempo can be from 0 to 255."}, dlg.Texts)
         End Using
         Assert.Equal("0", OpenPage(Of pageMediMinderPreferences)("Preferences").txtPreferencesSupervision.Text)
         Assert.Equal("0", OpenPage(Of pageMediMinderMelody)("Melody").txtMelodyDoorbell2Tempo.Text)
+        Assert.Equal("0", OpenPage(Of pageMediMinderMelody)("Melody").txtMelodyRingTempo.Text)
         ClosePages(product)
     End Sub
 

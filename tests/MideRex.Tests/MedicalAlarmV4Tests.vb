@@ -179,7 +179,11 @@ Public Class MedicalAlarmV4Tests
         TestSupport.FreshDatabase()
         Using dlg As New Dialogs("Yes")
             Dim product = AddClient(model, version)
+            ' An input stored with a value that its list lacks is kept when the page saves.
+            clsDatabase.ExecuteSQLStatement("UPDATE tblMedicalAlarmV4 SET Input1 = 99 WHERE CustomerID = " & cCustomer.CustomerID)
             Dim host = ShowPages(product)
+            Choose(Find(OpenPage(host, "InputOutput"), "cboInput2"), 16)
+            If clsMedicalAlarmV4.IsCellular(model) Then Choose(Find(OpenPage(host, "System"), "cboRadioRepeater"), 1)
             Dim timers = OpenPage(host, "Timers")
             Dim withWeeks = TypeOf timers Is pageMedicalAlarmV4TimersV2_1
             Choose(Find(timers, "cboTimersSystemCall2Day"), 2)
@@ -190,6 +194,8 @@ Public Class MedicalAlarmV4Tests
             Enter(Find(OpenPage(host, "Melody"), "txtMelodyDoorbell2Tune"), "123*#")
             ClosePages(product, host)
             Assert.Equal(If(withWeeks, 3 * 8 + 2, 2), CInt(ReadRow("tblMedicalAlarmV4Timers")("TimersSystemCall2Day")))
+            Assert.Equal({99, 16}, {CInt(ReadRow("tblMedicalAlarmV4")("Input1")), CInt(ReadRow("tblMedicalAlarmV4")("Input2"))})
+            Assert.Equal(If(clsMedicalAlarmV4.IsCellular(model), 1, 0), CInt(ReadRow("tblMedicalAlarmV4")("SystemRadioRepeater")))
 
             host = ShowPages(product)
             timers = OpenPage(host, "Timers")
@@ -304,7 +310,8 @@ Public Class MedicalAlarmV4Tests
     Public Sub ReceiveEvents_EventsHistoryShowsThePanelEvents(model As LorroTix.ProductModels, version As Integer)
         TestSupport.FreshDatabase()
         AddClient(model, version)
-        ' 14 May 2024 10:30:00 alarm of pendant 3 (help), 15 May 2024 08:05:09 automatic test call.
+        ' 14 May 2024 10:30:00 alarm of pendant 3 (help), 15 May 2024 08:05:09 automatic test call,
+        ' after a record dated 30 February, which is skipped.
         OnPanel(model, version, Sub(frm, dlg)
                                     Transfer(frm, Function(bar) PanelSupport.ShowPage(Of pageMedicalAlarmV4EventHistory)(frm, "EventsHistory").btnReceiveProductTime)
                                     Dim page = PanelSupport.ShowPage(Of pageMedicalAlarmV4EventHistory)(frm, "EventsHistory")
@@ -313,7 +320,8 @@ Public Class MedicalAlarmV4Tests
                                     Assert.Equal(New Date(2024, 5, 14, 10, 30, 0).ToString("F"), Find(page, "lblEventTime2").Text)
                                     Assert.Equal("Alarm - Radio Pendant 3 Help", Find(page, "lblEventText2").Text)
                                     Assert.Empty(page.Controls.Find("lblEventText3", True))
-                                End Sub, "events 0000: 18 05 0E 0A 1E 00 02 03 85 00", "events 0010: 18 05 0F 08 05 09 F2 00 00 00")
+                                    Assert.Empty(dlg.Texts)
+                                End Sub, "events 0000: 18 02 1E 0A 1E 00 02 03 85 00", "events 0010: 18 05 0E 0A 1E 00 02 03 85 00", "events 0020: 18 05 0F 08 05 09 F2 00 00 00")
     End Sub
 
     ''' <summary>
@@ -323,7 +331,7 @@ Public Class MedicalAlarmV4Tests
     <Fact>
     Public Sub SendTime_ThenReceiveTime_GivesBackTheTimeSent()
         TestSupport.FreshDatabase()
-        AddClient(LorroTix.ProductModels.PrirenoMedicalAlarmAdemcoV4, 22)
+        Dim product = AddClient(LorroTix.ProductModels.PrirenoMedicalAlarmAdemcoV4, 22)
         OnPanel(LorroTix.ProductModels.PrirenoMedicalAlarmAdemcoV4, 22, Sub(frm, dlg)
                                                                           Dim page = PanelSupport.ShowPage(Of pageMedicalAlarmV4Time)(frm, "Time")
                                                                           Dim sent As New Date(2023, 3, 4, 5, 6, 7)
@@ -334,6 +342,9 @@ Public Class MedicalAlarmV4Tests
                                                                           Dim back = Date.Parse(PanelSupport.ShowPage(Of pageMedicalAlarmV4Time)(frm, "Time").txtSelectedDateTime.Text)
                                                                           Assert.InRange(back, sent, sent.AddSeconds(30))
                                                                       End Sub)
+        ' An unset clock's hour, minute and second past their range read as 0.
+        product.DecodeData(cCustomer, LorroTix.ProductDataTypes.ProductTime, New List(Of Byte()) From {New Byte() {24, 5, 17, 24, 60, 60}})
+        Assert.Equal(New Date(2024, 5, 17), product.ProductTime)
     End Sub
 
     ''' <summary>
@@ -380,6 +391,18 @@ Public Class MedicalAlarmV4Tests
             Enter(interval, "1a")
             Assert.Equal({"Systen Call interval time cam be from 0 to 255 seconds."}, dlg.Texts)
             Assert.Equal("0", interval.Text)
+            dlg.Texts.Clear()
+            Dim ringTempo = Find(OpenPage(host, "Melody"), "txtMelodyRingTempo")
+            Enter(ringTempo, "300")
+            Assert.Equal({"The Tempo can be from 0 to 255."}, dlg.Texts)
+            Assert.Equal("0", ringTempo.Text)
+            ' A refused poll value goes back to the poll box's own text, not the last box entered.
+            Dim report = OpenPage(host, "Report")
+            Enter(Find(report, "txtReportMainsFailDelay"), "7")
+            Choose(Find(report, "cboReportRS232Tx"), 3)
+            Dim poll = Find(report, "txtReportRS232TxPoll")
+            Enter(poll, "300")
+            Assert.Equal("0", poll.Text)
             ClosePages(product, host)
         End Using
     End Sub
