@@ -4,7 +4,7 @@
 -- Types: INTEGER = Access Byte/Integer/Long, BOOLEAN = Access Yes/No, TEXT = Access Text/Memo.
 -- Text compares case-insensitively, as in Access: text columns are COLLATE NOCASE.
 -- Every column is NOT NULL with a default, so that INSERT ... (CustomerID) VALUES (n) gives a complete row.
--- Product tables have no primary key (comment clsMedicalAlarmV4.2.vb:417-419 says a second row per CustomerID can occur).
+-- Product tables have no primary key (comment clsMedicalAlarmV4.ModelsPagesAndDatabase.vb:417-419 says a second row per CustomerID can occur).
 
 CREATE TABLE tblConfig (
     DatabaseVersion INTEGER NOT NULL DEFAULT 34,
