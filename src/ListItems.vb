@@ -93,10 +93,12 @@ Public Class ListItems
     End Sub
 
     ''' <summary>
-    ''' The selected item's Value for an UPDATE, or the column's own name when nothing is
-    ''' selected, so that the stored value is kept.
+    ''' The selected value (a bound combo's SelectedValue, otherwise the ListItemNumeric's Value)
+    ''' for an UPDATE, or the column's own name when nothing is selected, so that the stored
+    ''' value is kept.
     ''' </summary>
     Public Shared Function ComboValue(ByVal cbo As ComboBox, ByVal ColumnName As String) As String
+        If cbo.DataSource IsNot Nothing Then Return If(cbo.SelectedValue Is Nothing, ColumnName, cbo.SelectedValue.ToString)
         If cbo.SelectedItem Is Nothing Then Return ColumnName
         Return CType(cbo.SelectedItem, ListItemNumeric).Value.ToString
     End Function

@@ -137,14 +137,14 @@ Public Class pageMediMinder2System
         ' The combos write their Key; a combo with no selection keeps the column's stored value. The text boxes go in
         ' unquoted, which relies on the digit-only key filter and the 1 to 250 checks.
         If clsDatabase.ExecuteSQLUpdateStatement("UPDATE " & PageTable & " SET " &
-                                                 "SystemLightDim = " & If(cboSystemLightDim.SelectedValue Is Nothing, "SystemLightDim", cboSystemLightDim.SelectedValue.ToString) & ", " &
-                                                 "SystemListenPin = " & If(cboSystemListenPin.SelectedValue Is Nothing, "SystemListenPin", cboSystemListenPin.SelectedValue.ToString) & ", " &
-                                                 "SystemMicrophoneSensitivity = " & If(cboSystemMicrophoneSensitivity.SelectedValue Is Nothing, "SystemMicrophoneSensitivity", cboSystemMicrophoneSensitivity.SelectedValue.ToString) & ", " &
-                                                 "SystemSpeakerVolume = " & If(cboSystemSpeakerVolume.SelectedValue Is Nothing, "SystemSpeakerVolume", cboSystemSpeakerVolume.SelectedValue.ToString) & ", " &
-                                                 "SystemTransmitLevel = " & If(cboSystemTransmitLevel.SelectedValue Is Nothing, "SystemTransmitLevel", cboSystemTransmitLevel.SelectedValue.ToString) & ", " &
-                                                 "SystemReceiveLevel = " & If(cboSystemReceiveLevel.SelectedValue Is Nothing, "SystemReceiveLevel", cboSystemReceiveLevel.SelectedValue.ToString) & ", " &
-                                                 "SystemRadioRepeater = " & If(cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", cboSystemRadioRepeater.SelectedValue.ToString) & ", " &
-                                                 "SystemRS232BaudRate = " & If(cboSystemRS232BaudRate.SelectedValue Is Nothing, "SystemRS232BaudRate", cboSystemRS232BaudRate.SelectedValue.ToString) & ", " &
+                                                 "SystemLightDim = " & ComboValue(cboSystemLightDim, "SystemLightDim") & ", " &
+                                                 "SystemListenPin = " & ComboValue(cboSystemListenPin, "SystemListenPin") & ", " &
+                                                 "SystemMicrophoneSensitivity = " & ComboValue(cboSystemMicrophoneSensitivity, "SystemMicrophoneSensitivity") & ", " &
+                                                 "SystemSpeakerVolume = " & ComboValue(cboSystemSpeakerVolume, "SystemSpeakerVolume") & ", " &
+                                                 "SystemTransmitLevel = " & ComboValue(cboSystemTransmitLevel, "SystemTransmitLevel") & ", " &
+                                                 "SystemReceiveLevel = " & ComboValue(cboSystemReceiveLevel, "SystemReceiveLevel") & ", " &
+                                                 "SystemRadioRepeater = " & ComboValue(cboSystemRadioRepeater, "SystemRadioRepeater") & ", " &
+                                                 "SystemRS232BaudRate = " & ComboValue(cboSystemRS232BaudRate, "SystemRS232BaudRate") & ", " &
                                                  "SystemReportPreTime = " & txtSystemReportPreTime.Text & ", " &
                                                  "SystemReportToneTime = " & txtSystemReportToneTime.Text & ", " &
                                                  "SystemReportQuiteTime = " & txtSystemReportQuiteTime.Text & ", " &

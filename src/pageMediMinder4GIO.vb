@@ -72,12 +72,12 @@ Public Class pageMediMinder4GIO
     ''' </summary>
     Private Sub UpdateDatabase()
         Dim Sql As String = "UPDATE " & PageTable & " SET" &
-                        " Input1 = " & If(cboInput1.SelectedValue Is Nothing, "Input1", cboInput1.SelectedValue.ToString) &
-                        ", Input2 = " & If(cboInput2.SelectedValue Is Nothing, "Input2", cboInput2.SelectedValue.ToString) &
-                        ", Output1 = " & If(cboOutput1.SelectedValue Is Nothing, "Output1", cboOutput1.SelectedValue.ToString) &
-                        ", Output2 = " & If(cboOutput2.SelectedValue Is Nothing, "Output2", cboOutput2.SelectedValue.ToString) &
-                        ", Output3 = " & If(cboOutput3.SelectedValue Is Nothing, "Output3", cboOutput3.SelectedValue.ToString) &
-                        ", OutputRadio = " & If(cboOutputRadio.SelectedValue Is Nothing, "OutputRadio", cboOutputRadio.SelectedValue.ToString) &
+                        " Input1 = " & ComboValue(cboInput1, "Input1") &
+                        ", Input2 = " & ComboValue(cboInput2, "Input2") &
+                        ", Output1 = " & ComboValue(cboOutput1, "Output1") &
+                        ", Output2 = " & ComboValue(cboOutput2, "Output2") &
+                        ", Output3 = " & ComboValue(cboOutput3, "Output3") &
+                        ", OutputRadio = " & ComboValue(cboOutputRadio, "OutputRadio") &
                         " WHERE CustomerID = " & cCustomer.CustomerID.ToString
         If Not (clsDatabase.ExecuteSQLUpdateStatement(Sql)) Then
             blnDataChanged = True

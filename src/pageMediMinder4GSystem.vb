@@ -177,13 +177,13 @@ Public Class pageMediMinder4GSystem
         ' runs, and an empty box leaves a column with no value; an unselected combo keeps the column's stored value. Line balance is stored as entered
         ' (0-127 or 1000-1127), without the period conversion.
         strUpdateCommand = "UPDATE tblMediMinder4G" & " SET " &
-            "SystemLightDim = " & If(cboSystemLightDim.SelectedValue Is Nothing, "SystemLightDim", cboSystemLightDim.SelectedValue.ToString) & ", " &
-            "SystemListenPin = " & If(cboSystemListenPin.SelectedValue Is Nothing, "SystemListenPin", cboSystemListenPin.SelectedValue.ToString) & ", " &
-            "SystemMicrophoneSensitivity = " & If(cboSystemMicrophoneSensitivity.SelectedValue Is Nothing, "SystemMicrophoneSensitivity", cboSystemMicrophoneSensitivity.SelectedValue.ToString) & ", " &
-            "SystemSpeakerVolume = " & If(cboSystemSpeakerVolume.SelectedValue Is Nothing, "SystemSpeakerVolume", cboSystemSpeakerVolume.SelectedValue.ToString) & ", " &
+            "SystemLightDim = " & ComboValue(cboSystemLightDim, "SystemLightDim") & ", " &
+            "SystemListenPin = " & ComboValue(cboSystemListenPin, "SystemListenPin") & ", " &
+            "SystemMicrophoneSensitivity = " & ComboValue(cboSystemMicrophoneSensitivity, "SystemMicrophoneSensitivity") & ", " &
+            "SystemSpeakerVolume = " & ComboValue(cboSystemSpeakerVolume, "SystemSpeakerVolume") & ", " &
             "SystemLineBalance = " & txtSystemLineBalance.Text & ", " &
-            "SystemRadioRepeater = " & If(cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", cboSystemRadioRepeater.SelectedValue.ToString) & ", " &
-            "SystemRS232BaudRate = " & If(cboSystemRS232BaudRate.SelectedValue Is Nothing, "SystemRS232BaudRate", cboSystemRS232BaudRate.SelectedValue.ToString) & ", " &
+            "SystemRadioRepeater = " & ComboValue(cboSystemRadioRepeater, "SystemRadioRepeater") & ", " &
+            "SystemRS232BaudRate = " & ComboValue(cboSystemRS232BaudRate, "SystemRS232BaudRate") & ", " &
             "SystemReportPreTime = " & txtSystemReportPreTime.Text & ", " &
             "SystemReportToneTime = " & txtSystemReportToneTime.Text & ", " &
             "SystemReportQuiteTime = " & txtSystemReportQuiteTime.Text & ", " &

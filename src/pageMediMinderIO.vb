@@ -69,12 +69,12 @@ Public Class pageMediMinderIO
 
         strSQL = "UPDATE tblMediMinder SET "
         ' A combo with no selection sets its column to itself, so the saved value is kept.
-        strSQL = strSQL & "Input1 = " & If(cboInput1.SelectedValue Is Nothing, "Input1", cboInput1.SelectedValue.ToString)
-        strSQL = strSQL & ", Input2 = " & If(cboInput2.SelectedValue Is Nothing, "Input2", cboInput2.SelectedValue.ToString)
-        strSQL = strSQL & ", Output1 = " & If(cboOutput1.SelectedValue Is Nothing, "Output1", cboOutput1.SelectedValue.ToString)
-        strSQL = strSQL & ", Output2 = " & If(cboOutput2.SelectedValue Is Nothing, "Output2", cboOutput2.SelectedValue.ToString)
-        strSQL = strSQL & ", Output3 = " & If(cboOutput3.SelectedValue Is Nothing, "Output3", cboOutput3.SelectedValue.ToString)
-        strSQL = strSQL & ", OutputRadio = " & If(cboOutputRadio.SelectedValue Is Nothing, "OutputRadio", cboOutputRadio.SelectedValue.ToString)
+        strSQL = strSQL & "Input1 = " & ComboValue(cboInput1, "Input1")
+        strSQL = strSQL & ", Input2 = " & ComboValue(cboInput2, "Input2")
+        strSQL = strSQL & ", Output1 = " & ComboValue(cboOutput1, "Output1")
+        strSQL = strSQL & ", Output2 = " & ComboValue(cboOutput2, "Output2")
+        strSQL = strSQL & ", Output3 = " & ComboValue(cboOutput3, "Output3")
+        strSQL = strSQL & ", OutputRadio = " & ComboValue(cboOutputRadio, "OutputRadio")
         strSQL = strSQL & " WHERE CustomerID = " & cCustomer.CustomerID.ToString
 
         If Not clsDatabase.ExecuteSQLUpdateStatement(strSQL) Then

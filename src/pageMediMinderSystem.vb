@@ -150,19 +150,19 @@ Public Class pageMediMinderSystem
         ' Combo values are the option Keys. Text box values have been limited to digits and
         ' checked ranges. One row is updated for the current CustomerID.
         ' A combo with no selection sets its column to itself, so the saved value is kept.
-        If Not clsDatabase.ExecuteSQLUpdateStatement("UPDATE " & PageTable & " SET SystemLightDim = " & If(Me.cboSystemLightDim.SelectedValue Is Nothing, "SystemLightDim", Me.cboSystemLightDim.SelectedValue.ToString) & _
-                                                     ", SystemListenPin = " & If(Me.cboSystemListenPin.SelectedValue Is Nothing, "SystemListenPin", Me.cboSystemListenPin.SelectedValue.ToString) & _
-                                                     ", SystemMicrophoneSensitivity = " & If(Me.cboSystemMicrophoneSensitivity.SelectedValue Is Nothing, "SystemMicrophoneSensitivity", Me.cboSystemMicrophoneSensitivity.SelectedValue.ToString) & _
-                                                     ", SystemSpeakerVolume = " & If(Me.cboSystemSpeakerVolume.SelectedValue Is Nothing, "SystemSpeakerVolume", Me.cboSystemSpeakerVolume.SelectedValue.ToString) & _
-                                                     ", SystemLineInLevel = " & If(Me.cboSystemLineInLevel.SelectedValue Is Nothing, "SystemLineInLevel", Me.cboSystemLineInLevel.SelectedValue.ToString) & _
-                                                     ", SystemLineInLevelDTMF = " & If(Me.cboSystemLineInLevelDTMF.SelectedValue Is Nothing, "SystemLineInLevelDTMF", Me.cboSystemLineInLevelDTMF.SelectedValue.ToString) & _
-                                                     ", SystemLineInLevelTone = " & If(Me.cboSystemLineInLevelTone.SelectedValue Is Nothing, "SystemLineInLevelTone", Me.cboSystemLineInLevelTone.SelectedValue.ToString) & _
-                                                     ", SystemLineInLevelModem = " & If(Me.cboSystemLineInLevelModem.SelectedValue Is Nothing, "SystemLineInLevelModem", Me.cboSystemLineInLevelModem.SelectedValue.ToString) & _
-                                                     ", SystemLineOutLevel = " & If(Me.cboSystemLineOutLevel.SelectedValue Is Nothing, "SystemLineOutLevel", Me.cboSystemLineOutLevel.SelectedValue.ToString) & _
-                                                     ", SystemLineOutLevelDTMF = " & If(Me.cboSystemLineOutLevelDTMF.SelectedValue Is Nothing, "SystemLineOutLevelDTMF", Me.cboSystemLineOutLevelDTMF.SelectedValue.ToString) & _
-                                                     ", SystemLineOutLevelTone = " & If(Me.cboSystemLineOutLevelTone.SelectedValue Is Nothing, "SystemLineOutLevelTone", Me.cboSystemLineOutLevelTone.SelectedValue.ToString) & _
-                                                     ", SystemLineOutLevelModem = " & If(Me.cboSystemLineOutLevelModem.SelectedValue Is Nothing, "SystemLineOutLevelModem", Me.cboSystemLineOutLevelModem.SelectedValue.ToString) & _
-                                                     ", SystemRadioRepeater = " & If(Me.cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", Me.cboSystemRadioRepeater.SelectedValue.ToString) & _
+        If Not clsDatabase.ExecuteSQLUpdateStatement("UPDATE " & PageTable & " SET SystemLightDim = " & ComboValue(Me.cboSystemLightDim, "SystemLightDim") & _
+                                                     ", SystemListenPin = " & ComboValue(Me.cboSystemListenPin, "SystemListenPin") & _
+                                                     ", SystemMicrophoneSensitivity = " & ComboValue(Me.cboSystemMicrophoneSensitivity, "SystemMicrophoneSensitivity") & _
+                                                     ", SystemSpeakerVolume = " & ComboValue(Me.cboSystemSpeakerVolume, "SystemSpeakerVolume") & _
+                                                     ", SystemLineInLevel = " & ComboValue(Me.cboSystemLineInLevel, "SystemLineInLevel") & _
+                                                     ", SystemLineInLevelDTMF = " & ComboValue(Me.cboSystemLineInLevelDTMF, "SystemLineInLevelDTMF") & _
+                                                     ", SystemLineInLevelTone = " & ComboValue(Me.cboSystemLineInLevelTone, "SystemLineInLevelTone") & _
+                                                     ", SystemLineInLevelModem = " & ComboValue(Me.cboSystemLineInLevelModem, "SystemLineInLevelModem") & _
+                                                     ", SystemLineOutLevel = " & ComboValue(Me.cboSystemLineOutLevel, "SystemLineOutLevel") & _
+                                                     ", SystemLineOutLevelDTMF = " & ComboValue(Me.cboSystemLineOutLevelDTMF, "SystemLineOutLevelDTMF") & _
+                                                     ", SystemLineOutLevelTone = " & ComboValue(Me.cboSystemLineOutLevelTone, "SystemLineOutLevelTone") & _
+                                                     ", SystemLineOutLevelModem = " & ComboValue(Me.cboSystemLineOutLevelModem, "SystemLineOutLevelModem") & _
+                                                     ", SystemRadioRepeater = " & ComboValue(Me.cboSystemRadioRepeater, "SystemRadioRepeater") & _
                                                      ", SystemReportPreTime = " & Me.txtSystemReportPreTime.Text & _
                                                      ", SystemReportToneTime = " & Me.txtSystemReportToneTime.Text & _
                                                      ", SystemReportQuiteTime = " & Me.txtSystemReportQuiteTime.Text & _

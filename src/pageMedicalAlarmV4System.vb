@@ -221,7 +221,7 @@ Public Class pageMedicalAlarmV4System
                         "SystemLineOutLevelDTMF = " & ComboValue(Me.cboSystemLineOutLevelDTMF, "SystemLineOutLevelDTMF") & ", " & _
                         "SystemLineOutLevelTone = " & ComboValue(Me.cboSystemLineOutLevelTone, "SystemLineOutLevelTone") & ", " & _
                         "SystemLineOutLevelModem = " & ComboValue(Me.cboSystemLineOutLevelModem, "SystemLineOutLevelModem") & ", " & _
-                         "SystemRadioRepeater = " & If(Me.cboSystemRadioRepeater.SelectedValue Is Nothing, "SystemRadioRepeater", Me.cboSystemRadioRepeater.SelectedValue.ToString) & ", " & _
+                         "SystemRadioRepeater = " & ComboValue(Me.cboSystemRadioRepeater, "SystemRadioRepeater") & ", " & _
                          "SystemReportPreTime = " & CLng(Val(Me.txtSystemReportPreTime.Text)).ToString & ", " & _
                          "SystemReportToneTime = " & CLng(Val(Me.txtSystemReportToneTime.Text)).ToString & ", " & _
                          "SystemReportQuiteTime = " & CLng(Val(Me.txtSystemReportQuiteTime.Text)).ToString & ", " & _
