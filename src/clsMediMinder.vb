@@ -2869,7 +2869,7 @@ Public Class clsMediMinder
                         bytPanelData(ctr0 + 5).ToString & ", " &        'Seconds
                         bytPanelData(ctr0 + 6).ToString & ", " &             'Event Type
                         bytPanelData(ctr0 + 7).ToString & ", " &         'Device ID
-                        bytPanelData(ctr0 + 5).ToString & ", " &         'Device Area is same as seconds and is shared by IO devices.
+                        bytPanelData(ctr0 + 8).ToString & ", " &         'Device Area
                         (bytPanelData(ctr0 + 9) \ 16 And 1).ToString & ", " & 'Show Event on Product
                         (bytPanelData(ctr0 + 9) \ 8 And 1).ToString & ", " &  'Report To Mobile
                         (bytPanelData(ctr0 + 9) \ 4 And 1).ToString & ", " &  'Report to Phone 2

@@ -435,13 +435,12 @@ Partial Public Class clsMediMinder2
                 bytPanelData(index + 5).ToString & ", " & _
                 bytPanelData(index + 6).ToString & ", " & _
                 bytPanelData(index + 7).ToString & ", " & _
-                bytPanelData(index + 5).ToString & ", " & _
+                bytPanelData(index + 8).ToString & ", " & _
                 ((bytPanelData(index + 9) \ &H10) And &H1).ToString & ", " & _
                 ((bytPanelData(index + 9) \ &H8) And &H1).ToString & ", " & _
                 ((bytPanelData(index + 9) \ &H4) And &H1).ToString & ", " & _
                 ((bytPanelData(index + 9) \ &H2) And &H1).ToString & ", " & _
                 ((bytPanelData(index + 9) \ &H1) And &H1).ToString & ")")
-            'index + 8 byte not used
             index += 16
         Next
         'do all event updates at once

@@ -271,7 +271,7 @@ Public Class clsPacket
 
     Public ReadOnly Property EepromData() As Byte()
         Get
-            Dim bytData(0 To EepromDataLength()) As Byte
+            Dim bytData(0 To EepromDataLength() - 1) As Byte
             ' The copy is capped at the bytes between the 6-byte header and the CRC, so a short
             ' frame leaves the rest of the result zero.
             Dim intCopyLength As Integer = Math.Max(0, Math.Min(EepromDataLength(), bytPacket.Length - 2 - EEPROM_DATA_START_POSITION))

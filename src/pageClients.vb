@@ -232,6 +232,7 @@ Public Class PageClients
                 Globals.cCustomer.Version = CInt(r.Item("ProductVersion"))
 
                 If newProductID = LorroTix.ProductModels.NoProduct Then
+                    Cursor.Current = Me.Cursor
                     blnChangingClientData = False
                     Exit Sub
                 End If

@@ -310,14 +310,14 @@ Public Class MediMinder2Tests
 
     ''' <summary>
     ''' Below version 15 the events come from the events space (16 bytes each: year, month, day,
-    ''' hour, minutes, seconds, type, identity; the area is the seconds byte), from 15 as XML text.
+    ''' hour, minutes, seconds, type, identity, area), from 15 as XML text.
     ''' </summary>
     <Fact>
     Public Sub EventsHistoryShowsTheBinaryEventsInTimeOrder()
         Assert.Equal({"Thu, 16 May 24 09:00:00 | Power Failure - Main Unit Unknown | ",
-                      "Fri, 17 May 24 14:30:05 | Alarm - Radio Pendant 1 | "},
+                      "Fri, 17 May 24 14:30:05 | Alarm - Radio Pendant 1 Help | "},
                      ReceiveEvents(LorroTix.ProductModels.ZensavioMediMinderGuardian2_Ademco, 14,
-                                   {"events 0000: 18 05 11 0E 1E 05 02 01 00 03", "events 0010: 18 05 10 09 00 00 10 00 00 03"}))
+                                   {"events 0000: 18 05 11 0E 1E 05 02 01 85 03", "events 0010: 18 05 10 09 00 00 10 00 00 03"}))
     End Sub
 
     <Fact>

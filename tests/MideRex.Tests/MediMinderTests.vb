@@ -270,13 +270,13 @@ Public Class MediMinderTests
     Public Sub EventsHistory_ReceiveShowsThePanelsEvents()
         TestSupport.FreshDatabase()
         TestSupport.AddClient(LorroTix.ProductModels.ZensavioMediMinderAdemco, 21)
-        ' One 16-byte record: 17 May 2024 14:30:05, Alarm from radio pendant 1; the other 191 blank.
-        Using dlg As New Dialogs, panel As New PanelSupport(LorroTix.ProductModels.ZensavioMediMinderAdemco, 21, "--direct", "events 0000: 18 05 11 0E 1E 05 02 01 00 03")
+        ' One 16-byte record: 17 May 2024 14:30:05, Alarm from radio pendant 1 in area Help; the other 191 blank.
+        Using dlg As New Dialogs, panel As New PanelSupport(LorroTix.ProductModels.ZensavioMediMinderAdemco, 21, "--direct", "events 0000: 18 05 11 0E 1E 05 02 01 85 03")
             Dim frm = PanelSupport.OpenProductPages()
             Try
                 Transfer(frm, PanelSupport.ShowPage(Of pageMediMinderEventHistory)(frm, "EventsHistory").btnReceiveProductTime)
                 Dim texts = PanelSupport.ShowPage(Of pageMediMinderEventHistory)(frm, "EventsHistory").pnlDetails.Controls.OfType(Of Label).Select(Function(l) l.Text)
-                Assert.Equal({"1", New Date(2024, 5, 17, 14, 30, 5).ToString("F"), "Alarm - Radio Pendant 1"}, texts)
+                Assert.Equal({"1", New Date(2024, 5, 17, 14, 30, 5).ToString("F"), "Alarm - Radio Pendant 1 Help"}, texts)
             Finally
                 frm.Dispose()
             End Try
