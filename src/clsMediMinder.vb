@@ -2828,7 +2828,7 @@ Public Class clsMediMinder
 
     ''' <summary>
     ''' Expects the full 3072-byte history: 192 records of 16 bytes, stored as EventHistoryNumber 1
-    ''' to 192. Every record is inserted, including ones the unit has left blank. Bytes 8 and 10 to
+    ''' to 192. Every record is inserted, including ones the unit has left blank. Bytes 10 to
     ''' 15 of each record are not stored. The delete runs on its own before the insert batch, so if
     ''' the batch fails the customer is left with no history rows.
     ''' </summary>
